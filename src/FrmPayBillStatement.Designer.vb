@@ -1,0 +1,178 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPayBillStatement
+#Region "Windows Form Designer generated code "
+	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+		MyBase.New()
+		'This call is required by the Windows Form Designer.
+		InitializeComponent()
+	End Sub
+	'Form overrides dispose to clean up the component list.
+	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+		If Disposing Then
+			If Not components Is Nothing Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(Disposing)
+	End Sub
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+	Friend WithEvents Panel3 As System.Windows.Forms.Panel
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents Grid As AxMSFlexGridLib.AxMSFlexGrid
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPayBillStatement))
+		Me.Panel3 = New System.Windows.Forms.Panel
+		Me.Label1 = New System.Windows.Forms.Label
+		Me.Grid = New AxMSFlexGridLib.AxMSFlexGrid
+		Me.cmdShow = New System.Windows.Forms.Button
+		Me.cmbExit = New System.Windows.Forms.Button
+		Me.grdPayHeads = New AxMSFlexGridLib.AxMSFlexGrid
+		Me.grdPHDuctions = New AxMSFlexGridLib.AxMSFlexGrid
+		Me.dtMonYear = New System.Windows.Forms.DateTimePicker
+		Me.Label5 = New System.Windows.Forms.Label
+		Me.Panel3.SuspendLayout()
+		CType(Me.Grid, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.grdPayHeads, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.grdPHDuctions, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.SuspendLayout()
+		'
+		'Panel3
+		'
+		Me.Panel3.BackColor = System.Drawing.Color.Navy
+		Me.Panel3.Controls.Add(Me.Label1)
+		Me.Panel3.Location = New System.Drawing.Point(0, -5)
+		Me.Panel3.Name = "Panel3"
+		Me.Panel3.Size = New System.Drawing.Size(520, 43)
+		Me.Panel3.TabIndex = 48
+		'
+		'Label1
+		'
+		Me.Label1.AutoSize = True
+		Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.Label1.ForeColor = System.Drawing.Color.LightGoldenrodYellow
+		Me.Label1.Location = New System.Drawing.Point(123, 8)
+		Me.Label1.Name = "Label1"
+		Me.Label1.Size = New System.Drawing.Size(253, 31)
+		Me.Label1.TabIndex = 16
+		Me.Label1.Text = "Pay Bill Statement"
+		'
+		'Grid
+		'
+		Me.Grid.Location = New System.Drawing.Point(433, 148)
+		Me.Grid.Name = "Grid"
+		Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+		Me.Grid.Size = New System.Drawing.Size(65, 53)
+		Me.Grid.TabIndex = 75
+		'
+		'cmdShow
+		'
+		Me.cmdShow.BackColor = System.Drawing.Color.Tan
+		Me.cmdShow.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+		Me.cmdShow.FlatAppearance.BorderSize = 2
+		Me.cmdShow.FlatAppearance.CheckedBackColor = System.Drawing.Color.Olive
+		Me.cmdShow.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+		Me.cmdShow.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
+		Me.cmdShow.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.cmdShow.ForeColor = System.Drawing.Color.LightGoldenrodYellow
+		Me.cmdShow.Location = New System.Drawing.Point(88, 140)
+		Me.cmdShow.Name = "cmdShow"
+		Me.cmdShow.Size = New System.Drawing.Size(211, 28)
+		Me.cmdShow.TabIndex = 124
+		Me.cmdShow.Text = "Export In MS Excel Sheets"
+		Me.cmdShow.UseVisualStyleBackColor = False
+		'
+		'cmbExit
+		'
+		Me.cmbExit.BackColor = System.Drawing.Color.Tan
+		Me.cmbExit.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+		Me.cmbExit.FlatAppearance.BorderSize = 2
+		Me.cmbExit.FlatAppearance.CheckedBackColor = System.Drawing.Color.Olive
+		Me.cmbExit.FlatAppearance.MouseDownBackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(0, Byte), Integer))
+		Me.cmbExit.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(0, Byte), Integer))
+		Me.cmbExit.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.cmbExit.ForeColor = System.Drawing.Color.LightGoldenrodYellow
+		Me.cmbExit.Location = New System.Drawing.Point(305, 140)
+		Me.cmbExit.Name = "cmbExit"
+		Me.cmbExit.Size = New System.Drawing.Size(101, 28)
+		Me.cmbExit.TabIndex = 11
+		Me.cmbExit.Text = "E&xit"
+		Me.cmbExit.UseVisualStyleBackColor = False
+		'
+		'grdPayHeads
+		'
+		Me.grdPayHeads.Location = New System.Drawing.Point(434, 100)
+		Me.grdPayHeads.Name = "grdPayHeads"
+		Me.grdPayHeads.OcxState = CType(resources.GetObject("grdPayHeads.OcxState"), System.Windows.Forms.AxHost.State)
+		Me.grdPayHeads.Size = New System.Drawing.Size(64, 42)
+		Me.grdPayHeads.TabIndex = 128
+		'
+		'grdPHDuctions
+		'
+		Me.grdPHDuctions.Location = New System.Drawing.Point(434, 44)
+		Me.grdPHDuctions.Name = "grdPHDuctions"
+		Me.grdPHDuctions.OcxState = CType(resources.GetObject("grdPHDuctions.OcxState"), System.Windows.Forms.AxHost.State)
+		Me.grdPHDuctions.Size = New System.Drawing.Size(64, 50)
+		Me.grdPHDuctions.TabIndex = 129
+		'
+		'dtMonYear
+		'
+		Me.dtMonYear.CustomFormat = "MMM yyyy     dd"
+		Me.dtMonYear.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.dtMonYear.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+		Me.dtMonYear.Location = New System.Drawing.Point(305, 62)
+		Me.dtMonYear.Name = "dtMonYear"
+		Me.dtMonYear.Size = New System.Drawing.Size(98, 22)
+		Me.dtMonYear.TabIndex = 174
+		'
+		'Label5
+		'
+		Me.Label5.AutoSize = True
+		Me.Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.Label5.ForeColor = System.Drawing.Color.Navy
+		Me.Label5.Location = New System.Drawing.Point(80, 68)
+		Me.Label5.Name = "Label5"
+		Me.Label5.Size = New System.Drawing.Size(212, 16)
+		Me.Label5.TabIndex = 173
+		Me.Label5.Text = "For The Pay Bill of The Month"
+		'
+		'frmPayBillStatement
+		'
+		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+		Me.BackColor = System.Drawing.Color.LightGoldenrodYellow
+		Me.ClientSize = New System.Drawing.Size(510, 226)
+		Me.Controls.Add(Me.dtMonYear)
+		Me.Controls.Add(Me.Label5)
+		Me.Controls.Add(Me.cmdShow)
+		Me.Controls.Add(Me.cmbExit)
+		Me.Controls.Add(Me.grdPHDuctions)
+		Me.Controls.Add(Me.grdPayHeads)
+		Me.Controls.Add(Me.Grid)
+		Me.Controls.Add(Me.Panel3)
+		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+		Me.KeyPreview = True
+		Me.MaximizeBox = False
+		Me.Name = "frmPayBillStatement"
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "Pay Bill Statement"
+		Me.Panel3.ResumeLayout(False)
+		Me.Panel3.PerformLayout()
+		CType(Me.Grid, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.grdPayHeads, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.grdPHDuctions, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.ResumeLayout(False)
+		Me.PerformLayout()
+
+	End Sub
+	Friend WithEvents cmbExit As System.Windows.Forms.Button
+	Friend WithEvents cmdShow As System.Windows.Forms.Button
+	Friend WithEvents grdPayHeads As AxMSFlexGridLib.AxMSFlexGrid
+	Friend WithEvents grdPHDuctions As AxMSFlexGridLib.AxMSFlexGrid
+	Friend WithEvents dtMonYear As System.Windows.Forms.DateTimePicker
+	Friend WithEvents Label5 As System.Windows.Forms.Label
+#End Region 
+End Class
