@@ -1,4 +1,4 @@
-Imports SelvoRix
+Imports IntactJpackage
 Imports System.Data.OleDb
 Module GPFHeadFootSettingLib
 

@@ -1,7 +1,6 @@
 Imports BriraTo.PayRollHeadsLib
 Imports BriraTo.DatabaseLibrary
 Imports BriraTo.CommonLibrary
-Imports BriraTo.ModuleLinkLibrary
 Imports System.Data.OleDb
 
 Public Class frmDeductionDtLimit
@@ -64,7 +63,7 @@ Public Class frmDeductionDtLimit
             ByteOperation = 3
             Call SaveData()
         ElseIf KeyCode = Keys.F And Shift = 2 And ByteOperation = 1 Then
-            ModuleLinkLibrary.ShowFindAndSetEmpID(txtEmpID)
+            CommonLibrary.ShowFindAndSetEmpID(txtEmpID)
         End If
     End Sub
 

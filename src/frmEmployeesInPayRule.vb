@@ -229,7 +229,7 @@ Line:
             ' The form closes and a new one is opened whether the transaction committed or rolled
             ' back.
             Me.Close()
-            ModuleLinkLibrary.ShowEmployeesInPayRuleForm(1)
+            CommonLibrary.ShowEmployeesInPayRuleForm(1)
         ElseIf byteOperation = 3 Then
             byteOperation = 2
         End If

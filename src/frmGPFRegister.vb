@@ -1169,7 +1169,7 @@ Public Class frmGPFRegister
 
     Private Sub cmdPageSetting_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
         ' Page settings are kept under the "G.P.F. Register" name and applied to PD.
-        Dim PS As New MidetecPrinting.ObdeVo("G.P.F. Register", PD)
+        Dim PS As New IntactPrinting.ObdeVo("G.P.F. Register", PD)
         PS.ShowPageSetupDialog()
     End Sub
 
@@ -1199,7 +1199,7 @@ Public Class frmGPFRegister
 
         PrintReport()
 
-        Dim PS As New MidetecPrinting.ObdeVo("G.P.F. Register", PD)
+        Dim PS As New IntactPrinting.ObdeVo("G.P.F. Register", PD)
         PS.ShowPrintDialog()
     End Sub
 
@@ -1227,7 +1227,7 @@ Public Class frmGPFRegister
 
         PrintReport()
 
-        Dim PS As New MidetecPrinting.ObdeVo("G.P.F. Register", PD)
+        Dim PS As New IntactPrinting.ObdeVo("G.P.F. Register", PD)
         PS.ShowPrintPreviewDialog()
     End Sub
 

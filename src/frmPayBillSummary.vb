@@ -1,4 +1,4 @@
-Imports SelvoRix
+Imports IntactJpackage
 Imports DatabaseLibrary.CommonLibrary
 Imports DatabaseLibrary
 Imports System.Data.OleDb

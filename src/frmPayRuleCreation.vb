@@ -772,7 +772,7 @@ Public Class frmPayRuleCreation
         Dim dblResult As Double
         Dim StrInfix As String
         Dim intTempIndex As Integer
-        Dim CalLib As New MidetecJpackage.JClass
+        Dim CalLib As New IntactJpackage.JClass
         Dim intLenOfExp As Integer
         Dim strTemp As String
         Dim blnTrue As Boolean

@@ -603,7 +603,7 @@ Public Class frmPaySlip
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim objPrinterSetup As New MidetecPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim objPrinterSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
         objPrinterSetup.ShowPageSetupDialog()
     End Sub
 
@@ -617,7 +617,7 @@ Public Class frmPaySlip
         Me.Grid.Row = 6 : Me.Grid.Col = 5 : Me.Grid.Col = 6
         ' Settings must be loaded before the dialog, which can start PrintPage.
         PrintReport()
-        Dim objPrinterSetup As New MidetecPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim objPrinterSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
         objPrinterSetup.ShowPrintDialog()
     End Sub
 
@@ -629,7 +629,7 @@ Public Class frmPaySlip
         End If
         Me.Grid.Row = 6 : Me.Grid.Col = 5 : Me.Grid.Col = 6
         PrintReport()
-        Dim objPrinterSetup As New MidetecPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim objPrinterSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
         objPrinterSetup.ShowPrintPreviewDialog()
     End Sub
 

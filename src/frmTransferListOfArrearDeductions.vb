@@ -745,7 +745,7 @@ Public Class frmTransferListOfArrearDeductions
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
         Dim strSource As String = "TransferListDeduction"
-        Dim objCrPrint As New JalleRia.ObdeVo(strSource, PD)
+        Dim objCrPrint As New IntactPrinting.ObdeVo(strSource, PD)
         objCrPrint.ShowPageSetupDialog()
     End Sub
 
@@ -763,7 +763,7 @@ Public Class frmTransferListOfArrearDeductions
 
         PrintReport()
         Dim strSource As String = "TransferListDeduction"
-        Dim objCrPrint As New JalleRia.ObdeVo(strSource, PD)
+        Dim objCrPrint As New IntactPrinting.ObdeVo(strSource, PD)
         objCrPrint.ShowPrintDialog()
     End Sub
 
@@ -778,7 +778,7 @@ Public Class frmTransferListOfArrearDeductions
 
         PrintReport()
         Dim strSource As String = "TransferListDeduction"
-        Dim objCrPrint As New JalleRia.ObdeVo(strSource, PD)
+        Dim objCrPrint As New IntactPrinting.ObdeVo(strSource, PD)
         objCrPrint.ShowPrintPreviewDialog()
     End Sub
 

@@ -936,7 +936,7 @@ Public Class frmTransferListOfDeductions
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim IntPrnSetupObj As New MidetecPrinting.ObdeVo("TransferListDeduction", PD)
+        Dim IntPrnSetupObj As New IntactPrinting.ObdeVo("TransferListDeduction", PD)
         IntPrnSetupObj.ShowPageSetupDialog()
     End Sub
 
@@ -952,7 +952,7 @@ Public Class frmTransferListOfDeductions
         ' This must run before the dialog opens, so the flags and settings are ready when PD
         ' starts printing.
         PrintReport()
-        Dim IntPrnSetupObj As New MidetecPrinting.ObdeVo("TransferListDeduction", PD)
+        Dim IntPrnSetupObj As New IntactPrinting.ObdeVo("TransferListDeduction", PD)
         IntPrnSetupObj.ShowPrintDialog()
     End Sub
 
@@ -964,7 +964,7 @@ Public Class frmTransferListOfDeductions
         End If
         FillGridByOldData()
         PrintReport()
-        Dim IntPrnSetupObj As New MidetecPrinting.ObdeVo("TransferListDeduction", PD)
+        Dim IntPrnSetupObj As New IntactPrinting.ObdeVo("TransferListDeduction", PD)
         IntPrnSetupObj.ShowPrintPreviewDialog()
     End Sub
 
