@@ -1,4 +1,4 @@
-Namespace IntactJpackage
+Namespace Global.IntactJpackage
     ''' <summary>
     ''' Evaluates the numeric formulas that the pay heads, G.P.F. heads and bill settings build
     ''' as text.
