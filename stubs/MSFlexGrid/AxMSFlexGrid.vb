@@ -53,8 +53,8 @@ Namespace Global.AxMSFlexGridLib
         Private mRowHeight As New List(Of Integer)
         Private mMergeRow As New List(Of Boolean)
         Private mCols As Integer
-        Private mFixedRows As Integer = 1
-        Private mFixedCols As Integer = 1
+        Private mFixedRows As Integer
+        Private mFixedCols As Integer
         Private mRow As Integer = 1
         Private mCol As Integer = 1
         Private mRowSel As Integer = 1
@@ -84,6 +84,7 @@ Namespace Global.AxMSFlexGridLib
             Controls.Add(VBar) : Controls.Add(HBar)
             Rows = 2
             Cols = 2
+            mFixedRows = 1 : mFixedCols = 1
             mRow = 1 : mCol = 1 : mRowSel = 1 : mColSel = 1 : mTopRow = 1 : mLeftCol = 1
         End Sub
 
@@ -314,23 +315,21 @@ Namespace Global.AxMSFlexGridLib
                     Dim fields() As String = colPart.Split("|"c)
                     Cols = fields.Length
                     If Rows = 0 Then Rows = 1
-                    Using g As Graphics = CreateGraphics()
-                        For c As Integer = 0 To fields.Length - 1
-                            Dim f As String = fields(c)
-                            Dim al As Short = ALIGN_GENERAL
-                            If f.Length > 0 Then
-                                Select Case f.Chars(0)
-                                    Case "<"c : al = 1 : f = f.Substring(1)
-                                    Case "^"c : al = 4 : f = f.Substring(1)
-                                    Case ">"c : al = 7 : f = f.Substring(1)
-                                End Select
-                            End If
-                            mColAlign(c) = al
-                            mFixedAlign(c) = If(al = ALIGN_GENERAL, CShort(-1), al)
-                            set_TextMatrix(0, c, f)
-                            mColWidth(c) = (CInt(Math.Ceiling(g.MeasureString(f, Font).Width)) + 8) * TWIPS
-                        Next
-                    End Using
+                    For c As Integer = 0 To fields.Length - 1
+                        Dim f As String = fields(c)
+                        Dim al As Short = ALIGN_GENERAL
+                        If f.Length > 0 Then
+                            Select Case f.Chars(0)
+                                Case "<"c : al = 1 : f = f.Substring(1)
+                                Case "^"c : al = 4 : f = f.Substring(1)
+                                Case ">"c : al = 7 : f = f.Substring(1)
+                            End Select
+                        End If
+                        mColAlign(c) = al
+                        mFixedAlign(c) = If(al = ALIGN_GENERAL, CShort(-1), al)
+                        set_TextMatrix(0, c, f)
+                        mColWidth(c) = (TextRenderer.MeasureText(f, Font).Width + 8) * TWIPS
+                    Next
                 End If
                 If rowPart IsNot Nothing AndAlso Cols > 0 Then
                     Dim fields() As String = rowPart.Split("|"c)
@@ -498,7 +497,9 @@ Namespace Global.AxMSFlexGridLib
         End Function
 
         Private Function FixedHeight() As Integer
-            Return RowY(mFixedRows)
+            Dim y As Integer = 0
+            For i As Integer = 0 To mFixedRows - 1 : y += RowPx(i) : Next
+            Return y
         End Function
 
         Private Function FixedWidth() As Integer
