@@ -604,11 +604,13 @@ Namespace Global.AxMSFlexGridLib
         End Sub
 
         ' Moves the current cell as MSFlexGrid does: LeaveCell, the move, EnterCell; the selection
-        ' shrinks to the new cell.
-        Private Sub MoveTo(ByVal r As Integer, ByVal c As Integer)
+        ' shrinks to the new cell. A move by the user scrolls the new cell into view before
+        ' EnterCell, so that a box placed over it there stays.
+        Private Sub MoveTo(ByVal r As Integer, ByVal c As Integer, Optional ByVal byUser As Boolean = False)
             mRowSel = r : mColSel = c
             If r <> mRow OrElse c <> mCol Then
                 RaiseEvent LeaveCell(Me, EventArgs.Empty)
+                If byUser Then EnsureVisible(r, c)
                 mRow = r : mCol = c
                 mRowSel = r : mColSel = c
                 RaiseEvent EnterCell(Me, EventArgs.Empty)
@@ -620,7 +622,7 @@ Namespace Global.AxMSFlexGridLib
             r = Math.Max(Math.Min(r, Rows - 1), mFixedRows)
             c = Math.Max(Math.Min(c, Cols - 1), mFixedCols)
             If r >= Rows OrElse c >= Cols Then Return
-            MoveTo(r, c)
+            MoveTo(r, c, True)
             EnsureVisible(mRow, mCol)
         End Sub
 
