@@ -82,7 +82,11 @@ Public Class frmRestoreToSQLServer
 
         Dim myOleDbTransaction As OleDb.OleDbTransaction = MyActiveConnection.BeginTransaction
         Try
-
+            cmd = New OleDb.OleDbCommand("Restore Database " & dbName & " From Disk='" & Replace(Trim(lblBackupFile.Text), "'", "''") & "'", MyActiveConnection)
+            cmd.Transaction = myOleDbTransaction
+            cmd.ExecuteNonQuery()
+            myOleDbTransaction.Commit()
+            MsgBox("Database Restored Successfully.", MsgBoxStyle.Information, "Restore")
         Catch ex As Exception
             MsgBox(ex.Message)
             MsgBox("Databse restoring error...", MsgBoxStyle.Critical, "Error")
