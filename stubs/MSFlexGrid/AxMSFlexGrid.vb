@@ -260,31 +260,31 @@ Namespace Global.AxMSFlexGridLib
         End Property
 
         ' Position and size of the current cell relative to the control; reading them scrolls the
-        ' cell into view as MSFlexGrid does.
+        ' cell into view (raising no Scroll event), so that a box placed from them lands on it.
         Public ReadOnly Property CellLeft() As Integer
             Get
-                EnsureVisible(mRow, mCol)
+                EnsureVisible(mRow, mCol, False)
                 Return ColX(mCol) * TWIPS
             End Get
         End Property
 
         Public ReadOnly Property CellTop() As Integer
             Get
-                EnsureVisible(mRow, mCol)
+                EnsureVisible(mRow, mCol, False)
                 Return RowY(mRow) * TWIPS
             End Get
         End Property
 
         Public ReadOnly Property CellWidth() As Integer
             Get
-                EnsureVisible(mRow, mCol)
+                EnsureVisible(mRow, mCol, False)
                 Return ColPx(mCol) * TWIPS
             End Get
         End Property
 
         Public ReadOnly Property CellHeight() As Integer
             Get
-                EnsureVisible(mRow, mCol)
+                EnsureVisible(mRow, mCol, False)
                 Return RowPx(mRow) * TWIPS
             End Get
         End Property
@@ -571,16 +571,17 @@ Namespace Global.AxMSFlexGridLib
             mSettingBars = False
         End Sub
 
-        Private Sub SetTopLeft(ByVal top As Integer, ByVal left As Integer)
+        Private Sub SetTopLeft(ByVal top As Integer, ByVal left As Integer, Optional ByVal raise As Boolean = True)
             If top = mTopRow AndAlso left = mLeftCol Then Return
             mTopRow = top : mLeftCol = left
             UpdateScrollBars()
             Invalidate()
-            RaiseEvent Scroll(Me, EventArgs.Empty)
+            If raise Then RaiseEvent Scroll(Me, EventArgs.Empty)
         End Sub
 
-        ' Scrolls so that cell (r, c) is inside the view.
-        Private Sub EnsureVisible(ByVal r As Integer, ByVal c As Integer)
+        ' Scrolls so that cell (r, c) is inside the view; raise is False when reading a cell's
+        ' position scrolls, so that a box placed from it is not hidden by a Scroll handler.
+        Private Sub EnsureVisible(ByVal r As Integer, ByVal c As Integer, Optional ByVal raise As Boolean = True)
             Dim top As Integer = mTopRow, left As Integer = mLeftCol
             If r >= mFixedRows Then
                 If r < top Then top = r
@@ -600,7 +601,7 @@ Namespace Global.AxMSFlexGridLib
                     used -= ColPx(left) : left += 1
                 End While
             End If
-            SetTopLeft(top, left)
+            SetTopLeft(top, left, raise)
         End Sub
 
         ' Moves the current cell as MSFlexGrid does: LeaveCell, the move, EnterCell; the selection
