@@ -17,8 +17,8 @@ Module CommonLibrary
     Public G__VOUCHER_NUMBER_POLICY As String
     Public G__DATABASE_ENV As Byte
     Public G__DESKTOPIMAGEFILE As String
-    Public G__XXdi As Integer
-    Public G__YYdi As Integer
+    Public G__XXdi As String
+    Public G__YYdi As String
     Public G__SHOWPRINTPREVIEW As String
     Public G__SHOWCOVERPAGE As String
     Public G__PAYARREARTYPE As String
@@ -41,259 +41,654 @@ Module CommonLibrary
     Public Enum Mode
         UnsignedInt = 1
         UnsignedFloat = 2
-        SignedInt = 3
-        SignedFloat = 4
+        SignedFloat = 3
     End Enum
 
     Public Enum OpMode
         AddMode = 1
         ModifyMode = 2
         DeleteMode = 3
-        QuitMode = 4
         ViewMode = 5
     End Enum
 
+    ''' <summary>
+    ''' The report part a PrintPage handler starts with (RepSection = 1).
+    ''' </summary>
     Public Enum Section
         RptHead = 1
-        PageHead = 2
-        Detail = 3
-        PageFoot = 4
-        RptFoot = 5
     End Enum
 
+    ''' <summary>
+    ''' Fixed rows of the arrear bill grid: 0 head ID, 1 "Y" when the column is totalled, 4 head
+    ''' type ("S__", "SB_" ...), 5 Due/Drawn, 6 "M" month or "T" total column, 7 month, 8 year.
+    ''' </summary>
     Public Enum IGridRow
         PayheadID = 0
-        PayHead = 1
-        Type = 2
-        PayElement = 3
-        Year = 4
-        Tr_Mon = 5
-        DueDrawn = 6
+        PayElement = 1
+        PayHead = 4
+        DueDrawn = 5
+        Type = 6
+        Tr_Mon = 7
+        Year = 8
     End Enum
 
+    ''' <summary>
+    ''' Fixed columns of the arrear bill grid: 4 employee ID, 9 serial number.
+    ''' </summary>
     Public Enum IGridCol
-        ArrearSerialNumber = 0
-        EmpID = 1
+        EmpID = 4
+        ArrearSerialNumber = 9
     End Enum
 
+    Private ReadOnly strMonthNames() As String = {"January", "February", "March", "April", "May", "June", "July", "August", "September", "October", "November", "December"}
+
+    ''' <summary>
+    ''' Amount with thousands separators and the given number of decimals: 1234.5 gives "1,234.50".
+    ''' </summary>
     Public Function FormatNum(ByVal dblValue As Double, Optional ByVal intDecimals As Integer = 2) As String
-        Return ""
+        If intDecimals > 0 Then
+            Return Format(dblValue, "#,##0." & New String("0"c, intDecimals))
+        Else
+            Return Format(dblValue, "#,##0")
+        End If
     End Function
 
+    ''' <summary>
+    ''' Reads back a number shown by FormatNum: "1,234.50" gives 1234.5, blank gives 0.
+    ''' </summary>
     Public Function DeformatNum(ByVal strNum As String) As Double
-        Return 0
+        Return Val(Replace(Trim(strNum & ""), ",", ""))
     End Function
 
+    ''' <summary>
+    ''' Blank text counts as 0.
+    ''' </summary>
     Public Function MSNum(ByVal strNum As String) As Double
-        Return 0
+        If Trim(strNum & "") = "" Then
+            MSNum = 0
+        Else
+            MSNum = DeformatNum(strNum)
+        End If
     End Function
 
+    ''' <summary>
+    ''' Zero always gives "0.00".
+    ''' </summary>
     Public Function MFNum(ByVal dblNum As Double) As String
-        Return ""
+        If dblNum = 0 Then
+            MFNum = "0.00"
+        Else
+            MFNum = FormatNum(dblNum, 2)
+        End If
     End Function
 
+    ''' <summary>
+    ''' KeyPress filter of number boxes. Control keys (Backspace, Enter, Esc ...) and digits pass;
+    ''' a float mode lets one "." through, SignedFloat one "-" too. Any other key is refused by
+    ''' setting KeyAscii to 0.
+    ''' </summary>
     Public Sub GetDigit(ByVal strText As String, ByRef KeyAscii As Short, ByVal DigitMode As Mode)
-    End Sub
-
-    Public Function NumWord(ByVal dblAmount As Double) As String
-        Return ""
-    End Function
-
-    Public Function GetMonthName(ByVal MonthNumber As Integer) As String
-        Return ""
-    End Function
-
-    Public Function GetShortMonthName(ByVal MonthNumber As Integer) As String
-        Return ""
-    End Function
-
-    Public Function GetMonthNumber(ByVal strMonthName As String) As Byte
-        Return 0
-    End Function
-
-    Public Function MakeDateConstForDisp(ByVal dtDate As Date, ByVal DatabaseEnv As Byte) As String
-        Return ""
-    End Function
-
-    Public Function IsValidDate(ByVal Value As Object) As Boolean
-        Return False
-    End Function
-
-    Public Function IsValidDouble(ByVal Value As Object) As Boolean
-        Return False
-    End Function
-
-    Public Function IsValidNumber(ByVal Value As Object) As Boolean
-        Return False
-    End Function
-
-    Public Function ProperText(ByVal strText As String) As String
-        Return ""
-    End Function
-
-    Public Function getPeriodOfPay(ByVal EmpID As Long, ByVal forMonthNumber As Integer, ByVal forYear As Integer) As Double
-        Return 0
-    End Function
-
-    Public Sub ShowWaitWindow()
-    End Sub
-
-    Public Sub HideWaitWindow()
-    End Sub
-
-    Public Sub ShowQuit(ByVal byteOperation As Byte)
-    End Sub
-
-    Public Sub MoveUpDown(ByVal Grid As AxMSFlexGridLib.AxMSFlexGrid, ByVal KeyCode As Integer)
-    End Sub
-
-    Public Sub MSHGridFind(ByVal Grid As AxMSFlexGridLib.AxMSFlexGrid, ByVal strFind As String, ByVal intCol As Integer)
-    End Sub
-
-    Public Function ExcelCol(ByVal intCol As Integer) As String
-        Return ""
-    End Function
-
-    Public Function GetImageFromRawdata(ByVal RawData As Object) As Image
-        Return Nothing
-    End Function
-
-    Public Function GetRawdataOfImage(ByVal strFileName As String) As Byte()
-        Return Nothing
-    End Function
-
-    Public Function Encrypt_v1(ByVal strText As String) As String
-        Return ""
-    End Function
-
-    Public Function Decrypt_v1(ByVal strText As String) As String
-        Return ""
-    End Function
-
-    Public Sub SetLicenseEnv()
+        Dim chKey As Char = ChrW(KeyAscii)
+        If KeyAscii < 32 Or Char.IsDigit(chKey) Then Exit Sub
+        If chKey = "."c And (DigitMode = Mode.UnsignedFloat Or DigitMode = Mode.SignedFloat) And InStr(strText & "", ".") = 0 Then Exit Sub
+        If chKey = "-"c And DigitMode = Mode.SignedFloat And InStr(strText & "", "-") = 0 Then Exit Sub
+        KeyAscii = 0
     End Sub
 
     ''' <summary>
-    ''' Prints fields side by side on a page: each field takes its width plus a gap from the
-    ''' current column, NewLine moves below the tallest field printed on the line.
+    ''' Amount in words with the Indian grouping (crore, lakh, thousand, hundred):
+    ''' 123456.5 gives "Rupees One Lakh Twenty Three Thousand Four Hundred Fifty Six and Paise Fifty Only".
+    ''' </summary>
+    Public Function NumWord(ByVal dblAmount As Double) As String
+        Dim lngRupees As Long, intPaise As Integer
+        Dim strResult As String
+        lngRupees = Fix(Math.Abs(dblAmount))
+        intPaise = CInt(Math.Round((Math.Abs(dblAmount) - lngRupees) * 100, 0, MidpointRounding.AwayFromZero))
+        If intPaise = 100 Then lngRupees += 1 : intPaise = 0
+        strResult = "Rupees " & IIf(lngRupees = 0, "Zero", IndianWords(lngRupees))
+        If intPaise > 0 Then strResult &= " and Paise " & IndianWords(intPaise)
+        If dblAmount < 0 Then strResult = "Minus " & strResult
+        Return strResult & " Only"
+    End Function
+
+    Private Function IndianWords(ByVal lngNum As Long) As String
+        Dim strOnes() As String = {"", "One", "Two", "Three", "Four", "Five", "Six", "Seven", "Eight", "Nine", "Ten", "Eleven", "Twelve", "Thirteen", "Fourteen", "Fifteen", "Sixteen", "Seventeen", "Eighteen", "Nineteen"}
+        Dim strTens() As String = {"", "", "Twenty", "Thirty", "Forty", "Fifty", "Sixty", "Seventy", "Eighty", "Ninety"}
+        Dim strOut As String = ""
+        If lngNum >= 10000000 Then
+            strOut = IndianWords(lngNum \ 10000000) & " Crore "
+            lngNum = lngNum Mod 10000000
+        End If
+        If lngNum >= 100000 Then strOut &= IndianWords(lngNum \ 100000) & " Lakh " : lngNum = lngNum Mod 100000
+        If lngNum >= 1000 Then strOut &= IndianWords(lngNum \ 1000) & " Thousand " : lngNum = lngNum Mod 1000
+        If lngNum >= 100 Then strOut &= strOnes(lngNum \ 100) & " Hundred " : lngNum = lngNum Mod 100
+        If lngNum >= 20 Then
+            strOut &= strTens(lngNum \ 10) & " " & strOnes(lngNum Mod 10)
+        Else
+            strOut &= strOnes(lngNum)
+        End If
+        Return Trim(strOut)
+    End Function
+
+    Public Function GetMonthName(ByVal MonthNumber As Integer) As String
+        If MonthNumber < 1 Or MonthNumber > 12 Then Return ""
+        Return strMonthNames(MonthNumber - 1)
+    End Function
+
+    Public Function GetShortMonthName(ByVal MonthNumber As Integer) As String
+        Return Left(GetMonthName(MonthNumber), 3)
+    End Function
+
+    ''' <summary>
+    ''' 1 to 12 for a full or three-letter month name in any case ("March", "mar"); 0 otherwise.
+    ''' </summary>
+    Public Function GetMonthNumber(ByVal strMonthName As String) As Byte
+        Dim i As Integer
+        For i = 0 To 11
+            If String.Compare(Trim(strMonthName & ""), strMonthNames(i), True) = 0 Or String.Compare(Trim(strMonthName & ""), Left(strMonthNames(i), 3), True) = 0 Then Return i + 1
+        Next
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' A date as a constant for the SQL of the given database: 1 Access (#MM/dd/yyyy#), otherwise
+    ''' the server's quoted 'yyyy-MM-dd'.
+    ''' </summary>
+    Public Function MakeDateConstForDisp(ByVal dtDate As Date, ByVal DatabaseEnv As Byte) As String
+        If DatabaseEnv = 1 Then
+            Return "#" & dtDate.ToString("MM\/dd\/yyyy") & "#"
+        Else
+            Return "'" & dtDate.ToString("yyyy-MM-dd") & "'"
+        End If
+    End Function
+
+    Public Function IsValidDate(ByVal Value As Object) As Boolean
+        If IsNothing(Value) OrElse IsDBNull(Value) Then Return False
+        Return IsDate(Value)
+    End Function
+
+    Public Function IsValidDouble(ByVal Value As Object) As Boolean
+        If IsNothing(Value) OrElse IsDBNull(Value) Then Return False
+        Return IsNumeric(Value)
+    End Function
+
+    ''' <summary>
+    ''' A whole number (an employee ID): numeric with no fraction.
+    ''' </summary>
+    Public Function IsValidNumber(ByVal Value As Object) As Boolean
+        If Not IsValidDouble(Value) Then Return False
+        Return CDbl(Value) = Fix(CDbl(Value))
+    End Function
+
+    Public Function ProperText(ByVal strText As String) As String
+        Return StrConv(strText & "", VbStrConv.ProperCase)
+    End Function
+
+    ''' <summary>
+    ''' The pay months whose G.P.F. went on the challans of the month, as "Mmm-yyyy" joined by
+    ''' ", " (a challan refers to the pay bills it carries). Other bills add nothing.
+    ''' </summary>
+    Public Function getPeriodOfPay(ByVal EmpID As Long, ByVal forMonthNumber As Integer, ByVal forYear As Integer) As String
+        Dim oCon As Object = New OleDbConnection
+        Dim cmd As OleDbCommand
+        Dim rd As OleDbDataReader
+        Dim strMonth As String, strRet As String = ""
+        oCon.ConnectionString = ConString : oCon.Open()
+        cmd = New OleDbCommand("Select P_Year,P_Mon From PS_PayBill Where PayBillID In (Select BillReferenceID From PS_ChalanGPF_BillReference R, PS_ChalanGPF C Where R.SessionYear=C.SessionYear And R.ChalanNo=C.ChalanNo And Month(C.ChalanDate)=? And Year(C.ChalanDate)=?) Order By P_Year,P_Mon", oCon)
+        cmd.Parameters.AddWithValue("@Month", forMonthNumber)
+        cmd.Parameters.AddWithValue("@Year", forYear)
+        rd = cmd.ExecuteReader
+        While rd.Read
+            strMonth = GetShortMonthName(rd.GetInt32(1)) & "-" & rd.GetInt32(0)
+            If InStr(strRet, strMonth) = 0 Then strRet = IIf(strRet = "", strMonth, strRet & ", " & strMonth)
+        End While
+        cmd = Nothing : rd = Nothing : oCon.Close()
+        Return strRet
+    End Function
+
+    Public Sub ShowWaitWindow()
+        frmWaitWindow.Show()
+        frmWaitWindow.Refresh()
+    End Sub
+
+    Public Sub HideWaitWindow()
+        frmWaitWindow.Hide()
+    End Sub
+
+    ''' <summary>
+    ''' Asks to confirm the operation (1 new, 2 modify, 3 delete, 4 quit); MYQUIT is 1 for Yes and
+    ''' 0 for No.
+    ''' </summary>
+    Public Sub ShowQuit(ByVal byteOperation As Byte)
+        Dim strAsk As String
+        Select Case byteOperation
+            Case 1 : strAsk = "Do you want to save the new record?"
+            Case 2 : strAsk = "Do you want to save the changes?"
+            Case 3 : strAsk = "Do you want to delete this record?"
+            Case 4 : strAsk = "Do you want to quit?"
+            Case Else : strAsk = "Do you want to continue?"
+        End Select
+        If MsgBox(strAsk, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm") = MsgBoxResult.Yes Then
+            MYQUIT = 1
+        Else
+            MYQUIT = 0
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Up (38) and Down (40) move the grid's current row within the data rows.
+    ''' </summary>
+    Public Sub MoveUpDown(ByVal Grid As AxMSFlexGridLib.AxMSFlexGrid, ByVal KeyCode As Integer)
+        Dim lngTop As Long
+        If KeyCode = 38 And Grid.Row > Grid.FixedRows Then
+            Grid.Row = Grid.Row - 1
+        ElseIf KeyCode = 40 And Grid.Row < Grid.Rows - 1 Then
+            Grid.Row = Grid.Row + 1
+        Else
+            Exit Sub
+        End If
+        ' Reading CellTop scrolls the current cell into view.
+        lngTop = Grid.CellTop
+    End Sub
+
+    ''' <summary>
+    ''' Makes the first data row whose text in column intCol begins with strFind (any case) the
+    ''' current and top row.
+    ''' </summary>
+    Public Sub MSHGridFind(ByVal Grid As AxMSFlexGridLib.AxMSFlexGrid, ByVal strFind As String, ByVal intCol As Integer)
+        Dim i As Integer
+        For i = Grid.FixedRows To Grid.Rows - 1
+            If UCase(Left(Trim(Grid.TextMatrix(i, intCol)), Len(Trim(strFind)))) = UCase(Trim(strFind)) Then
+                Grid.Row = i
+                Grid.TopRow = i
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Excel column letters for a counter that starts at 65 (Asc("A")): 65 "A", 90 "Z", 91 "AA".
+    ''' </summary>
+    Public Function ExcelCol(ByVal intCol As Integer) As String
+        Dim intNo As Integer = intCol - 64
+        Dim strCol As String = ""
+        While intNo > 0
+            strCol = Chr(65 + (intNo - 1) Mod 26) & strCol
+            intNo = (intNo - 1) \ 26
+        End While
+        Return strCol
+    End Function
+
+    Public Function GetImageFromRawdata(ByVal RawData As Object) As Image
+        Dim bytData() As Byte = CType(RawData, Byte())
+        Using msImage As New MemoryStream(bytData)
+            Return New Bitmap(Image.FromStream(msImage))
+        End Using
+    End Function
+
+    Public Function GetRawdataOfImage(ByVal strFileName As String) As Byte()
+        Return File.ReadAllBytes(strFileName)
+    End Function
+
+    ''' <summary>
+    ''' Each character at position i (from 1) becomes the four hex digits of its code Xor
+    ''' ((i * 7 + 11) Mod 256): "a" gives "0073".
+    ''' </summary>
+    Public Function Encrypt_v1(ByVal strText As String) As String
+        Dim i As Integer
+        Dim strOut As String = ""
+        For i = 1 To Len(strText)
+            strOut &= Hex(AscW(Mid(strText, i, 1)) Xor ((i * 7 + 11) Mod 256)).PadLeft(4, "0"c)
+        Next
+        Return strOut
+    End Function
+
+    Public Function Decrypt_v1(ByVal strText As String) As String
+        Dim i As Integer
+        Dim strOut As String = ""
+        If strText Is Nothing Then Return ""
+        For i = 1 To Len(strText) \ 4
+            strOut &= ChrW(Convert.ToInt32(Mid(strText, i * 4 - 3, 4), 16) Xor ((i * 7 + 11) Mod 256))
+        Next
+        Return strOut
+    End Function
+
+    ''' <summary>
+    ''' Reads License.int beside the program: lines "Name=Value" with the names ProductCode,
+    ''' ExpiryDate (yyyy-MM-dd), LicenseNumber, NoOfUsers, Edition, CompanyName, AddressLine1 and
+    ''' AddressLine2. Without the file (or a value) the product code stays "" and the expiry date
+    ''' at Date.MinValue, so the checks in frmMenu fail.
+    ''' </summary>
+    Public Sub SetLicenseEnv()
+        Dim strFile As String = My.Application.Info.DirectoryPath & "\License.int"
+        Dim strLine As String
+        Dim intPos As Integer
+        G__PRODUCTCODE = "" : G__EXPDATE = Date.MinValue : G__LICENSENUMBER = "" : G__NOOFUSERS = "0"
+        G__ISDEMOSTR = "" : G__COMPANYNAME = "" : G__COMPANYADDRESSLINE1 = "" : G__COMPANYADDRESSLINE2 = ""
+        If Not File.Exists(strFile) Then Exit Sub
+        For Each strLine In File.ReadAllLines(strFile)
+            intPos = InStr(strLine, "=")
+            If intPos > 0 Then
+                Select Case Trim(Left(strLine, intPos - 1))
+                    Case "ProductCode" : G__PRODUCTCODE = Trim(Mid(strLine, intPos + 1))
+                    Case "ExpiryDate" : Date.TryParseExact(Trim(Mid(strLine, intPos + 1)), "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, G__EXPDATE)
+                    Case "LicenseNumber" : G__LICENSENUMBER = Trim(Mid(strLine, intPos + 1))
+                    Case "NoOfUsers" : G__NOOFUSERS = Trim(Mid(strLine, intPos + 1))
+                    Case "Edition" : G__ISDEMOSTR = Trim(Mid(strLine, intPos + 1))
+                    Case "CompanyName" : G__COMPANYNAME = Trim(Mid(strLine, intPos + 1))
+                    Case "AddressLine1" : G__COMPANYADDRESSLINE1 = Trim(Mid(strLine, intPos + 1))
+                    Case "AddressLine2" : G__COMPANYADDRESSLINE2 = Trim(Mid(strLine, intPos + 1))
+                End Select
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Prints fields side by side on a page: each field is drawn in its width at the current
+    ''' column (wrapping when longer), then the column moves on by the width and the gap. NewLine
+    ''' moves below the tallest field of the line plus a gap; CurLine is the current line's top.
     ''' </summary>
     Public Class PrintReport
+        Private sngStartX, sngX, sngY, sngLineHeight As Single
+
         Public Sub StartPrintFrom(ByVal X As Single, ByVal Y As Single)
+            sngStartX = X : sngX = X : sngY = Y : sngLineHeight = 0
         End Sub
 
+        ''' <summary>
+        ''' Alignment: 1 left, 2 centre, 3 right.
+        ''' </summary>
         Public Sub PrintField(ByVal e As Printing.PrintPageEventArgs, ByVal strText As String, ByVal FieldWidth As Single, ByVal Gap As Single, ByVal Alignment As Byte, ByVal PrnFont As Font, ByVal PrnBrush As Brush)
+            Dim sfAlign As New StringFormat
+            Dim sngHeight As Single
+            If Alignment = 3 Then
+                sfAlign.Alignment = StringAlignment.Far
+            ElseIf Alignment = 2 Then
+                sfAlign.Alignment = StringAlignment.Center
+            Else
+                sfAlign.Alignment = StringAlignment.Near
+            End If
+            If FieldWidth > 0 Then
+                sngHeight = Math.Max(e.Graphics.MeasureString(strText & "", PrnFont, New SizeF(FieldWidth, 10000), sfAlign).Height, PrnFont.GetHeight(e.Graphics))
+                e.Graphics.DrawString(strText & "", PrnFont, PrnBrush, New RectangleF(sngX, sngY, FieldWidth, sngHeight), sfAlign)
+                If sngHeight > sngLineHeight Then sngLineHeight = sngHeight
+            End If
+            sngX = sngX + FieldWidth + Gap
         End Sub
 
         Public Sub NewLine(ByVal Gap As Single)
+            sngY = sngY + sngLineHeight + Gap
+            sngX = sngStartX
+            sngLineHeight = 0
         End Sub
 
         Public ReadOnly Property CurLine() As Single
             Get
-                Return 0
+                Return sngY
             End Get
         End Property
     End Class
 
+    ''' <summary>
+    ''' Ctrl+F in an employee ID box: the employee list opens, and the ID chosen there with Enter
+    ''' goes into the box. Esc leaves the box as it was.
+    ''' </summary>
     Public Sub ShowFindAndSetEmpID(ByVal txtEmpID As TextBox)
+        Dim frmFind As New frmGetEmpIDList
+        frmFind.ShowDialog()
+        If frmFind.lngRegNo <> 0 Then txtEmpID.Text = frmFind.lngRegNo
+        frmFind.Dispose()
+        txtEmpID.Focus()
     End Sub
 
     Public Sub ShowArrearBillSettingForm(ByVal byteOperation As Byte)
+        frmArrearBillSetting.byteOperation = byteOperation
+        frmArrearBillSetting.Show()
+        frmArrearBillSetting.Activate()
     End Sub
 
     Public Sub ShowArrearPayBillForm()
+        frmArrearBill.Show()
+        frmArrearBill.Activate()
     End Sub
 
     Public Sub ShowBonusBillSettingForm(ByVal byteOperation As Byte)
+        frmBonusBillSetting.byteOperation = byteOperation
+        frmBonusBillSetting.Show()
+        frmBonusBillSetting.Activate()
     End Sub
 
     Public Sub ShowBonusPayBillForm()
+        frmBonusBil.Show()
+        frmBonusBil.Activate()
     End Sub
 
     Public Sub ShowDAHistoryForm(ByVal byteOperation As Byte)
+        frmDAHistory.ByteOperation = byteOperation
+        frmDAHistory.Show()
+        frmDAHistory.Activate()
     End Sub
 
     Public Sub ShowDeductionDtLimit()
+        frmDeductionDtLimit.Show()
+        frmDeductionDtLimit.Activate()
     End Sub
 
     Public Sub ShowDeductionSlip()
+        frmDeductionSlip.Show()
+        frmDeductionSlip.Activate()
     End Sub
 
     Public Sub ShowDeptWiseSummary()
+        frmDeptPaySummary.Show()
+        frmDeptPaySummary.Activate()
     End Sub
 
     Public Sub ShowDetailPayBillRegister()
+        frmDetailPayBillRegister.Show()
+        frmDetailPayBillRegister.Activate()
     End Sub
 
     Public Sub ShowEmployeeListQuery()
+        frmListOfEmployee.Show()
+        frmListOfEmployee.Activate()
     End Sub
 
     Public Sub ShowEmployeesInPayRuleForm(ByVal byteOperation As Byte)
+        frmEmployeesInPayRule.byteOperation = byteOperation
+        frmEmployeesInPayRule.Show()
+        frmEmployeesInPayRule.Activate()
     End Sub
 
     Public Sub ShowGPFFinalPayment()
+        frmGPFFinalPayment.Show()
+        frmGPFFinalPayment.Activate()
     End Sub
 
     Public Sub ShowGPFFooterHeadSettingForm(ByVal byteOperation As Byte)
+        frmFooterSettingGPFRegister.byteOperation = byteOperation
+        frmFooterSettingGPFRegister.Show()
+        frmFooterSettingGPFRegister.Activate()
     End Sub
 
     Public Sub ShowGPFInterestAdustment()
+        frmGPFInterestAdjustment.Show()
+        frmGPFInterestAdjustment.Activate()
     End Sub
 
     Public Sub ShowGPFRegister()
+        frmGPFRegister.Show()
+        frmGPFRegister.Activate()
     End Sub
 
     Public Sub ShowGPFRuleCreationForm(ByVal byteOperation As Byte)
+        frmGPFRuleCreation.byteOperation = byteOperation
+        frmGPFRuleCreation.Show()
+        frmGPFRuleCreation.Activate()
     End Sub
 
     Public Sub ShowGPFSlip()
+        frmGpfSlip.Show()
+        frmGpfSlip.Activate()
     End Sub
 
     Public Sub ShowLoanOnGPF()
+        frmLoanOnGPF.Show()
+        frmLoanOnGPF.Activate()
     End Sub
 
     Public Sub ShowLoanRecoveryOfGPF()
+        frmLoanRecoveryOfGPF.Show()
+        frmLoanRecoveryOfGPF.Activate()
     End Sub
 
     Public Sub ShowNPSBallanceReportAll()
+        frmNPSBallenceReportAll.Show()
+        frmNPSBallenceReportAll.Activate()
     End Sub
 
+    ''' <summary>
+    ''' Month and year 0, 0 open the pay bill of the month before the current date.
+    ''' </summary>
     Public Sub ShowPayBillForm(ByVal byteMonthNumber As Byte, ByVal intYear As Integer)
+        frmPayBill.byteMonthNumber = byteMonthNumber
+        frmPayBill.intYear = intYear
+        frmPayBill.Show()
+        frmPayBill.Activate()
     End Sub
 
     Public Sub ShowPayBillStatement()
+        FrmPayBillStatement.Show()
+        FrmPayBillStatement.Activate()
     End Sub
 
     Public Sub ShowPayBillSummary()
+        frmPayBillSummary.Show()
+        frmPayBillSummary.Activate()
     End Sub
 
     Public Sub ShowPayRuleCreationForm(ByVal byteOperation As Byte)
+        frmPayRuleCreation.byteOperation = byteOperation
+        frmPayRuleCreation.Show()
+        frmPayRuleCreation.Activate()
     End Sub
 
     Public Sub ShowPaySlip()
+        frmPaySlip.Show()
+        frmPaySlip.Activate()
     End Sub
 
     Public Sub ShowSalaryStatement()
+        frmSalaryStatement.Show()
+        frmSalaryStatement.Activate()
     End Sub
 
     Public Sub ShowTransferList()
+        frmTransferListOfNetAmount.Show()
+        frmTransferListOfNetAmount.Activate()
     End Sub
 
     Public Sub ShowTransferListofArrearDeductions()
+        frmTransferListOfArrearDeductions.Show()
+        frmTransferListOfArrearDeductions.Activate()
     End Sub
 
     Public Sub ShowTransferListofArrearNetAmt()
+        frmTransferListArrearNetAmount.Show()
+        frmTransferListArrearNetAmount.Activate()
     End Sub
 
     Public Sub ShowTransferListofBonusDeductions()
+        frmTransferListOfBonusDeductions.Show()
+        frmTransferListOfBonusDeductions.Activate()
     End Sub
 
     Public Sub ShowTransferListofBonusNetAmt()
+        frmTransferListBonusNetAmount.Show()
+        frmTransferListBonusNetAmount.Activate()
     End Sub
 
     Public Sub ShowTransferListofDeductions()
+        frmTransferListOfDeductions.Show()
+        frmTransferListOfDeductions.Activate()
     End Sub
 
     Public Sub ShowUserCreationForm(ByVal byteOperation As Byte)
+        frmUserCreation.ByteOperation = byteOperation
+        frmUserCreation.Show()
+        frmUserCreation.Activate()
+    End Sub
+
+    ''' <summary>
+    ''' One form serves the five "Post Amount To" entries; it is opened afresh when another
+    ''' posting is asked for (1 G.P.F., 2 Personal A/c, 3 Income Tax, 4 Deductions, 5 N.P.S.).
+    ''' </summary>
+    Private Sub ShowPostAmount(ByVal bytePostTo As Byte)
+        If frmPostAmount.PostTo <> bytePostTo Then frmPostAmount.Close()
+        frmPostAmount.PostTo = bytePostTo
+        frmPostAmount.Show()
+        frmPostAmount.Activate()
+    End Sub
+
+    Public Sub ShowPostAmtToGPF()
+        ShowPostAmount(1)
+    End Sub
+
+    Public Sub ShowPostAmtToPersonal()
+        ShowPostAmount(2)
+    End Sub
+
+    Public Sub ShowPostAmtToIncomeTax()
+        ShowPostAmount(3)
+    End Sub
+
+    Public Sub ShowPostAmtToDeduction()
+        ShowPostAmount(4)
+    End Sub
+
+    Public Sub ShowPostAmtToNPS()
+        ShowPostAmount(5)
+    End Sub
+
+    Public Sub ShowCompositPostAmtn()
+        frmCompositPostAmount.Show()
+        frmCompositPostAmount.Activate()
+    End Sub
+
+    Public Sub ShowChalanEntryGPF()
+        frmChalanEntryGPF.Show()
+        frmChalanEntryGPF.Activate()
+    End Sub
+
+    Public Sub ShowGPFInterestRateSettingForm(ByVal byteOperation As Byte)
+        frmGPFInterestRateSetting.ByteOperation = byteOperation
+        frmGPFInterestRateSetting.Show()
+        frmGPFInterestRateSetting.Activate()
+    End Sub
+
+    Public Sub ShowNPSPreDetails()
+        frmNPSPreDetails.Show()
+        frmNPSPreDetails.Activate()
+    End Sub
+
+    Public Sub ShowNPSBallanceReport()
+        frmNPSBallanceReport.Show()
+        frmNPSBallanceReport.Activate()
+    End Sub
+
+    Public Sub ShowForm_80()
+        frmForm80.Show()
+        frmForm80.Activate()
+    End Sub
+
+    Public Sub ShowPayBillMonthWiseReport()
+        frmPayBillMonthWiseReport.Show()
+        frmPayBillMonthWiseReport.Activate()
+    End Sub
+
+    Public Sub ShowPayBillMonthWiseDetailReport()
+        frmPayBillMonthWiseDetailReport.Show()
+        frmPayBillMonthWiseDetailReport.Activate()
     End Sub
 
     '--- Show subs of the forms written apart ---
