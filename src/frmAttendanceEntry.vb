@@ -78,11 +78,11 @@ Public Class frmAttendanceEntry
                 Grid1.Item(3, Grid1.RowCount - 1).Value = rd1.GetByte(0)
                 Grid1.Item(4, Grid1.RowCount - 1).ReadOnly = True
             End If
-            rd1.Close()
             cmd1 = Nothing
+            rd1 = Nothing
         End While
-        rd.Close()
         cmd = Nothing
+        rd = Nothing
         Con.Close()
     End Sub
 

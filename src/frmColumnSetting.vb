@@ -20,10 +20,10 @@ Public Class frmColumnSetting
         rd = cmd.ExecuteReader
         Grid.RowCount = 0
         While rd.Read
-            Grid.Rows.Add(Trim(rd.GetValue(2) & ""), Trim(rd.GetValue(0) & ""), Trim(rd.GetValue(1) & ""), Val(rd.GetValue(4) & ""), Trim(rd.GetValue(3) & "") = "Y", Trim(rd.GetValue(5) & "") = "Y", Trim(rd.GetValue(6) & ""), Trim(rd.GetValue(7) & ""))
+            Grid.Rows.Add(Trim(rd(2) & ""), Trim(rd(0) & ""), Trim(rd(1) & ""), Val(rd(4) & ""), Trim(rd(3) & "") = "Y", Trim(rd(5) & "") = "Y", Trim(rd(6) & ""), Trim(rd(7) & ""))
         End While
-        rd.Close()
         cmd = Nothing
+        rd = Nothing
         Con.Close()
     End Sub
 

@@ -22,7 +22,7 @@ Public Class frmEmployeeList
         rd = cmd.ExecuteReader
         Grid.RowCount = 0
         While rd.Read
-            EmpID = CLng(rd.GetValue(0))
+            EmpID = CLng(rd(0))
             Grid.RowCount = Grid.RowCount + 1
             Grid.Item(0, Grid.RowCount - 1).Value = Grid.RowCount
             Grid.Item(1, Grid.RowCount - 1).Value = EmpID
@@ -30,8 +30,8 @@ Public Class frmEmployeeList
             Grid.Item(3, Grid.RowCount - 1).Value = Trim(GetEmployeeDesignation(EmpID))
             Grid.Item(4, Grid.RowCount - 1).Value = True
         End While
-        rd.Close()
         cmd = Nothing
+        rd = Nothing
         Con.Close()
     End Sub
 

@@ -26,10 +26,10 @@ Public Class frmHeadList
         cmd = New OleDbCommand(SqlStatement, Con)
         rd = cmd.ExecuteReader
         While rd.Read
-            Heads.Add(New Object() {Trim(rd.GetValue(2) & ""), Trim(rd.GetValue(0) & ""), Trim(rd.GetValue(1) & ""), Trim(rd.GetValue(3) & "") = "Y", Trim(rd.GetValue(4) & ""), Trim(rd.GetValue(5) & "")})
+            Heads.Add(New Object() {Trim(rd(2) & ""), Trim(rd(0) & ""), Trim(rd(1) & ""), Trim(rd(3) & "") = "Y", Trim(rd(4) & ""), Trim(rd(5) & "")})
         End While
-        rd.Close()
         cmd = Nothing
+        rd = Nothing
         Con.Close()
         If Trim(strCallFrom) = "SalaryStatement" Then
             Heads = Heads.OrderBy(Function(H) IIf(H(4) = "NI_", 0, 1)).ThenBy(Function(H) Val(H(0))).ToList

@@ -67,8 +67,8 @@ Public Class frmLogin
                 blnLoggedIn = True
             End If
         End If
-        rd.Close()
         cmd = Nothing
+        rd = Nothing
         Con.Close()
         If blnLoggedIn Then
             Me.Close()
