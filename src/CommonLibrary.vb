@@ -691,5 +691,49 @@ Module CommonLibrary
         frmPayBillMonthWiseDetailReport.Activate()
     End Sub
 
+    Public Sub ShowDepartmentForm(ByVal byteOperation As Byte)
+        frmDepartment.ByteOperation = byteOperation
+        frmDepartment.Show()
+        frmDepartment.Activate()
+    End Sub
+
+    Public Sub ShowEmployeeDesignationForm(ByVal byteOperation As Byte)
+        frmEmployeeDesignation.ByteOperation = byteOperation
+        frmEmployeeDesignation.Show()
+        frmEmployeeDesignation.Activate()
+    End Sub
+
+    ''' <summary>
+    ''' lngEmpID, when not 0, is the employee the profile opens on.
+    ''' </summary>
+    Public Sub ShowEmployeeEntryForm(ByVal byteOperation As Byte, ByVal lngEmpID As Long)
+        frmEmployeeEntry.ByteOperation = byteOperation
+        frmEmployeeEntry.EmpID = lngEmpID
+        frmEmployeeEntry.Show()
+        frmEmployeeEntry.Activate()
+    End Sub
+
+    Public Sub ShowDeductionSettingForm(ByVal byteOperation As Byte)
+        frmDeductionSetting.ByteOperation = byteOperation
+        frmDeductionSetting.Show()
+        frmDeductionSetting.Activate()
+    End Sub
+
+    Public Sub ShowSetupForm(ByVal byteOperation As Byte)
+        frmSetup.ByteOperation = byteOperation
+        frmSetup.Show()
+        frmSetup.Activate()
+    End Sub
+
+    Public Sub ShowPayBandSettingForm()
+        frmPayBandSetting.Show()
+        frmPayBandSetting.Activate()
+    End Sub
+
+    Public Sub ShowIncrementInBasicPayForm()
+        frmIncrementInBasicPay.Show()
+        frmIncrementInBasicPay.Activate()
+    End Sub
+
     '--- Show subs of the forms written apart ---
 End Module
