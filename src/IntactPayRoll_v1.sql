@@ -717,3 +717,96 @@ CREATE TABLE NPS_PreDetails (
     PaidWithBillId varchar(50) NOT NULL DEFAULT '',
     PRIMARY KEY (EmpId, BalYear, BalMon)
 );
+
+-------------------------------------------------------------------------------------------------
+-- First rows of a new installation
+-------------------------------------------------------------------------------------------------
+
+INSERT INTO P_Duel (Dummy) VALUES ('X');
+
+-- Settings for all users ('**'). Trans_LT ("2000") and Admin_Lock_Date ("01-Apr-2000") are stored
+-- encrypted with Encrypt_v1, as frmMenu decrypts them; with Trans_LT 2000 frmMenu's working-year
+-- check keeps the menus disabled, as it does without a licence. PR_RP2_* are frmPrintPayBill1's
+-- margins and page length (hundredths of an inch).
+INSERT INTO P_EnvironmentSetup (U_ID, FieldDetail, FieldValue) VALUES
+    ('**', 'Cur_Date_Policy', 'Automatic'),
+    ('**', 'Cur_Date',        '01-Apr-2000'),
+    ('**', 'VoucherDtPolicy', 'Automatic'),
+    ('**', 'VoucherNoPolicy', 'Automatic'),
+    ('**', 'Trans_LT',        '0020002900100017'),
+    ('**', 'DA_Percentage',   '0'),
+    ('**', 'Admin_Lock_Date', '00220028000D0066005E004700110071007A00610068'),
+    ('**', 'PR_RP2_LM',       '50'),
+    ('**', 'PR_RP2_TM',       '50'),
+    ('**', 'PR_RP2_PL',       '1100');
+
+-- Settings per user, read by frmMenu for the user logged in (frmUserCreation copies ADMIN's rows to
+-- each new user).
+INSERT INTO P_EnvironmentSetup (U_ID, FieldDetail, FieldValue) VALUES
+    ('ADMIN', 'Desc_Img_File', ''),
+    ('ADMIN', 'Desc_Img_XX',   '332'),
+    ('ADMIN', 'Desc_Img_YY',   '151'),
+    ('ADMIN', 'ShowPrintPrev', 'Y'),
+    ('ADMIN', 'ShowCoverPage', 'N');
+
+-- The administrator; password "a" stored with Encrypt_v1 (frmDeveloperPanel resets it to the same).
+INSERT INTO P_User (U_ID, U_Name, U_Type, Password, Active) VALUES
+    ('ADMIN', 'Administrator', 'A', '0073', 'Y');
+
+-- Services with the numbers the code checks (MDIParent1.BlockUnauthorisedServices, PermissionOnCCC).
+INSERT INTO P_Services (ServiceNo, ServiceName, DefaultPermission, AddNew, Mod, Del, Disp, Prn, PrnDupt) VALUES
+    (130,  'Image Management',               '1', 'Y', 'Y', 'X', 'X', 'X', 'X'),
+    (460,  'Environment Setting',            '0', 'X', 'Y', 'X', 'X', 'X', 'X'),
+    (500,  'Backup Database',                '0', 'X', 'X', 'X', 'X', 'X', 'X'),
+    (510,  'Restore Database',               '0', 'X', 'X', 'X', 'X', 'X', 'X'),
+    (520,  'Connection To Database Server',  '0', 'X', 'X', 'X', 'X', 'X', 'X'),
+    (600,  'Pay Rule Creation',              '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (610,  'Arrear Bill Setting',            '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (620,  'Bonus Bill Setting',             '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (630,  'GPF Rule Creation',              '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (700,  'GPF Footer Heads Setting',       '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (710,  'GPF Interest Rate Setting',      '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (800,  'Employee Designation Creation',  '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (810,  'Employee Profile',               '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (820,  'Set Employee Under Pay Rule',    '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (825,  'Pay Band And HRA Setting',       '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (830,  'Increment In Basic Pay',         '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (900,  'Post Amount To GPF A/c',         '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (910,  'Post Amount To Personal A/c',    '1', 'Y', 'Y', 'Y', 'Y', 'Y', 'Y'),
+    (911,  'Post Amount To Income Tax',      '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (912,  'Post Amount To Deductions',      '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (920,  'Deduction Setting',              '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (930,  'Pay Bill',                       '1', 'Y', 'Y', 'Y', 'Y', 'Y', 'Y'),
+    (940,  'Arrear Bill',                    '1', 'Y', 'Y', 'Y', 'Y', 'Y', 'Y'),
+    (950,  'Bonus Bill',                     '1', 'Y', 'Y', 'Y', 'Y', 'Y', 'Y'),
+    (960,  'G. P. F. Details',               '1', 'Y', 'Y', 'Y', 'Y', 'Y', 'Y'),
+    (961,  'Chalan Entry',                   '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (1000, 'Loan On G. P. F.',               '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (1010, 'Recovery of Loan',               '1', 'Y', 'Y', 'Y', 'Y', 'X', 'X'),
+    (1020, 'Detail Pay Bill Register',       '1', 'X', 'X', 'X', 'Y', 'Y', 'Y'),
+    (1030, 'Month Wise Pay (Summary)',       '1', 'X', 'X', 'X', 'Y', 'Y', 'Y'),
+    (1040, 'Salary Statement',               '1', 'X', 'X', 'X', 'Y', 'Y', 'Y'),
+    (1050, 'Pay Slip',                       '1', 'X', 'X', 'X', 'Y', 'Y', 'Y'),
+    (1060, 'G. P. F. Slip',                  '1', 'X', 'X', 'X', 'Y', 'Y', 'Y'),
+    (1070, 'Form-80',                        '1', 'X', 'X', 'X', 'Y', 'Y', 'Y'),
+    (1080, 'List of Employee',               '1', 'X', 'X', 'X', 'Y', 'Y', 'Y'),
+    (1090, 'Deduction Slip',                 '1', 'X', 'X', 'X', 'Y', 'Y', 'Y'),
+    (1100, 'Transfer List',                  '1', 'X', 'X', 'X', 'Y', 'Y', 'Y');
+
+-- ADMIN passes every service without these rows (the code skips the checks for ADMIN); they are
+-- the rights frmUserCreation would give a new user, all allowed.
+INSERT INTO P_ServiceAuthentication (ServiceNo, U_ID, Allowed, AddNew, Mod, Del, Disp, Prn, PrnDupt)
+    SELECT ServiceNo, 'ADMIN', '1', AddNew, Mod, Del, Disp, Prn, PrnDupt FROM P_Services;
+
+-- Report font and column width ratio (printed width = grid width in twips / ratio) for each report
+-- the code sets up; the reports convert these to Byte/Integer and fail on an empty value.
+INSERT INTO P_PrintSetupEnvironment (SetupFor, FieldDetail, FieldValue)
+    SELECT r.SetupFor, f.FieldDetail, f.FieldValue
+    FROM (VALUES ('Detail Pay Bill'), ('Detail Pay Bill Resister'), ('G.P.F. Register'),
+                 ('Pay Bill Month Wise Report'), ('Pay Bill Month Wise Detail Report'),
+                 ('Arrear Bill'), ('Bonus Bill'), ('Salaray Statement'), ('Form_80'),
+                 ('GPF_Slip'), ('Pay_Slip'), ('Deduction Slip'), ('TransferList'),
+                 ('TransferList:NetAmt'), ('TransferArrear:NetAmt'), ('TransferBonus:NetAmt'),
+                 ('TransferListDeduction')) AS r (SetupFor)
+    CROSS JOIN (VALUES ('Normal_Font_Size', '10'), ('Width_Ratio_Col', '15'),
+                       ('Normal_Font_Face', 'Verdana')) AS f (FieldDetail, FieldValue);
