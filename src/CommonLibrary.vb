@@ -1,6 +1,9 @@
 Imports System.IO
 Imports System.Data.OleDb
 
+' The tests call the program's modules, which are Friend.
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("BriraTo.Tests")>
+
 ''' <summary>
 ''' Globals, number/date helpers, grid helpers, the licence reader, the report printer and the
 ''' Show subs that open the forms from the menus.
