@@ -20,7 +20,7 @@ Public Class frmSetup
         txtDAPercentage.Text = GetEnvironment("DA_Percentage")
         chkShowPrintPrev.Checked = (GetEnvironment("ShowPrintPrev", G__CURRENT_UID & "") = "Y")
         chkShowCoverPage.Checked = (GetEnvironment("ShowCoverPage", G__CURRENT_UID & "") = "Y")
-        dtCurDate.Value = G__CUR_DATE
+        If G__CUR_DATE > dtCurDate.MinDate Then dtCurDate.Value = G__CUR_DATE
         If G__ADMIN_LOCK_DATE > dtAdminLockDate.MinDate Then dtAdminLockDate.Value = G__ADMIN_LOCK_DATE
         ' Only the administrator moves the lock date, as frmDate tells other users.
         dtAdminLockDate.Enabled = (Trim(G__CURRENT_UID) = "ADMIN")
