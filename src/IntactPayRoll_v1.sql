@@ -7,6 +7,9 @@
 
 SET client_min_messages = warning;
 
+-- Text that sorts by its numbers ('2' before '10'), for PS_PayBillHeadDetails.PH_SeqNo.
+CREATE COLLATION SeqNoOrder (provider = icu, locale = 'und-u-kn-true');
+
 -------------------------------------------------------------------------------------------------
 -- System tables
 -------------------------------------------------------------------------------------------------
@@ -295,11 +298,13 @@ CREATE TABLE PS_PayBillEmpDetails (
 
 -- Copy of the pay rule's heads kept with a pay bill. frmPayBill, frmPayBillSummary, frmPaySlip,
 -- frmSalaryStatement, frmDetailPayBillRegister, frmDeptPaySummary, FrmPayBillStatement, DatabaseLibrary.
+-- PH_SeqNo is text here (ordered as numbers): frmPaySlip and frmSalaryStatement put it in a UNION
+-- with the text literals '101' ... '105', which PostgreSQL matches only with a text column.
 CREATE TABLE PS_PayBillHeadDetails (
     PayBillID              varchar(50) NOT NULL,
     PayHeadID              varchar(50) NOT NULL,
     PH_Title               varchar(100),
-    PH_SeqNo               smallint,
+    PH_SeqNo               varchar(5) COLLATE SeqNoOrder,
     IsPrintInPayBill       varchar(1),
     IsPrintHeadTotal       varchar(1),
     IsRoundOff             varchar(1),
