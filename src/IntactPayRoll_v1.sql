@@ -24,7 +24,7 @@ CREATE TABLE P_Duel (
 CREATE TABLE P_EnvironmentSetup (
     U_ID        varchar(20)  NOT NULL,
     FieldDetail varchar(50)  NOT NULL,
-    FieldValue  varchar(255),
+    FieldValue  varchar,
     PRIMARY KEY (U_ID, FieldDetail)
 );
 
@@ -34,7 +34,7 @@ CREATE TABLE P_EnvironmentSetup (
 CREATE TABLE P_PrintSetupEnvironment (
     SetupFor    varchar(100) NOT NULL,
     FieldDetail varchar(50)  NOT NULL,
-    FieldValue  varchar(255),
+    FieldValue  varchar,
     PRIMARY KEY (SetupFor, FieldDetail)
 );
 
@@ -55,7 +55,7 @@ CREATE TABLE IntactPageSetupEnvironment (
 -- Free key/value settings. DatabaseLibrary.GetManualData.
 CREATE TABLE P_ManualDataSetting (
     FieldID    varchar(50) NOT NULL PRIMARY KEY,
-    FieldValue varchar(255)
+    FieldValue varchar
 );
 
 -- Users; Password stored with Encrypt_v1, U_Type 'A' (admin) or 'O' (operator), Active 'Y'/'N'.
