@@ -215,7 +215,7 @@ Module PayRollHeadsLib
     ''' Returns the text of an S__ built-in head for the employee. Year, month and PayRuleID are not
     ''' used, and any other head ID gives an empty string.
     ''' </summary>
-    Public Function GetPayHeadStringValue(ByVal PayHeadID As String, ByVal EmpID As Long, ByVal forYear As Integer, ByVal forMonthNumber As Integer, Optional ByVal PayRuleID As String = "") As String
+    Public Function GetPayHeadStringValue(ByVal PayHeadID As String, ByVal EmpID As Long, Optional ByVal forYear As Integer = 0, Optional ByVal forMonthNumber As Integer = 0, Optional ByVal PayRuleID As String = "") As String
         If Trim(PayHeadID) = "Employee Name" Then Return GetEmployeeNameToID(EmpID)
         If Trim(PayHeadID) = "Employee Designation" Then Return GetEmployeeDesignation(EmpID)
         If Trim(PayHeadID) = "Pay Scale" Then Return GetEmpPayScale(EmpID)
