@@ -47,6 +47,7 @@ Public Class GridTests
         FreshDatabase() : LoginAsAdmin() : SetAllBuiltPayHeads()
         Dim f As New frmArrearBillSetting
         f.Show()
+        f.MdiParent = Nothing : f.Show() ' its MDI parent, the main window, is not shown here
         f.txtSeqNo.Text = "1" : f.cmbPayHeadID.Text = "Basic Pay [v1001]" : f.txtColumnWidth.Text = "1000"
         f.cmdAdd.PerformClick()
         Dim g = f.Grid
