@@ -718,7 +718,8 @@ Namespace Global.AxMSFlexGridLib
 
         Private Sub DrawCellText(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal fore As Color, ByVal rc As Rectangle, ByVal al As Short)
             If s = "" Then Return
-            Using sf As New StringFormat(StringFormatFlags.NoWrap)
+            ' A row made tall enough for two lines (the forms' header rows) wraps its text.
+            Using sf As New StringFormat(If(rc.Height >= 2 * f.Height + 2, CType(0, StringFormatFlags), StringFormatFlags.NoWrap))
                 sf.Trimming = StringTrimming.None
                 If al = ALIGN_GENERAL OrElse al < 0 OrElse al > 8 Then
                     sf.Alignment = If(IsNumeric(s), StringAlignment.Far, StringAlignment.Near)
