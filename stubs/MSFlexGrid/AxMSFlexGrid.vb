@@ -90,6 +90,8 @@ Namespace Global.AxMSFlexGridLib
 
 #Region " Properties "
 
+        ' Kept as given. The design-time settings that it carried can't be read from it (Mono's
+        ' AxHost.State holds no data), so Rows, Cols, FixedRows and FixedCols start at 2, 2, 1, 1.
         Public Property OcxState() As System.Windows.Forms.AxHost.State
             Get
                 Return mOcxState
