@@ -114,19 +114,30 @@ Namespace Global.Microsoft.Office.Interop.Excel
             Active = New Workbook(Path.GetFileName(file))
             Dim sheet As Worksheet = Active.Worksheets.Add()
             sheet.Name = Path.GetFileNameWithoutExtension(file)
-            Using parser As New FileIO.TextFieldParser(file)
-                parser.TextFieldType = FileIO.FieldType.Delimited
-                parser.SetDelimiters(",")
-                parser.HasFieldsEnclosedInQuotes = True
-                Dim row As Integer = 1
-                While Not parser.EndOfData
-                    Dim fields As String() = parser.ReadFields()
-                    For col As Integer = 1 To fields.Length
-                        If fields(col - 1) <> "" Then sheet.SetValue(row, col, fields(col - 1))
-                    Next
-                    row += 1
-                End While
-            End Using
+            ' Fields are split at commas and rows at line ends, outside double quotes ("" stands for one).
+            Dim text As String = System.IO.File.ReadAllText(file)
+            Dim row As Integer = 1, col As Integer = 1, quoted As Boolean = False
+            Dim field As New System.Text.StringBuilder
+            For i As Integer = 0 To text.Length
+                Dim ch As Char = If(i < text.Length, text(i), ControlChars.Lf)
+                If quoted AndAlso ch = """"c AndAlso i + 1 < text.Length AndAlso text(i + 1) = """"c Then
+                    field.Append(ch)
+                    i += 1
+                ElseIf ch = """"c Then
+                    quoted = Not quoted
+                ElseIf Not quoted AndAlso (ch = ","c OrElse ch = ControlChars.Lf) Then
+                    If field.Length > 0 Then sheet.SetValue(row, col, field.ToString())
+                    field.Clear()
+                    If ch = ","c Then
+                        col += 1
+                    ElseIf i < text.Length Then
+                        row += 1
+                        col = 1
+                    End If
+                ElseIf quoted OrElse ch <> ControlChars.Cr Then
+                    field.Append(ch)
+                End If
+            Next
             List.Add(Active)
             Return Active
         End Function
