@@ -136,6 +136,8 @@ Partial Class frmArrearBill
         Me.Grid.Location = New System.Drawing.Point(2, 297)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 10
+        Me.Grid.FixedCols = 10
         Me.Grid.Size = New System.Drawing.Size(988, 178)
         Me.Grid.TabIndex = 75
         '

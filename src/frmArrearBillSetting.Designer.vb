@@ -139,6 +139,7 @@ Partial Class frmArrearBillSetting
         Me.Grid.Location = New System.Drawing.Point(9, 387)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.Cols = 16
         Me.Grid.Size = New System.Drawing.Size(996, 250)
         Me.Grid.TabIndex = 75
         '

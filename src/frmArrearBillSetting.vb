@@ -371,7 +371,7 @@ Public Class frmArrearBillSetting
         cmbPayHeadID.Items.Clear()
         ' Built-in heads are always offered first. Grid heads that are not built in are added
         ' after them, so none appears twice.
-        For I = 0 To UBound(G__BuiltPayHeads)
+        For I = 0 To UBound(G__BuiltPayHeads) - 1
             cmbPayHeadID.Items.Add(G__BuiltPayHeads(I).PayHeadID)
         Next I
         cmbNetAmtHeadID.Items.Clear()

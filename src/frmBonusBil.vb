@@ -127,6 +127,8 @@ Partial Public Class frmBonusBil
         Me.Grid.Location = New System.Drawing.Point(2, 275)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 10
+        Me.Grid.FixedCols = 10
         Me.Grid.Size = New System.Drawing.Size(988, 200)
         Me.Grid.TabIndex = 75
         '

@@ -359,7 +359,7 @@ Public Class frmBonusBillSetting
         ' Built-in heads come first. Grid heads are added only when not built in, so none is
         ' listed twice.
         cmbPayHeadID.Items.Clear()
-        For intCount = 0 To UBound(G__BuiltPayHeads)
+        For intCount = 0 To UBound(G__BuiltPayHeads) - 1
             cmbPayHeadID.Items.Add(G__BuiltPayHeads(intCount).PayHeadID)
         Next
 

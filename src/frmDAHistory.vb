@@ -72,7 +72,7 @@ Public Class frmDAHistory
     End Sub
 
     Private Sub Grid_KeyPressEvent(ByVal sender As Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles Grid.KeyPressEvent
-        Dim iKeyAscii As Short : iKeyAscii = Asc(e.keyAscii)
+        Dim iKeyAscii As Short : iKeyAscii = e.keyAscii
         ' Pressing "1" on the grid loads the current row's year and month, then its stored rate.
         If iKeyAscii = 49 Then
             txtYear.Text = Trim(Grid.TextMatrix(Grid.Row, 5))

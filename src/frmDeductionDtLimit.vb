@@ -128,7 +128,7 @@ Public Class frmDeductionDtLimit
     End Sub
 
     Private Sub Grid_KeyPressEvent(ByVal sender As Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles Grid.KeyPressEvent
-        Dim KeyAscii As Short = Asc(e.keyAscii)
+        Dim KeyAscii As Short = e.keyAscii
         ' Key code 49 is the "1" key, which loads the current grid row for modification. Row 0 is
         ' the header, and an empty column 5 marks the blank row left by SetGrid.
         If KeyAscii = 49 Then

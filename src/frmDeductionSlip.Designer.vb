@@ -99,6 +99,8 @@ Partial Class frmDeductionSlip
         Me.Grid.Location = New System.Drawing.Point(327, 73)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 6
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(79, 69)
         Me.Grid.TabIndex = 102
         '

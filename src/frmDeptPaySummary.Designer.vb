@@ -58,6 +58,8 @@ Partial Class frmDeptPaySummary
         Me.Grid.Location = New System.Drawing.Point(419, 140)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 5
+        Me.Grid.FixedCols = 2
         Me.Grid.Size = New System.Drawing.Size(72, 37)
         Me.Grid.TabIndex = 75
         '

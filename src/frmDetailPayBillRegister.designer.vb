@@ -170,6 +170,8 @@ Partial Class frmDetailPayBillRegister
         Me.Grid.Location = New System.Drawing.Point(345, 54)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 6
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(73, 38)
         Me.Grid.TabIndex = 102
         Me.Grid.Visible = False

@@ -111,6 +111,7 @@ Partial Class frmFooterSettingGPFRegister
         Me.Grid.Location = New System.Drawing.Point(2, 320)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.Cols = 12
         Me.Grid.Size = New System.Drawing.Size(988, 278)
         Me.Grid.TabIndex = 75
         '

@@ -218,6 +218,8 @@ Partial Class frmGPFRegister
         Me.Grid.Location = New System.Drawing.Point(16, 124)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 6
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(964, 323)
         Me.Grid.TabIndex = 102
         '
@@ -758,6 +760,8 @@ Partial Class frmGPFRegister
         Me.Grid1.Location = New System.Drawing.Point(26, 611)
         Me.Grid1.Name = "Grid1"
         Me.Grid1.OcxState = CType(resources.GetObject("Grid1.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid1.FixedRows = 6
+        Me.Grid1.FixedCols = 6
         Me.Grid1.Size = New System.Drawing.Size(953, 131)
         Me.Grid1.TabIndex = 124
         '

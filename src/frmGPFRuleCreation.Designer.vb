@@ -117,6 +117,7 @@ Partial Class frmGPFRuleCreation
         Me.Grid.Location = New System.Drawing.Point(2, 311)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.Cols = 13
         Me.Grid.Size = New System.Drawing.Size(988, 318)
         Me.Grid.TabIndex = 75
         '

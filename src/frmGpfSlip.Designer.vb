@@ -66,6 +66,8 @@ Partial Class frmGpfSlip
         Me.Grid.Location = New System.Drawing.Point(12, 103)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 6
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(59, 37)
         Me.Grid.TabIndex = 75
         '

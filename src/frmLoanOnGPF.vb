@@ -72,7 +72,7 @@ Public Class frmLoanOnGPF
     End Sub
     '*****************************************
     Private Sub Grid_KeyPressEvent(ByVal sender As System.Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles Grid.KeyPressEvent
-        Dim KeyAscii As Short = Asc((CShort(e.keyAscii)))
+        Dim KeyAscii As Short = e.keyAscii
         ' Key "1" (ASCII 49) loads the current row for editing. Row 0 is the header, and a blank
         ' date cell means the spare empty row.
         If KeyAscii = 49 Then 'For reading

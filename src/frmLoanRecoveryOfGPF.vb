@@ -79,7 +79,7 @@ Public Class frmLoanRecoveryOfGPF
     End Sub
 
     Private Sub Grid_KeyPressEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles Grid.KeyPressEvent
-        Dim KeyAscii As Short = Asc(CStr(eventArgs.keyAscii))
+        Dim KeyAscii As Short = eventArgs.keyAscii
         If KeyAscii = 49 Then
             ' Row 0 is the header, and a blank date cell marks the empty placeholder row, so
             ' neither can enter MODIFY.

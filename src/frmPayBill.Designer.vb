@@ -155,6 +155,8 @@ Partial Class frmPayBill
         Me.Grid.Location = New System.Drawing.Point(2, 208)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 6
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(988, 267)
         Me.Grid.TabIndex = 75
         '

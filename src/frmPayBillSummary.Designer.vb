@@ -73,6 +73,8 @@ Partial Class frmPayBillSummary
         Me.Grid.Location = New System.Drawing.Point(12, 155)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 6
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(64, 42)
         Me.Grid.TabIndex = 75
         Me.Grid.Visible = False
@@ -171,6 +173,8 @@ Partial Class frmPayBillSummary
         Me.GridPre.Location = New System.Drawing.Point(12, 203)
         Me.GridPre.Name = "GridPre"
         Me.GridPre.OcxState = CType(resources.GetObject("GridPre.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.GridPre.FixedRows = 6
+        Me.GridPre.FixedCols = 6
         Me.GridPre.Size = New System.Drawing.Size(64, 33)
         Me.GridPre.TabIndex = 126
         Me.GridPre.Visible = False

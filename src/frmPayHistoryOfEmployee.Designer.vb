@@ -71,6 +71,8 @@ Partial Class frmPayHistoryOfEmployee
         Me.Grid.Location = New System.Drawing.Point(12, 117)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 3
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(914, 426)
         Me.Grid.TabIndex = 75
         '

@@ -65,6 +65,8 @@ Partial Class frmPaySlip
         Me.Grid.Location = New System.Drawing.Point(12, 66)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 6
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(65, 51)
         Me.Grid.TabIndex = 75
         '

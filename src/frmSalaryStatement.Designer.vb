@@ -169,6 +169,8 @@ Partial Class frmSalaryStatement
         Me.Grid.Location = New System.Drawing.Point(354, 53)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 6
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(67, 50)
         Me.Grid.TabIndex = 102
         Me.Grid.Visible = False

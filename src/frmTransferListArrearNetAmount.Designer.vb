@@ -77,6 +77,8 @@ Partial Class frmTransferListArrearNetAmount
         Me.Grid.Location = New System.Drawing.Point(3, 146)
         Me.Grid.Name = "Grid"
         Me.Grid.OcxState = CType(resources.GetObject("Grid.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Grid.FixedRows = 6
+        Me.Grid.FixedCols = 6
         Me.Grid.Size = New System.Drawing.Size(67, 56)
         Me.Grid.TabIndex = 75
         '
