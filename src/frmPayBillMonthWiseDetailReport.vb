@@ -55,7 +55,7 @@ Public Class frmPayBillMonthWiseDetailReport
         Dim Dr As OleDbDataReader
         Cn.ConnectionString = ConString : Cn.Open()
         SetGrid()
-        Dim strHeads As New Collection
+        Dim strHeads As New List(Of String)
         ' The heads of the period's bills in their pay bill order, income heads first.
         Cmd = New OleDbCommand("Select B.PayHeadID,B.PH_Title,B.PHHeadType,B.PH_SeqNo From PS_PayBill A,PS_PayBillHeadDetails B Where A.PayBillID=B.PayBillID And B.PHHeadType In ('NI_','ND_') And A.P_Year*12+A.P_Mon Between ? And ? Order By B.PHHeadType Desc,B.PH_SeqNo", Cn)
         Cmd.Parameters.AddWithValue("?", dtMonth.Year * 12 + dtMonth.Month)
@@ -63,7 +63,7 @@ Public Class frmPayBillMonthWiseDetailReport
         Dr = Cmd.ExecuteReader
         While Dr.Read
             If Not strHeads.Contains(Trim(Dr.GetString(0))) Then
-                strHeads.Add(Trim(Dr.GetString(0)), Trim(Dr.GetString(0)))
+                strHeads.Add(Trim(Dr.GetString(0)))
                 Grid.Cols = Grid.Cols + 1
                 Grid.TextMatrix(0, Grid.Cols - 1) = Trim(Dr.GetString(1))
                 Grid.ColWidth(Grid.Cols - 1) = 1300
@@ -75,7 +75,7 @@ Public Class frmPayBillMonthWiseDetailReport
             Grid.TextMatrix(Grid.Rows - 1, 1) = GetMonthName(dtMonth.Month) & " " & dtMonth.Year
             For iCC = 2 To Grid.Cols - 1
                 Cmd = New OleDbCommand("Select Sum(PayAmt) From PS_PayBillDetails Where PayHead=? And P_Year=? And P_Mon=?", Cn)
-                Cmd.Parameters.AddWithValue("?", strHeads(iCC - 1))
+                Cmd.Parameters.AddWithValue("?", strHeads(iCC - 2))
                 Cmd.Parameters.AddWithValue("?", dtMonth.Year)
                 Cmd.Parameters.AddWithValue("?", dtMonth.Month)
                 Dim objSum As Object = Cmd.ExecuteScalar()
