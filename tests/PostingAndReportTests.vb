@@ -229,4 +229,31 @@ Public Class PostingAndReportTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub MonthWiseSummaryPreviewDrawsTheReport()
+        Fresh() : G__CUR_DATE = New Date(2025, 8, 10) : G__STARTMONTHOFYEAR = 3
+        ShowPayBillMonthWiseReport()
+        Dim f = Opened(Of frmPayBillMonthWiseReport)()
+        Dim pages As Integer = 0
+        AddHandler f.PD.PrintPage, Sub() pages += 1
+        ' The preview draws its pages when its window is first painted: paint it, then close it.
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                For Each d As PrintPreviewDialog In Application.OpenForms.OfType(Of PrintPreviewDialog).ToList()
+                    d.PrintPreviewControl.Refresh()
+                    d.Close()
+                Next
+            End Sub
+        timer.Start()
+        Try
+            Click(f.cmdPrintPreview)
+        Finally
+            timer.Dispose()
+        End Try
+        Assert.Equal(1, pages)
+        Assert.Equal("March 2025", f.Grid.TextMatrix(1, 1))
+        f.Close()
+    End Sub
+
 End Class
