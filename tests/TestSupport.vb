@@ -58,6 +58,7 @@ Public Module TestSupport
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                     If Not f.Visible OrElse Not f.Modal OrElse handled.Contains(f) Then Continue For
                     handled.Add(f)
+                    f.Refresh() ' painted first, as a person sees it before answering (a print preview draws its pages)
                     ' Mono's message box is a form that keeps its text in this field.
                     Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                     If fld IsNot Nothing Then texts.Add(CStr(fld.GetValue(f)))
