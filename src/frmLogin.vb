@@ -7,12 +7,6 @@ Public Class frmLogin
     ''' </summary>
     Private blnLoggedIn As Boolean
 
-    Private Sub frmLogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        blnLoggedIn = False
-        txtPassword.Text = ""
-        txtUserID.Focus()
-    End Sub
-
     Private Sub frmLogin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim KeyAscii As Short = CShort(Asc(e.KeyChar))
         If KeyAscii = 27 Then
