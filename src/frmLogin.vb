@@ -33,10 +33,6 @@ Public Class frmLogin
     Private Sub frmLogin_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not blnLoggedIn Then
             USEANDTHROW = "Cancel"
-            ' Nobody is logged in, so the menus stay closed as they do after a failed licence
-            ' check.
-            MDIParent1.MainMenu.Enabled = False
-            MDIParent1.TopStrip.Enabled = False
         End If
     End Sub
 
