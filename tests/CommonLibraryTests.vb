@@ -70,6 +70,16 @@ Public Class CommonLibraryTests
     End Sub
 
     <Fact>
+    Public Sub GPFPeriodOfPayIsTheMonthOfThePayBillOnTheChalan()
+        FreshDatabase()
+        Scalar("Insert Into PS_PayBill (PayBillID,P_Year,P_Mon) Values ('PAY/7',2025,6)")
+        Scalar("Insert Into PS_ChalanGPF (SessionYear,ChalanNo,ChalanDate) Values (2025,'C1','2025-07-05')")
+        Scalar("Insert Into PS_ChalanGPF_BillReference (SessionYear,ChalanNo,BillReferenceID) Values (2025,'C1','PAY/7')")
+        Assert.Equal("Jun-2025", GPFLibrary.GetGPFHeadStringValue("PeriodOfPay", 5, 2025, 7, ""))
+        Assert.Equal("", GPFLibrary.GetGPFHeadStringValue("PeriodOfPay", 5, 2025, 8, ""))
+    End Sub
+
+    <Fact>
     Public Sub ReportLineMovesBelowItsTallestField()
         Using bmp As New Bitmap(400, 400), g As Graphics = Graphics.FromImage(bmp), f As New Font("Arial", 10, GraphicsUnit.Pixel)
             Dim e As New PrintPageEventArgs(g, New Rectangle(0, 0, 400, 400), New Rectangle(0, 0, 400, 400), Nothing)
