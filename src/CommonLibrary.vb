@@ -228,8 +228,8 @@ Module CommonLibrary
     End Function
 
     ''' <summary>
-    ''' The pay months whose G.P.F. went on the challans of the month, as "Mmm-yyyy" joined by
-    ''' ", " (a challan refers to the pay bills it carries). Other bills add nothing.
+    ''' The pay months whose G.P.F. went on the chalans of the month, as "Mmm-yyyy" joined by
+    ''' ", " (a chalan refers to the bills it carries; only pay bills give a month).
     ''' </summary>
     Public Function getPeriodOfPay(ByVal EmpID As Long, ByVal forMonthNumber As Integer, ByVal forYear As Integer) As String
         Dim oCon As Object = New OleDbConnection
