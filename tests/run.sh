@@ -9,4 +9,4 @@ dotnet build tests/BriraTo.Tests.vbproj -c Release -nologo -v q
 out="${BRIRATO_BUILD:+$BRIRATO_BUILD/bin/BriraTo.Tests/}"
 out="${out:-tests/bin/}Release/net48"
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
-MONO_IOMAP=all xvfb-run -a mono "$runner" "$out/BriraTo.Tests.dll" -parallel none -noshadow "$@"
+MONO_IOMAP=all timeout 2400 xvfb-run -a mono "$runner" "$out/BriraTo.Tests.dll" -parallel none -noshadow "$@"
