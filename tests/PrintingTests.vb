@@ -55,21 +55,7 @@ Public Class PrintingTests
         Dim f = ShowPayBill()
         Dim pages As Integer = 0
         AddHandler f.PD.PrintPage, Sub() pages += 1
-        ' The preview draws its pages when its window is first painted: paint it, then close it.
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                For Each d As PrintPreviewDialog In Application.OpenForms.OfType(Of PrintPreviewDialog).ToList()
-                    d.PrintPreviewControl.Refresh()
-                    d.Close()
-                Next
-            End Sub
-        timer.Start()
-        Try
-            Click(f.cmdPrintPreview)
-        Finally
-            timer.Dispose()
-        End Try
+        AnswerDialogs(Sub() Click(f.cmdPrintPreview))
         Assert.True(pages > 0)
         f.Close()
     End Sub
