@@ -48,28 +48,38 @@ Public Module TestSupport
     End Sub
 
     ' Runs action on this thread; each modal window (MsgBox or dialog) shown meanwhile is closed by pressing
-    ' its button whose text is answer (else OK, else the first button). Returns the message boxes' texts.
+    ' its button whose text is answer (else OK, else the first button); a window still open a second after
+    ' that is closed. Returns the message boxes' texts.
     Public Function AnswerDialogs(ByVal action As Action, Optional ByVal answer As String = Nothing) As List(Of String)
         Dim texts As New List(Of String)
-        Dim handled As New HashSet(Of Form)
+        Dim answered As New Dictionary(Of Form, Date)
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick,
             Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If Not f.Visible OrElse Not f.Modal OrElse handled.Contains(f) Then Continue For
-                    handled.Add(f)
-                    f.Refresh() ' painted first, as a person sees it before answering (a print preview draws its pages)
-                    ' Mono's message box is a form that keeps its text in this field.
-                    Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                    If fld IsNot Nothing Then texts.Add(CStr(fld.GetValue(f)))
-                    Dim buttons As List(Of Button) = AllControls(f).OfType(Of Button).Where(Function(b) b.Visible).ToList()
-                    Dim pick As Button = Nothing
-                    For Each strText As String In {answer, "OK"}
-                        If pick Is Nothing Then pick = buttons.FirstOrDefault(Function(b) String.Equals(b.Text.Replace("&", ""), strText, StringComparison.OrdinalIgnoreCase))
-                    Next
-                    If pick Is Nothing Then pick = buttons.FirstOrDefault()
-                    If pick IsNot Nothing Then pick.PerformClick() Else f.Close()
+                ' Only the topmost modal window: the ones under it wait for it.
+                Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
+                If f Is Nothing Then Return
+                If answered.ContainsKey(f) Then
+                    If Now > answered(f).AddSeconds(1) Then f.Close()
+                    Return
+                End If
+                answered(f) = Date.MaxValue
+                f.Refresh() ' painted first, as a person sees it before answering (a print preview draws its pages)
+                ' Mono's message box is a form that keeps its text in this field.
+                Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                If fld IsNot Nothing Then texts.Add(CStr(fld.GetValue(f)))
+                Dim buttons As List(Of Button) = AllControls(f).OfType(Of Button).Where(Function(b) b.Visible).ToList()
+                Dim pick As Button = Nothing
+                For Each strText As String In {answer, "OK"}
+                    If pick Is Nothing Then pick = buttons.FirstOrDefault(Function(b) String.Equals(b.Text.Replace("&", ""), strText, StringComparison.OrdinalIgnoreCase))
                 Next
+                If pick Is Nothing Then pick = buttons.FirstOrDefault()
+                ' Pressed after this tick returns: Mono's timer ticks no more while its handler runs, and the
+                ' press may open the next window.
+                f.BeginInvoke(Sub()
+                                  If pick IsNot Nothing Then pick.PerformClick() Else f.Close()
+                                  answered(f) = Now
+                              End Sub)
             End Sub
         timer.Start()
         Try
