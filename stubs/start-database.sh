@@ -18,11 +18,13 @@ scripts=("$root/stubs/tsql-compat.sql" "$root/src/IntactPayRoll_v1.sql")
 if [ -z "$(pg_lsclusters -h)" ]; then
     pg_createcluster "$(ls /usr/lib/postgresql | sort -V | tail -n 1)" main
 fi
-read -r ver cluster port status _ < <(pg_lsclusters -h | head -n 1)
+line="$(pg_lsclusters -h | awk '$2 == "main"' | head -n 1)"
+[ -n "$line" ] || line="$(pg_lsclusters -h | head -n 1)"
+read -r ver cluster port status _ <<< "$line"
 if [ "$status" != online ]; then pg_ctlcluster "$ver" "$cluster" start; fi
 for _ in $(seq 30); do pg_isready -q -h localhost -p "$port" && break; sleep 1; done
 
-su_psql() { runuser -u postgres -- psql -X -q -v ON_ERROR_STOP=1 -p "$port" -d postgres "$@"; }
+su_psql() { PGOPTIONS='-c client_min_messages=warning' runuser -u postgres -- psql -X -q -v ON_ERROR_STOP=1 -p "$port" -d postgres "$@"; }
 as_role() { PGPASSWORD="$pass" psql -X -q -v ON_ERROR_STOP=1 -h localhost -p "$port" -U "$user" "$@"; }
 exists() { [ "$(su_psql -Atc "SELECT count(*) FROM pg_database WHERE datname = '$1'")" = 1 ]; }
 
