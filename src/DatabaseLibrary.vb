@@ -57,7 +57,7 @@ Module DatabaseLibrary
                 MsgBox("Connection Successful.", MsgBoxStyle.Information)
                 connectionString = oledbCon.ConnectionString
                 ins = FreeFile()
-                FileOpen(ins, My.Application.Info.DirectoryPath & "\ConnectionString.TXT", OpenMode.Output)
+                FileOpen(ins, My.Application.Info.DirectoryPath & "\ConnectionString.Txt", OpenMode.Output)
                 PrintLine(ins, connectionString)
                 FileClose(ins)
                 ConString = connectionString

@@ -59,7 +59,7 @@ Public Class StandInTests
     <Fact>
     Public Sub DataLinkPromptGivesTheConnectionStringThatIsTestedAndSaved()
         FreshDatabase()
-        Dim strFile As String = Path.Combine(BriraTo.My.MyProject.Application.Info.DirectoryPath, "ConnectionString.TXT")
+        Dim strFile As String = Path.Combine(BriraTo.My.MyProject.Application.Info.DirectoryPath, "ConnectionString.Txt")
         Dim strGood As String = ConString
         Dim msgs As New List(Of String)
         Dim timer As New Timer With {.Interval = 50}
@@ -81,7 +81,6 @@ Public Class StandInTests
         Assert.Equal({"Connection Successful."}, msgs)
         Assert.Equal(strGood, ConString)
         Assert.Equal(strGood, File.ReadAllText(strFile).Trim())
-        File.Delete(strFile)
     End Sub
 
     <Fact>
