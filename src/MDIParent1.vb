@@ -10,6 +10,8 @@ Public Class MDIParent1
     ''' frmMenu is shown as soon as the main window loads, before any child form is opened.
     ''' </summary>
     Private Sub MDIParent1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' A child before it is shown: Mono loads a shown form again when its Load makes it a child.
+        frmMenu.MdiParent = Me
         frmMenu.Show()
     End Sub
 
