@@ -555,15 +555,15 @@ Public Class frmDetailPayBillRegister
 
     Dim frmObjPHHeads As frmColumnSetting
     Private Sub RefreshPHList()
-        Dim str As String
+        Dim strSQL As String
         ' Lists heads with pay bill rows for any employee, from the start month of txtYear to the
         ' month before it in txtYearTo. With start month 4 the range is 'Y-4-1' to '(Y+1)-3-1'.
         ' Str puts a leading space before positive numbers, hence the Trim calls.
-        str = "Select PayHeadID,PH_Title,PH_SeqNo,IsPrintHeadTotal,ColumnWidth,IsPrintInPayBill,PHHeadType,Expression " & _
+        strSQL = "Select PayHeadID,PH_Title,PH_SeqNo,IsPrintHeadTotal,ColumnWidth,IsPrintInPayBill,PHHeadType,Expression " & _
         "From PS_PayBillHeadDetails Where PayHeadID In" & _
         "(Select Distinct PayHead From PS_PayBillDetails Where  " & _
         "Cast(Str(P_Year)+'-'+Str(P_Mon)+'-'+'1' As datetime) Between '" & Trim(Str(Val(txtYear.Text))) & "-" & Trim(Str(G__STARTMONTHOFYEAR)) & "-1' And '" & Trim(Str(Val(txtYearTo.Text))) & "-" & Trim(Str(G__STARTMONTHOFYEAR - 1)) & "-1')"
-        frmObjPHHeads.SqlStatement = str
+        frmObjPHHeads.SqlStatement = strSQL
         frmObjPHHeads.RefreshData()
     End Sub
 

@@ -72,8 +72,8 @@ Public Class frmServiceAuthentication
         Grid.RowCount = 0
 
         Grid.Columns(0).Width = 60
-        ' Column 1 is hidden already. A width of 0 also keeps it from taking space.
-        Grid.Columns(1).Width = 0
+        ' Column 1 is hidden already and stays so (a width of 0, under MinimumWidth, throws).
+        Grid.Columns(1).Visible = False
         Grid.Columns(2).Width = 300
         Grid.Columns(3).Width = 70
         Grid.Columns(4).Width = 70
