@@ -444,41 +444,37 @@ Module CommonLibrary
         txtEmpID.Focus()
     End Sub
 
-    ''' <summary>
-    ''' The form is made MDIParent1's child before it is shown, as its Load makes it: under Mono, a shown
-    ''' form that becomes a child is created again and runs its Load a second time.
-    ''' </summary>
-    Private Sub ShowMdiChild(ByVal frm As Form)
-        frm.MdiParent = MDIParent1
-        frm.Show()
-        frm.Activate()
-    End Sub
-
     Public Sub ShowArrearBillSettingForm(ByVal byteOperation As Byte)
         frmArrearBillSetting.byteOperation = byteOperation
-        ShowMdiChild(frmArrearBillSetting)
+        frmArrearBillSetting.Show()
+        frmArrearBillSetting.Activate()
     End Sub
 
     Public Sub ShowArrearPayBillForm()
-        ShowMdiChild(frmArrearBill)
+        frmArrearBill.Show()
+        frmArrearBill.Activate()
     End Sub
 
     Public Sub ShowBonusBillSettingForm(ByVal byteOperation As Byte)
         frmBonusBillSetting.byteOperation = byteOperation
-        ShowMdiChild(frmBonusBillSetting)
+        frmBonusBillSetting.Show()
+        frmBonusBillSetting.Activate()
     End Sub
 
     Public Sub ShowBonusPayBillForm()
-        ShowMdiChild(frmBonusBil)
+        frmBonusBil.Show()
+        frmBonusBil.Activate()
     End Sub
 
     Public Sub ShowDAHistoryForm(ByVal byteOperation As Byte)
         frmDAHistory.ByteOperation = byteOperation
-        ShowMdiChild(frmDAHistory)
+        frmDAHistory.Show()
+        frmDAHistory.Activate()
     End Sub
 
     Public Sub ShowDeductionDtLimit()
-        ShowMdiChild(frmDeductionDtLimit)
+        frmDeductionDtLimit.Show()
+        frmDeductionDtLimit.Activate()
     End Sub
 
     Public Sub ShowDeductionSlip()
@@ -487,11 +483,13 @@ Module CommonLibrary
     End Sub
 
     Public Sub ShowDeptWiseSummary()
-        ShowMdiChild(frmDeptPaySummary)
+        frmDeptPaySummary.Show()
+        frmDeptPaySummary.Activate()
     End Sub
 
     Public Sub ShowDetailPayBillRegister()
-        ShowMdiChild(frmDetailPayBillRegister)
+        frmDetailPayBillRegister.Show()
+        frmDetailPayBillRegister.Activate()
     End Sub
 
     Public Sub ShowEmployeeListQuery()
@@ -501,29 +499,35 @@ Module CommonLibrary
 
     Public Sub ShowEmployeesInPayRuleForm(ByVal byteOperation As Byte)
         frmEmployeesInPayRule.byteOperation = byteOperation
-        ShowMdiChild(frmEmployeesInPayRule)
+        frmEmployeesInPayRule.Show()
+        frmEmployeesInPayRule.Activate()
     End Sub
 
     Public Sub ShowGPFFinalPayment()
-        ShowMdiChild(frmGPFFinalPayment)
+        frmGPFFinalPayment.Show()
+        frmGPFFinalPayment.Activate()
     End Sub
 
     Public Sub ShowGPFFooterHeadSettingForm(ByVal byteOperation As Byte)
         frmFooterSettingGPFRegister.byteOperation = byteOperation
-        ShowMdiChild(frmFooterSettingGPFRegister)
+        frmFooterSettingGPFRegister.Show()
+        frmFooterSettingGPFRegister.Activate()
     End Sub
 
     Public Sub ShowGPFInterestAdustment()
-        ShowMdiChild(frmGPFInterestAdjustment)
+        frmGPFInterestAdjustment.Show()
+        frmGPFInterestAdjustment.Activate()
     End Sub
 
     Public Sub ShowGPFRegister()
-        ShowMdiChild(frmGPFRegister)
+        frmGPFRegister.Show()
+        frmGPFRegister.Activate()
     End Sub
 
     Public Sub ShowGPFRuleCreationForm(ByVal byteOperation As Byte)
         frmGPFRuleCreation.byteOperation = byteOperation
-        ShowMdiChild(frmGPFRuleCreation)
+        frmGPFRuleCreation.Show()
+        frmGPFRuleCreation.Activate()
     End Sub
 
     Public Sub ShowGPFSlip()
@@ -532,15 +536,18 @@ Module CommonLibrary
     End Sub
 
     Public Sub ShowLoanOnGPF()
-        ShowMdiChild(frmLoanOnGPF)
+        frmLoanOnGPF.Show()
+        frmLoanOnGPF.Activate()
     End Sub
 
     Public Sub ShowLoanRecoveryOfGPF()
-        ShowMdiChild(frmLoanRecoveryOfGPF)
+        frmLoanRecoveryOfGPF.Show()
+        frmLoanRecoveryOfGPF.Activate()
     End Sub
 
     Public Sub ShowNPSBallanceReportAll()
-        ShowMdiChild(frmNPSBallenceReportAll)
+        frmNPSBallenceReportAll.Show()
+        frmNPSBallenceReportAll.Activate()
     End Sub
 
     ''' <summary>
@@ -549,20 +556,24 @@ Module CommonLibrary
     Public Sub ShowPayBillForm(ByVal byteMonthNumber As Byte, ByVal intYear As Integer)
         frmPayBill.byteMonthNumber = byteMonthNumber
         frmPayBill.intYear = intYear
-        ShowMdiChild(frmPayBill)
+        frmPayBill.Show()
+        frmPayBill.Activate()
     End Sub
 
     Public Sub ShowPayBillStatement()
-        ShowMdiChild(frmPayBillStatement)
+        FrmPayBillStatement.Show()
+        FrmPayBillStatement.Activate()
     End Sub
 
     Public Sub ShowPayBillSummary()
-        ShowMdiChild(frmPayBillSummary)
+        frmPayBillSummary.Show()
+        frmPayBillSummary.Activate()
     End Sub
 
     Public Sub ShowPayRuleCreationForm(ByVal byteOperation As Byte)
         frmPayRuleCreation.byteOperation = byteOperation
-        ShowMdiChild(frmPayRuleCreation)
+        frmPayRuleCreation.Show()
+        frmPayRuleCreation.Activate()
     End Sub
 
     Public Sub ShowPaySlip()
@@ -571,7 +582,8 @@ Module CommonLibrary
     End Sub
 
     Public Sub ShowSalaryStatement()
-        ShowMdiChild(frmSalaryStatement)
+        frmSalaryStatement.Show()
+        frmSalaryStatement.Activate()
     End Sub
 
     Public Sub ShowTransferList()
@@ -606,7 +618,8 @@ Module CommonLibrary
 
     Public Sub ShowUserCreationForm(ByVal byteOperation As Byte)
         frmUserCreation.ByteOperation = byteOperation
-        ShowMdiChild(frmUserCreation)
+        frmUserCreation.Show()
+        frmUserCreation.Activate()
     End Sub
 
     ''' <summary>
@@ -616,7 +629,8 @@ Module CommonLibrary
     Private Sub ShowPostAmount(ByVal bytePostTo As Byte)
         If frmPostAmount.PostTo <> bytePostTo Then frmPostAmount.Close()
         frmPostAmount.PostTo = bytePostTo
-        ShowMdiChild(frmPostAmount)
+        frmPostAmount.Show()
+        frmPostAmount.Activate()
     End Sub
 
     Public Sub ShowPostAmtToGPF()
@@ -640,46 +654,56 @@ Module CommonLibrary
     End Sub
 
     Public Sub ShowCompositPostAmtn()
-        ShowMdiChild(frmCompositPostAmount)
+        frmCompositPostAmount.Show()
+        frmCompositPostAmount.Activate()
     End Sub
 
     Public Sub ShowChalanEntryGPF()
-        ShowMdiChild(frmChalanEntryGPF)
+        frmChalanEntryGPF.Show()
+        frmChalanEntryGPF.Activate()
     End Sub
 
     Public Sub ShowGPFInterestRateSettingForm(ByVal byteOperation As Byte)
         frmGPFInterestRateSetting.ByteOperation = byteOperation
-        ShowMdiChild(frmGPFInterestRateSetting)
+        frmGPFInterestRateSetting.Show()
+        frmGPFInterestRateSetting.Activate()
     End Sub
 
     Public Sub ShowNPSPreDetails()
-        ShowMdiChild(frmNPSPreDetails)
+        frmNPSPreDetails.Show()
+        frmNPSPreDetails.Activate()
     End Sub
 
     Public Sub ShowNPSBallanceReport()
-        ShowMdiChild(frmNPSBallanceReport)
+        frmNPSBallanceReport.Show()
+        frmNPSBallanceReport.Activate()
     End Sub
 
     Public Sub ShowForm_80()
-        ShowMdiChild(frmForm80)
+        frmForm80.Show()
+        frmForm80.Activate()
     End Sub
 
     Public Sub ShowPayBillMonthWiseReport()
-        ShowMdiChild(frmPayBillMonthWiseReport)
+        frmPayBillMonthWiseReport.Show()
+        frmPayBillMonthWiseReport.Activate()
     End Sub
 
     Public Sub ShowPayBillMonthWiseDetailReport()
-        ShowMdiChild(frmPayBillMonthWiseDetailReport)
+        frmPayBillMonthWiseDetailReport.Show()
+        frmPayBillMonthWiseDetailReport.Activate()
     End Sub
 
     Public Sub ShowDepartmentForm(ByVal byteOperation As Byte)
         frmDepartment.ByteOperation = byteOperation
-        ShowMdiChild(frmDepartment)
+        frmDepartment.Show()
+        frmDepartment.Activate()
     End Sub
 
     Public Sub ShowEmployeeDesignationForm(ByVal byteOperation As Byte)
         frmEmployeeDesignation.ByteOperation = byteOperation
-        ShowMdiChild(frmEmployeeDesignation)
+        frmEmployeeDesignation.Show()
+        frmEmployeeDesignation.Activate()
     End Sub
 
     ''' <summary>
@@ -688,25 +712,30 @@ Module CommonLibrary
     Public Sub ShowEmployeeEntryForm(ByVal byteOperation As Byte, ByVal lngEmpID As Long)
         frmEmployeeEntry.ByteOperation = byteOperation
         frmEmployeeEntry.EmpID = lngEmpID
-        ShowMdiChild(frmEmployeeEntry)
+        frmEmployeeEntry.Show()
+        frmEmployeeEntry.Activate()
     End Sub
 
     Public Sub ShowDeductionSettingForm(ByVal byteOperation As Byte)
         frmDeductionSetting.ByteOperation = byteOperation
-        ShowMdiChild(frmDeductionSetting)
+        frmDeductionSetting.Show()
+        frmDeductionSetting.Activate()
     End Sub
 
     Public Sub ShowSetupForm(ByVal byteOperation As Byte)
         frmSetup.ByteOperation = byteOperation
-        ShowMdiChild(frmSetup)
+        frmSetup.Show()
+        frmSetup.Activate()
     End Sub
 
     Public Sub ShowPayBandSettingForm()
-        ShowMdiChild(frmPayBandSetting)
+        frmPayBandSetting.Show()
+        frmPayBandSetting.Activate()
     End Sub
 
     Public Sub ShowIncrementInBasicPayForm()
-        ShowMdiChild(frmIncrementInBasicPay)
+        frmIncrementInBasicPay.Show()
+        frmIncrementInBasicPay.Activate()
     End Sub
 
     '--- Show subs of the forms written apart ---
