@@ -21,7 +21,8 @@ fi
 line="$(pg_lsclusters -h | awk '$2 == "main"' | head -n 1)"
 [ -n "$line" ] || line="$(pg_lsclusters -h | head -n 1)"
 read -r ver cluster port status _ <<< "$line"
-if [ "$status" != online ]; then pg_ctlcluster "$ver" "$cluster" start; fi
+# The server is started without the lock's descriptor, which it would hold for as long as it runs.
+if [ "$status" != online ]; then pg_ctlcluster "$ver" "$cluster" start 9>&-; fi
 for _ in $(seq 30); do pg_isready -q -h localhost -p "$port" && break; sleep 1; done
 
 su_psql() { PGOPTIONS='-c client_min_messages=warning' runuser -u postgres -- psql -X -q -v ON_ERROR_STOP=1 -p "$port" -d postgres "$@"; }
