@@ -444,37 +444,41 @@ Module CommonLibrary
         txtEmpID.Focus()
     End Sub
 
+    ''' <summary>
+    ''' The form is made MDIParent1's child before it is shown, as its Load makes it: under Mono, a shown
+    ''' form that becomes a child is created again and runs its Load a second time.
+    ''' </summary>
+    Private Sub ShowMdiChild(ByVal frm As Form)
+        frm.MdiParent = MDIParent1
+        frm.Show()
+        frm.Activate()
+    End Sub
+
     Public Sub ShowArrearBillSettingForm(ByVal byteOperation As Byte)
         frmArrearBillSetting.byteOperation = byteOperation
-        frmArrearBillSetting.Show()
-        frmArrearBillSetting.Activate()
+        ShowMdiChild(frmArrearBillSetting)
     End Sub
 
     Public Sub ShowArrearPayBillForm()
-        frmArrearBill.Show()
-        frmArrearBill.Activate()
+        ShowMdiChild(frmArrearBill)
     End Sub
 
     Public Sub ShowBonusBillSettingForm(ByVal byteOperation As Byte)
         frmBonusBillSetting.byteOperation = byteOperation
-        frmBonusBillSetting.Show()
-        frmBonusBillSetting.Activate()
+        ShowMdiChild(frmBonusBillSetting)
     End Sub
 
     Public Sub ShowBonusPayBillForm()
-        frmBonusBil.Show()
-        frmBonusBil.Activate()
+        ShowMdiChild(frmBonusBil)
     End Sub
 
     Public Sub ShowDAHistoryForm(ByVal byteOperation As Byte)
         frmDAHistory.ByteOperation = byteOperation
-        frmDAHistory.Show()
-        frmDAHistory.Activate()
+        ShowMdiChild(frmDAHistory)
     End Sub
 
     Public Sub ShowDeductionDtLimit()
-        frmDeductionDtLimit.Show()
-        frmDeductionDtLimit.Activate()
+        ShowMdiChild(frmDeductionDtLimit)
     End Sub
 
     Public Sub ShowDeductionSlip()
@@ -483,13 +487,11 @@ Module CommonLibrary
     End Sub
 
     Public Sub ShowDeptWiseSummary()
-        frmDeptPaySummary.Show()
-        frmDeptPaySummary.Activate()
+        ShowMdiChild(frmDeptPaySummary)
     End Sub
 
     Public Sub ShowDetailPayBillRegister()
-        frmDetailPayBillRegister.Show()
-        frmDetailPayBillRegister.Activate()
+        ShowMdiChild(frmDetailPayBillRegister)
     End Sub
 
     Public Sub ShowEmployeeListQuery()
@@ -499,35 +501,29 @@ Module CommonLibrary
 
     Public Sub ShowEmployeesInPayRuleForm(ByVal byteOperation As Byte)
         frmEmployeesInPayRule.byteOperation = byteOperation
-        frmEmployeesInPayRule.Show()
-        frmEmployeesInPayRule.Activate()
+        ShowMdiChild(frmEmployeesInPayRule)
     End Sub
 
     Public Sub ShowGPFFinalPayment()
-        frmGPFFinalPayment.Show()
-        frmGPFFinalPayment.Activate()
+        ShowMdiChild(frmGPFFinalPayment)
     End Sub
 
     Public Sub ShowGPFFooterHeadSettingForm(ByVal byteOperation As Byte)
         frmFooterSettingGPFRegister.byteOperation = byteOperation
-        frmFooterSettingGPFRegister.Show()
-        frmFooterSettingGPFRegister.Activate()
+        ShowMdiChild(frmFooterSettingGPFRegister)
     End Sub
 
     Public Sub ShowGPFInterestAdustment()
-        frmGPFInterestAdjustment.Show()
-        frmGPFInterestAdjustment.Activate()
+        ShowMdiChild(frmGPFInterestAdjustment)
     End Sub
 
     Public Sub ShowGPFRegister()
-        frmGPFRegister.Show()
-        frmGPFRegister.Activate()
+        ShowMdiChild(frmGPFRegister)
     End Sub
 
     Public Sub ShowGPFRuleCreationForm(ByVal byteOperation As Byte)
         frmGPFRuleCreation.byteOperation = byteOperation
-        frmGPFRuleCreation.Show()
-        frmGPFRuleCreation.Activate()
+        ShowMdiChild(frmGPFRuleCreation)
     End Sub
 
     Public Sub ShowGPFSlip()
@@ -536,18 +532,15 @@ Module CommonLibrary
     End Sub
 
     Public Sub ShowLoanOnGPF()
-        frmLoanOnGPF.Show()
-        frmLoanOnGPF.Activate()
+        ShowMdiChild(frmLoanOnGPF)
     End Sub
 
     Public Sub ShowLoanRecoveryOfGPF()
-        frmLoanRecoveryOfGPF.Show()
-        frmLoanRecoveryOfGPF.Activate()
+        ShowMdiChild(frmLoanRecoveryOfGPF)
     End Sub
 
     Public Sub ShowNPSBallanceReportAll()
-        frmNPSBallenceReportAll.Show()
-        frmNPSBallenceReportAll.Activate()
+        ShowMdiChild(frmNPSBallenceReportAll)
     End Sub
 
     ''' <summary>
@@ -556,24 +549,20 @@ Module CommonLibrary
     Public Sub ShowPayBillForm(ByVal byteMonthNumber As Byte, ByVal intYear As Integer)
         frmPayBill.byteMonthNumber = byteMonthNumber
         frmPayBill.intYear = intYear
-        frmPayBill.Show()
-        frmPayBill.Activate()
+        ShowMdiChild(frmPayBill)
     End Sub
 
     Public Sub ShowPayBillStatement()
-        FrmPayBillStatement.Show()
-        FrmPayBillStatement.Activate()
+        ShowMdiChild(frmPayBillStatement)
     End Sub
 
     Public Sub ShowPayBillSummary()
-        frmPayBillSummary.Show()
-        frmPayBillSummary.Activate()
+        ShowMdiChild(frmPayBillSummary)
     End Sub
 
     Public Sub ShowPayRuleCreationForm(ByVal byteOperation As Byte)
         frmPayRuleCreation.byteOperation = byteOperation
-        frmPayRuleCreation.Show()
-        frmPayRuleCreation.Activate()
+        ShowMdiChild(frmPayRuleCreation)
     End Sub
 
     Public Sub ShowPaySlip()
@@ -582,8 +571,7 @@ Module CommonLibrary
     End Sub
 
     Public Sub ShowSalaryStatement()
-        frmSalaryStatement.Show()
-        frmSalaryStatement.Activate()
+        ShowMdiChild(frmSalaryStatement)
     End Sub
 
     Public Sub ShowTransferList()
@@ -618,8 +606,7 @@ Module CommonLibrary
 
     Public Sub ShowUserCreationForm(ByVal byteOperation As Byte)
         frmUserCreation.ByteOperation = byteOperation
-        frmUserCreation.Show()
-        frmUserCreation.Activate()
+        ShowMdiChild(frmUserCreation)
     End Sub
 
     ''' <summary>
@@ -629,8 +616,7 @@ Module CommonLibrary
     Private Sub ShowPostAmount(ByVal bytePostTo As Byte)
         If frmPostAmount.PostTo <> bytePostTo Then frmPostAmount.Close()
         frmPostAmount.PostTo = bytePostTo
-        frmPostAmount.Show()
-        frmPostAmount.Activate()
+        ShowMdiChild(frmPostAmount)
     End Sub
 
     Public Sub ShowPostAmtToGPF()
@@ -654,56 +640,46 @@ Module CommonLibrary
     End Sub
 
     Public Sub ShowCompositPostAmtn()
-        frmCompositPostAmount.Show()
-        frmCompositPostAmount.Activate()
+        ShowMdiChild(frmCompositPostAmount)
     End Sub
 
     Public Sub ShowChalanEntryGPF()
-        frmChalanEntryGPF.Show()
-        frmChalanEntryGPF.Activate()
+        ShowMdiChild(frmChalanEntryGPF)
     End Sub
 
     Public Sub ShowGPFInterestRateSettingForm(ByVal byteOperation As Byte)
         frmGPFInterestRateSetting.ByteOperation = byteOperation
-        frmGPFInterestRateSetting.Show()
-        frmGPFInterestRateSetting.Activate()
+        ShowMdiChild(frmGPFInterestRateSetting)
     End Sub
 
     Public Sub ShowNPSPreDetails()
-        frmNPSPreDetails.Show()
-        frmNPSPreDetails.Activate()
+        ShowMdiChild(frmNPSPreDetails)
     End Sub
 
     Public Sub ShowNPSBallanceReport()
-        frmNPSBallanceReport.Show()
-        frmNPSBallanceReport.Activate()
+        ShowMdiChild(frmNPSBallanceReport)
     End Sub
 
     Public Sub ShowForm_80()
-        frmForm80.Show()
-        frmForm80.Activate()
+        ShowMdiChild(frmForm80)
     End Sub
 
     Public Sub ShowPayBillMonthWiseReport()
-        frmPayBillMonthWiseReport.Show()
-        frmPayBillMonthWiseReport.Activate()
+        ShowMdiChild(frmPayBillMonthWiseReport)
     End Sub
 
     Public Sub ShowPayBillMonthWiseDetailReport()
-        frmPayBillMonthWiseDetailReport.Show()
-        frmPayBillMonthWiseDetailReport.Activate()
+        ShowMdiChild(frmPayBillMonthWiseDetailReport)
     End Sub
 
     Public Sub ShowDepartmentForm(ByVal byteOperation As Byte)
         frmDepartment.ByteOperation = byteOperation
-        frmDepartment.Show()
-        frmDepartment.Activate()
+        ShowMdiChild(frmDepartment)
     End Sub
 
     Public Sub ShowEmployeeDesignationForm(ByVal byteOperation As Byte)
         frmEmployeeDesignation.ByteOperation = byteOperation
-        frmEmployeeDesignation.Show()
-        frmEmployeeDesignation.Activate()
+        ShowMdiChild(frmEmployeeDesignation)
     End Sub
 
     ''' <summary>
@@ -712,30 +688,25 @@ Module CommonLibrary
     Public Sub ShowEmployeeEntryForm(ByVal byteOperation As Byte, ByVal lngEmpID As Long)
         frmEmployeeEntry.ByteOperation = byteOperation
         frmEmployeeEntry.EmpID = lngEmpID
-        frmEmployeeEntry.Show()
-        frmEmployeeEntry.Activate()
+        ShowMdiChild(frmEmployeeEntry)
     End Sub
 
     Public Sub ShowDeductionSettingForm(ByVal byteOperation As Byte)
         frmDeductionSetting.ByteOperation = byteOperation
-        frmDeductionSetting.Show()
-        frmDeductionSetting.Activate()
+        ShowMdiChild(frmDeductionSetting)
     End Sub
 
     Public Sub ShowSetupForm(ByVal byteOperation As Byte)
         frmSetup.ByteOperation = byteOperation
-        frmSetup.Show()
-        frmSetup.Activate()
+        ShowMdiChild(frmSetup)
     End Sub
 
     Public Sub ShowPayBandSettingForm()
-        frmPayBandSetting.Show()
-        frmPayBandSetting.Activate()
+        ShowMdiChild(frmPayBandSetting)
     End Sub
 
     Public Sub ShowIncrementInBasicPayForm()
-        frmIncrementInBasicPay.Show()
-        frmIncrementInBasicPay.Activate()
+        ShowMdiChild(frmIncrementInBasicPay)
     End Sub
 
     '--- Show subs of the forms written apart ---

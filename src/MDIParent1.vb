@@ -217,6 +217,7 @@ Public Class MDIParent1
     End Sub
 
     Private Sub ManagePhotographToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        frmImageManagement.MdiParent = Me
         frmImageManagement.Show()
     End Sub
 
@@ -230,12 +231,14 @@ Public Class MDIParent1
         End If
     End Sub
     Private Sub AutheniticationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutheniticationToolStripMenuItem.Click
+        frmServiceAuthentication.MdiParent = Me
         frmServiceAuthentication.Show()
     End Sub
     Private Sub UserManualToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UserManualToolStripMenuItem.Click
 
     End Sub
     Private Sub ImageManagementToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageManagementToolStripMenuItem.Click
+        frmImageManagement.MdiParent = Me
         frmImageManagement.Show()
     End Sub
     Private Sub mnEmployeeEntryForm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnEmployeeEntryForm.Click
@@ -323,6 +326,7 @@ Public Class MDIParent1
 
     Private Sub TSImageMngt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TSImageMngt.Click
         ' Same form as the Image Management entry under Utility.
+        frmImageManagement.MdiParent = Me
         frmImageManagement.Show()
     End Sub
 
@@ -390,6 +394,7 @@ Public Class MDIParent1
     End Sub
 
     Private Sub AboutProductToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutProductToolStripMenuItem.Click
+        frmAboutProduct.MdiParent = Me
         frmAboutProduct.Show()
     End Sub
 
@@ -419,10 +424,12 @@ Public Class MDIParent1
     End Sub
 
     Private Sub PayHistoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PayHistoryToolStripMenuItem.Click
+        frmPayHistoryOfEmployee.MdiParent = Me
         frmPayHistoryOfEmployee.Show()
     End Sub
 
     Private Sub AttendanceEntryOfEmployeeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AttendanceEntryOfEmployeeToolStripMenuItem.Click
+        frmAttendanceEntry.MdiParent = Me
         frmAttendanceEntry.Show()
     End Sub
 

@@ -45,9 +45,8 @@ Public Class GridTests
     <Fact>
     Public Sub ArrearSettingEditBoxLandsOnTheSeqNoCellReachedWithArrowKeys()
         FreshDatabase() : LoginAsAdmin() : SetAllBuiltPayHeads()
-        Dim f As New frmArrearBillSetting
-        f.Show()
-        f.MdiParent = Nothing : f.Show() ' its MDI parent, the main window, is not shown here
+        ShowArrearBillSettingForm(1)
+        Dim f = Application.OpenForms.OfType(Of frmArrearBillSetting)().Single()
         f.txtSeqNo.Text = "1" : f.cmbPayHeadID.Text = "Basic Pay [v1001]" : f.txtColumnWidth.Text = "1000"
         f.cmdAdd.PerformClick()
         Dim g = f.Grid

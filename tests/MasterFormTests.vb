@@ -11,8 +11,7 @@ Public Class MasterFormTests
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
-    ' The forms are MDI children of a main window that the tests never show, so a button cannot be
-    ' pressed with PerformClick: its events are raised as the control raises them.
+    ' A control's event is raised as the control raises it when used.
     Private Shared Sub Raise(c As Control, onEvent As String)
         c.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
@@ -87,7 +86,7 @@ Public Class MasterFormTests
         ShowDeductionSettingForm(1)
         Dim f = Opened(Of frmDeductionSetting)()
         Assert.Equal({"Employee ID Should Not be Blank."}, AnswerDialogs(Sub() Raise(f.cmdSave, "OnClick")))
-        f.txtEmpID.Text = "1" : Raise(f.txtEmpID, "OnLostFocus")
+        f.txtEmpID.Text = "1" : f.cmbPayRuleID.Focus() ' the ID is looked up as the box is left
         f.cmbPayRuleID.SelectedItem = "R1"
         Assert.Equal({"I.Tax"}, f.cmbDeductionHead.Items.Cast(Of String)())
         f.cmbDeductionHead.SelectedIndex = 0 : f.txtMonth3.Text = "500"

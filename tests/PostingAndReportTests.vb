@@ -12,8 +12,8 @@ Public Class PostingAndReportTests
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
-    ' Windows of the tests before are done with first (Mono still paints a closed MDI child while
-    ' their messages wait, and a message box shown meanwhile would close at once).
+    ' Windows of the tests before are done with first (a message box shown while their messages wait
+    ' would close at once).
     Private Shared Sub Fresh()
         Application.DoEvents()
         FreshDatabase() : LoginAsAdmin()
@@ -152,15 +152,9 @@ Public Class PostingAndReportTests
         ShowPayBillForm(7, 2025)
         Dim f = Opened(Of frmPayBill)()
         Click(f.cmdShowBill)
-        ' Save stops while the bill's grid is hidden, and it is while the main window is unshown
-        ' (showing it runs the licence checks and the login): Mono's visible flag of the main window
-        ' is set for the Save alone. Save opens the form again, on the bill of the current month.
-        Dim fldVisible As FieldInfo = GetType(Control).GetField("is_visible", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim frmMain As Form = f.MdiParent
+        ' Save opens the form again, on the bill of the current month.
         G__CUR_DATE = New Date(2025, 8, 10)
-        fldVisible.SetValue(frmMain, True)
         Click(f.cmdSave)
-        fldVisible.SetValue(frmMain, False)
         Opened(Of frmPayBill)().Close() : Application.DoEvents()
         Assert.Equal(18000.0, GetNetPayedAmount(5, 7, 2025))
     End Sub

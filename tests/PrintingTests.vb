@@ -6,8 +6,7 @@ Imports System.Reflection
 ' the cups-pdf queue PDF as the default printer, writing /var/spool/cups-pdf/<user>/).
 Public Class PrintingTests
 
-    ' The form is an MDI child of a main window that the tests never show, so its buttons are
-    ' clicked by raising their Click as the button does.
+    ' A button is clicked by raising its Click as the button does.
     Private Shared Sub Click(b As Button)
         GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
     End Sub
@@ -55,7 +54,17 @@ Public Class PrintingTests
         Dim f = ShowPayBill()
         Dim pages As Integer = 0
         AddHandler f.PD.PrintPage, Sub() pages += 1
-        AnswerDialogs(Sub() Click(f.cmdPrintPreview))
+        ' The preview is closed once it has drawn its pages, or after five seconds.
+        Dim ticks As Integer = 0
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       ticks += 1
+                                       Dim d = Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault()
+                                       If d IsNot Nothing AndAlso (pages > 0 OrElse ticks > 50) Then d.Close()
+                                   End Sub
+            timer.Start()
+            Click(f.cmdPrintPreview)
+        End Using
         Assert.True(pages > 0)
         f.Close()
     End Sub

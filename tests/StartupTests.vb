@@ -3,13 +3,9 @@ Imports System.Reflection
 ' The program's own start up to the login, and every form that its menus, toolbar and desktop open.
 Public Class StartupTests
 
-    ' As the program starts: MDIParent1 is shown, its Load shows frmMenu, whose Load opens the
-    ' database, runs the licence checks and asks for the login, answered here as ADMIN / a.
     Private Shared Function Start() As List(Of String)
-        FreshDatabase() : G__CONNECTION.Close()
-        G__CURRENT_UID = Nothing
-        BriraTo.My.MyProject.Forms.frmLogin.txtUserID.Text = "ADMIN" : BriraTo.My.MyProject.Forms.frmLogin.txtPassword.Text = "a"
-        Return AnswerDialogs(Sub() BriraTo.My.MyProject.Forms.MDIParent1.Show())
+        FreshDatabase()
+        Return LoginAsAdmin()
     End Function
 
     <Fact>
@@ -36,61 +32,59 @@ Public Class StartupTests
         Dim KeyDown = Sub(k As Keys) GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frms.frmMenu, {New KeyEventArgs(k)})
         Dim entries As New List(Of Tuple(Of String, Action))
         Dim Add = Sub(strForm As String, open As Action) entries.Add(Tuple.Create(strForm, open))
-        ' A form whose Load makes it a child of the main window is made one before it is shown: Mono
-        ' makes a new window for it in that Load, loads it a second time there, and keeps painting the
-        ' first window after the form closes (a disposed-object fault at every paint).
+        ' A form that the main window's own handler makes its child before showing it (as the Show subs do).
         Dim Child = Sub(strForm As String, open As Action) Add(strForm, Sub()
                                                                                CType(CallByName(frms, strForm, CallType.Get), Form).MdiParent = frms.MDIParent1
                                                                                open()
                                                                            End Sub)
         ' The posting form is opened on its posting beforehand, so that the Show sub keeps that child.
-        Dim Post = Sub(bytePostTo As Byte, open As Action) Child("frmPostAmount", Sub()
+        Dim Post = Sub(bytePostTo As Byte, open As Action) Add("frmPostAmount", Sub()
                                                                                        frms.frmPostAmount.PostTo = bytePostTo
                                                                                        open()
                                                                                    End Sub)
-        Child("frmUserCreation", Sub() ShowUserCreationForm(1))
-        Child("frmSetup", Sub() ShowSetupForm(1))
+        Add("frmUserCreation", Sub() ShowUserCreationForm(1))
+        Add("frmSetup", Sub() ShowSetupForm(1))
         Add("frmBackupSQLServer", Sub() frms.frmBackupSQLServer.Show())
         Add("frmRestoreToSQLServer", Sub() frms.frmRestoreToSQLServer.Show())
         Child("frmServiceAuthentication", Sub() frms.frmServiceAuthentication.Show())
         Child("frmImageManagement", Sub() frms.frmImageManagement.Show())
         Add("frmChangePassword", Sub() frms.frmChangePassword.Show())
-        Child("frmEmployeeEntry", Sub() ShowEmployeeEntryForm(1, 0))
-        Child("frmEmployeeDesignation", Sub() ShowEmployeeDesignationForm(1))
-        Child("frmDeductionSetting", Sub() ShowDeductionSettingForm(1))
-        Child("frmPayBill", Sub() ShowPayBillForm(0, 0))
-        Child("frmPayRuleCreation", Sub() ShowPayRuleCreationForm(1))
-        Child("frmEmployeesInPayRule", Sub() ShowEmployeesInPayRuleForm(1))
-        Child("frmGPFRegister", Sub() ShowGPFRegister())
-        Child("frmLoanOnGPF", Sub() ShowLoanOnGPF())
-        Child("frmLoanRecoveryOfGPF", Sub() ShowLoanRecoveryOfGPF())
-        Child("frmGPFRuleCreation", Sub() ShowGPFRuleCreationForm(1))
-        Child("frmFooterSettingGPFRegister", Sub() ShowGPFFooterHeadSettingForm(1))
-        Child("frmPayBandSetting", Sub() ShowPayBandSettingForm())
-        Child("frmIncrementInBasicPay", Sub() ShowIncrementInBasicPayForm())
-        Child("frmArrearBillSetting", Sub() ShowArrearBillSettingForm(1))
-        Child("frmArrearBill", Sub() ShowArrearPayBillForm())
+        Add("frmEmployeeEntry", Sub() ShowEmployeeEntryForm(1, 0))
+        Add("frmEmployeeDesignation", Sub() ShowEmployeeDesignationForm(1))
+        Add("frmDeductionSetting", Sub() ShowDeductionSettingForm(1))
+        Add("frmPayBill", Sub() ShowPayBillForm(0, 0))
+        Add("frmPayRuleCreation", Sub() ShowPayRuleCreationForm(1))
+        Add("frmEmployeesInPayRule", Sub() ShowEmployeesInPayRuleForm(1))
+        Add("frmGPFRegister", Sub() ShowGPFRegister())
+        Add("frmLoanOnGPF", Sub() ShowLoanOnGPF())
+        Add("frmLoanRecoveryOfGPF", Sub() ShowLoanRecoveryOfGPF())
+        Add("frmGPFRuleCreation", Sub() ShowGPFRuleCreationForm(1))
+        Add("frmFooterSettingGPFRegister", Sub() ShowGPFFooterHeadSettingForm(1))
+        Add("frmPayBandSetting", Sub() ShowPayBandSettingForm())
+        Add("frmIncrementInBasicPay", Sub() ShowIncrementInBasicPayForm())
+        Add("frmArrearBillSetting", Sub() ShowArrearBillSettingForm(1))
+        Add("frmArrearBill", Sub() ShowArrearPayBillForm())
         Post(1, AddressOf ShowPostAmtToGPF)
         Post(2, AddressOf ShowPostAmtToPersonal)
         Post(3, AddressOf ShowPostAmtToIncomeTax)
         Post(4, AddressOf ShowPostAmtToDeduction)
         Post(5, AddressOf ShowPostAmtToNPS)
-        Child("frmCompositPostAmount", Sub() ShowCompositPostAmtn())
-        Child("frmBonusBillSetting", Sub() ShowBonusBillSettingForm(1))
-        Child("frmBonusBil", Sub() ShowBonusPayBillForm())
-        Child("frmGPFInterestRateSetting", Sub() ShowGPFInterestRateSettingForm(1))
-        Child("frmDetailPayBillRegister", Sub() ShowDetailPayBillRegister())
-        Child("frmPayBillMonthWiseReport", Sub() ShowPayBillMonthWiseReport())
-        Child("frmPayBillMonthWiseDetailReport", Sub() ShowPayBillMonthWiseDetailReport())
-        Child("frmSalaryStatement", Sub() ShowSalaryStatement())
-        Child("frmForm80", Sub() ShowForm_80())
+        Add("frmCompositPostAmount", Sub() ShowCompositPostAmtn())
+        Add("frmBonusBillSetting", Sub() ShowBonusBillSettingForm(1))
+        Add("frmBonusBil", Sub() ShowBonusPayBillForm())
+        Add("frmGPFInterestRateSetting", Sub() ShowGPFInterestRateSettingForm(1))
+        Add("frmDetailPayBillRegister", Sub() ShowDetailPayBillRegister())
+        Add("frmPayBillMonthWiseReport", Sub() ShowPayBillMonthWiseReport())
+        Add("frmPayBillMonthWiseDetailReport", Sub() ShowPayBillMonthWiseDetailReport())
+        Add("frmSalaryStatement", Sub() ShowSalaryStatement())
+        Add("frmForm80", Sub() ShowForm_80())
         Add("frmGpfSlip", Sub() ShowGPFSlip())
         Add("frmPaySlip", Sub() ShowPaySlip())
         Add("frmDeductionSlip", Sub() ShowDeductionSlip())
         Add("frmListOfEmployee", Sub() ShowEmployeeListQuery())
         Child("frmAboutProduct", Sub() frms.frmAboutProduct.Show())
-        Child("frmPayBillSummary", Sub() ShowPayBillSummary())
-        Child("frmChalanEntryGPF", Sub() ShowChalanEntryGPF())
+        Add("frmPayBillSummary", Sub() ShowPayBillSummary())
+        Add("frmChalanEntryGPF", Sub() ShowChalanEntryGPF())
         Add("frmTransferListOfNetAmount", Sub() ShowTransferList())
         Add("frmTransferListOfDeductions", Sub() ShowTransferListofDeductions())
         Add("frmTransferListArrearNetAmount", Sub() ShowTransferListofArrearNetAmt())
@@ -99,16 +93,16 @@ Public Class StartupTests
         Add("frmTransferListOfBonusDeductions", Sub() ShowTransferListofBonusDeductions())
         Child("frmPayHistoryOfEmployee", Sub() frms.frmPayHistoryOfEmployee.Show())
         Child("frmAttendanceEntry", Sub() frms.frmAttendanceEntry.Show())
-        Child("frmDAHistory", Sub() ShowDAHistoryForm(1))
-        Child("FrmPayBillStatement", Sub() ShowPayBillStatement())
-        Child("frmDepartment", Sub() ShowDepartmentForm(1))
-        Child("frmDeptPaySummary", Sub() ShowDeptWiseSummary())
-        Child("frmDeductionDtLimit", Sub() ShowDeductionDtLimit())
-        Child("frmNPSPreDetails", Sub() ShowNPSPreDetails())
-        Child("frmNPSBallanceReport", Sub() ShowNPSBallanceReport())
-        Child("frmNPSBallenceReportAll", Sub() ShowNPSBallanceReportAll())
-        Child("frmGPFInterestAdjustment", Sub() ShowGPFInterestAdustment())
-        Child("frmGPFFinalPayment", Sub() ShowGPFFinalPayment())
+        Add("frmDAHistory", Sub() ShowDAHistoryForm(1))
+        Add("FrmPayBillStatement", Sub() ShowPayBillStatement())
+        Add("frmDepartment", Sub() ShowDepartmentForm(1))
+        Add("frmDeptPaySummary", Sub() ShowDeptWiseSummary())
+        Add("frmDeductionDtLimit", Sub() ShowDeductionDtLimit())
+        Add("frmNPSPreDetails", Sub() ShowNPSPreDetails())
+        Add("frmNPSBallanceReport", Sub() ShowNPSBallanceReport())
+        Add("frmNPSBallenceReportAll", Sub() ShowNPSBallanceReportAll())
+        Add("frmGPFInterestAdjustment", Sub() ShowGPFInterestAdustment())
+        Add("frmGPFFinalPayment", Sub() ShowGPFFinalPayment())
         Add("frmTerminalLock", Sub() frms.frmTerminalLock.ShowDialog())
         Add("frmDate", Sub() KeyDown(Keys.F2))
         Add("frmDeveloperPanel", Sub() KeyDown(Keys.F10 Or Keys.Control Or Keys.Shift Or Keys.Alt))
@@ -121,11 +115,11 @@ Public Class StartupTests
         Dim faults As New List(Of String)
         Dim strEntry As String = ""
         ' Mono hands an exception of a form's Load (and of a window's messages) to this event; unhandled,
-        ' it closes every window. Two are Mono's own (Fault lets them pass): a closed child's window
-        ' painted once more, and the null parent that Mono's MDI frame reads when it first places four of
-        ' the children (GPF register, arrear and bonus bills, pay history), after their Load.
+        ' it closes every window. One is Mono's own (Fault lets it pass): the null parent that Mono's MDI
+        ' frame reads when it first places four of the children (GPF register, arrear and bonus bills,
+        ' pay history), which close themselves in their Load.
         Dim Fault = Sub(ex As Exception)
-                        If TypeOf ex Is ObjectDisposedException OrElse ex.StackTrace.Contains("MdiWindowManager.FormLocationChangedHandler") Then Return
+                        If ex.StackTrace.Contains("MdiWindowManager.FormLocationChangedHandler") Then Return
                         faults.Add(strEntry & ": " & ex.ToString())
                     End Sub
         Dim onException As Threading.ThreadExceptionEventHandler = Sub(sender, e) Fault(e.Exception)

@@ -11,6 +11,10 @@ Public Module TestSupport
     ' in its own folder (BRIRATO_BUILD, as when several developers test at once on one machine) gets a
     ' database of its own, IntactPayRoll_v1_<folder>, through the ConnectionString.Txt beside it.
     Public Sub FreshDatabase()
+        ' A main window left open by a test before is closed with its children.
+        For Each f As Form In Application.OpenForms.OfType(Of MDIParent1)().ToList()
+            AnswerDialogs(Sub() f.Close())
+        Next
         Dim strFile As String = Path.Combine(BriraTo.My.MyProject.Application.Info.DirectoryPath, "ConnectionString.Txt")
         ' Under a test runner whose folder is the program's folder, give that folder the program's setting.
         If Not File.Exists(strFile) Then File.Copy(Path.Combine(Path.GetDirectoryName(GetType(DatabaseLibrary).Assembly.Location), "ConnectionString.Txt"), strFile)
@@ -40,12 +44,17 @@ Public Module TestSupport
         G__DATABASENAME = strDatabase
     End Sub
 
-    ' As frmLogin does after the administrator's user ID and password are accepted.
-    Public Sub LoginAsAdmin()
-        G__CURRENT_UID = "ADMIN"
-        G__CURRENT_UNAME = Trim(Scalar("Select U_Name From P_User Where U_ID='ADMIN'") & "")
-        G__CURRENT_UTYPE = "A"
-    End Sub
+    ' As the program starts: MDIParent1 is shown, its Load shows frmMenu, whose Load opens the database,
+    ' reads the environment, runs the licence checks and asks for the login, answered here as ADMIN / a.
+    ' The forms that the menus open are the main window's children. Returns the messages shown meanwhile.
+    Public Function LoginAsAdmin() As List(Of String)
+        Dim strDatabase As String = G__DATABASENAME ' the database of FreshDatabase, which OpenConnection names again
+        G__CONNECTION.Close()
+        G__CURRENT_UID = Nothing
+        BriraTo.My.MyProject.Forms.frmLogin.txtUserID.Text = "ADMIN" : BriraTo.My.MyProject.Forms.frmLogin.txtPassword.Text = "a"
+        LoginAsAdmin = AnswerDialogs(Sub() BriraTo.My.MyProject.Forms.MDIParent1.Show())
+        G__DATABASENAME = strDatabase
+    End Function
 
     ' Runs action on this thread; each modal window (MsgBox or dialog) shown meanwhile is closed by pressing
     ' its button whose text is answer (else OK, else the first button); a window still open a second after
