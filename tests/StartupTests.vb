@@ -32,11 +32,8 @@ Public Class StartupTests
         Dim KeyDown = Sub(k As Keys) GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frms.frmMenu, {New KeyEventArgs(k)})
         Dim entries As New List(Of Tuple(Of String, Action))
         Dim Add = Sub(strForm As String, open As Action) entries.Add(Tuple.Create(strForm, open))
-        ' A form that the main window's own handler makes its child before showing it (as the Show subs do).
-        Dim Child = Sub(strForm As String, open As Action) Add(strForm, Sub()
-                                                                               CType(CallByName(frms, strForm, CallType.Get), Form).MdiParent = frms.MDIParent1
-                                                                               open()
-                                                                           End Sub)
+        ' An entry that the main window's own handler opens (the menus stay disabled by the licence checks).
+        Dim Menu = Sub(strHandler As String) GetType(MDIParent1).GetMethod(strHandler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frms.MDIParent1, {Nothing, EventArgs.Empty})
         ' The posting form is opened on its posting beforehand, so that the Show sub keeps that child.
         Dim Post = Sub(bytePostTo As Byte, open As Action) Add("frmPostAmount", Sub()
                                                                                        frms.frmPostAmount.PostTo = bytePostTo
@@ -46,8 +43,8 @@ Public Class StartupTests
         Add("frmSetup", Sub() ShowSetupForm(1))
         Add("frmBackupSQLServer", Sub() frms.frmBackupSQLServer.Show())
         Add("frmRestoreToSQLServer", Sub() frms.frmRestoreToSQLServer.Show())
-        Child("frmServiceAuthentication", Sub() frms.frmServiceAuthentication.Show())
-        Child("frmImageManagement", Sub() frms.frmImageManagement.Show())
+        Add("frmServiceAuthentication", Sub() Menu("AutheniticationToolStripMenuItem_Click"))
+        Add("frmImageManagement", Sub() Menu("ImageManagementToolStripMenuItem_Click"))
         Add("frmChangePassword", Sub() frms.frmChangePassword.Show())
         Add("frmEmployeeEntry", Sub() ShowEmployeeEntryForm(1, 0))
         Add("frmEmployeeDesignation", Sub() ShowEmployeeDesignationForm(1))
@@ -82,7 +79,7 @@ Public Class StartupTests
         Add("frmPaySlip", Sub() ShowPaySlip())
         Add("frmDeductionSlip", Sub() ShowDeductionSlip())
         Add("frmListOfEmployee", Sub() ShowEmployeeListQuery())
-        Child("frmAboutProduct", Sub() frms.frmAboutProduct.Show())
+        Add("frmAboutProduct", Sub() Menu("AboutProductToolStripMenuItem_Click"))
         Add("frmPayBillSummary", Sub() ShowPayBillSummary())
         Add("frmChalanEntryGPF", Sub() ShowChalanEntryGPF())
         Add("frmTransferListOfNetAmount", Sub() ShowTransferList())
@@ -91,8 +88,8 @@ Public Class StartupTests
         Add("frmTransferListOfArrearDeductions", Sub() ShowTransferListofArrearDeductions())
         Add("frmTransferListBonusNetAmount", Sub() ShowTransferListofBonusNetAmt())
         Add("frmTransferListOfBonusDeductions", Sub() ShowTransferListofBonusDeductions())
-        Child("frmPayHistoryOfEmployee", Sub() frms.frmPayHistoryOfEmployee.Show())
-        Child("frmAttendanceEntry", Sub() frms.frmAttendanceEntry.Show())
+        Add("frmPayHistoryOfEmployee", Sub() Menu("PayHistoryToolStripMenuItem_Click"))
+        Add("frmAttendanceEntry", Sub() Menu("AttendanceEntryOfEmployeeToolStripMenuItem_Click"))
         Add("frmDAHistory", Sub() ShowDAHistoryForm(1))
         Add("FrmPayBillStatement", Sub() ShowPayBillStatement())
         Add("frmDepartment", Sub() ShowDepartmentForm(1))
@@ -119,7 +116,7 @@ Public Class StartupTests
         ' frame reads when it first places four of the children (GPF register, arrear and bonus bills,
         ' pay history), which close themselves in their Load.
         Dim Fault = Sub(ex As Exception)
-                        If ex.StackTrace.Contains("MdiWindowManager.FormLocationChangedHandler") Then Return
+                        If ex.ToString().Contains("MdiWindowManager.FormLocationChangedHandler") Then Return
                         faults.Add(strEntry & ": " & ex.ToString())
                     End Sub
         Dim onException As Threading.ThreadExceptionEventHandler = Sub(sender, e) Fault(e.Exception)
