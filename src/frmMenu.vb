@@ -121,6 +121,8 @@ Public Class frmMenu
                 Catch ex As Exception
                 End Try
                 MDIParent1.BlockUnauthorisedServices()
+                ' G__CONNECTION is closed after the last query in this method.
+                G__CONNECTION.Close()
                 ' The menus are disabled when the working year reaches the decrypted Trans_LT
                 ' year. The form stays open.
                 If Year(G__CUR_DATE) >= Trans_LT_Year Then

@@ -104,9 +104,16 @@ Public Module TestSupport
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
-    ' One value read through the program's connection (its OleDb stand-in): Nothing when there is no row.
+    ' One value read through a connection of the tests' own on the program's ConString (its OleDb stand-in):
+    ' Nothing when there is no row.
     Public Function Scalar(ByVal sql As String) As Object
-        Dim cmd As Object = Activator.CreateInstance(GetType(DatabaseLibrary).Assembly.GetType("System.Data.OleDb.OleDbCommand"), sql, G__CONNECTION)
-        Return cmd.ExecuteScalar()
+        Dim con As Object = Activator.CreateInstance(G__CONNECTION.GetType())
+        con.ConnectionString = ConString
+        con.Open()
+        Try
+            Return Activator.CreateInstance(GetType(DatabaseLibrary).Assembly.GetType("System.Data.OleDb.OleDbCommand"), sql, con).ExecuteScalar()
+        Finally
+            con.Close()
+        End Try
     End Function
 End Module
