@@ -45,8 +45,16 @@ Public Class frmCompositPostAmount
         FillGrid()
     End Sub
 
+    ''' <summary>
+    ''' Only the deduction column goes by the head: a head posted under the reference shows its amounts,
+    ''' otherwise the amounts typed stay, as frmPostAmount keeps its amount.
+    ''' </summary>
     Private Sub txtHeadDesc_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHeadDesc.LostFocus
-        FillGrid()
+        Dim i As Integer, strAmt As String
+        For i = 1 To Grid.Rows - 1
+            strAmt = PostedAmount("PS_DeductionPostedAmount", Val(Grid.TextMatrix(i, 1)))
+            If strAmt <> "" Then Grid.TextMatrix(i, 6) = strAmt
+        Next
     End Sub
 
     ''' <summary>
@@ -118,6 +126,11 @@ Public Class frmCompositPostAmount
             Grid.Rows = Grid.Rows + 1 : i = i + 1
         End While
         If Grid.Rows > 2 Then Grid.Rows = Grid.Rows - 1
+        ' A saved reference shows the month its postings are under, so saving it again keeps that month.
+        Cmd = New OleDbCommand("Select P_Year,P_Mon From PS_GPFPostedAmount Where ReferenceID=? Union Select P_Year,P_Mon From PS_CashPostedAmount Where ReferenceID=? Union Select P_Year,P_Mon From PS_IncomeTaxPostedAmt Where ReferenceID=? Union Select P_Year,P_Mon From PS_DeductionPostedAmount Where ReferenceID=? Union Select P_Year,P_Mon From PS_NPSPostedAmount Where ReferenceID=?", Cn)
+        For i = 1 To 5 : Cmd.Parameters.AddWithValue("?", Trim(cmbReferenceID.Text)) : Next
+        Dr = Cmd.ExecuteReader
+        If Dr.Read Then dtPostOn.Value = New Date(Dr.GetInt16(0), Dr.GetInt16(1), 1)
         Cn.Close()
     End Sub
 

@@ -90,6 +90,38 @@ Public Class PostingAndReportTests
     End Sub
 
     <Fact>
+    Public Sub CompositPostAmountKeepsTheMonthOfASavedReference()
+        Fresh() : AddEmployee(5, "Amal Roy")
+        ShowCompositPostAmtn()
+        Dim f = Opened(Of frmCompositPostAmount)()
+        f.cmbReferenceID.Text = "Bonus 2025_1" : f.dtPostOn.Value = New Date(2025, 10, 1)
+        f.Grid.TextMatrix(1, 3) = "300"
+        Click(f.cmdSave) : f.Close()
+        ShowCompositPostAmtn()
+        f = Opened(Of frmCompositPostAmount)()
+        f.cmbReferenceID.SelectedItem = "Bonus 2025_1"
+        Assert.Equal("Oct-2025", f.dtPostOn.Value.ToString("MMM-yyyy"))
+        Click(f.cmdSave)
+        Assert.Equal(300.0, GetGPFPostedAmtToEmployee("Bonus 2025_1", 5, 2025, 10))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CompositPostAmountKeepsTheTypedAmountsWhenTheHeadIsGiven()
+        Fresh() : AddEmployee(5, "Amal Roy")
+        ShowCompositPostAmtn()
+        Dim f = Opened(Of frmCompositPostAmount)()
+        f.cmbReferenceID.Text = "Bonus 2025_1" : f.dtPostOn.Value = New Date(2025, 10, 1)
+        f.Grid.TextMatrix(1, 3) = "300" : f.Grid.TextMatrix(1, 6) = "250"
+        Assert.Equal({"Deduction Head Should Not be Blank."}, Click(f.cmdSave))
+        f.txtHeadDesc.Text = "Festival Adv." : Leave(f.txtHeadDesc)
+        Click(f.cmdSave)
+        Assert.Equal(300.0, GetGPFPostedAmtToEmployee("Bonus 2025_1", 5, 2025, 10))
+        Assert.Equal(250.0, GetDeductionPostedAmtToEmployee("Bonus 2025_1", "Festival Adv.", 5, 2025, 10))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub ChalanEntryGivesTheGPFRegisterItsChalanAndAmount()
         Fresh() : AddEmployee(5, "Amal Roy")
         Scalar("Insert Into PS_GPFPostedAmount (ReferenceID,EmpID,P_Year,P_Mon,Amount,Comments) Values ('AR-1',5,2025,7,900,'')")
