@@ -20,7 +20,11 @@ Public Class frmColumnSetting
         rd = cmd.ExecuteReader
         Grid.RowCount = 0
         While rd.Read
-            Grid.Rows.Add(Trim(rd(2) & ""), Trim(rd(0) & ""), Trim(rd(1) & ""), Val(rd(4) & ""), Trim(rd(3) & "") = "Y", Trim(rd(5) & "") = "Y", Trim(rd(6) & ""), Trim(rd(7) & ""))
+            ' One row per head ID (the first read), put after the rows whose sequence number is not
+            ' greater, so the rows stand in sequence-number order (numerically).
+            If Not Grid.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells(1).Value = Trim(rd(0) & "")) Then
+                Grid.Rows.Insert(Grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) Val(r.Cells(0).Value) <= Val(rd(2) & "")), Trim(rd(2) & ""), Trim(rd(0) & ""), Trim(rd(1) & ""), Val(rd(4) & ""), Trim(rd(3) & "") = "Y", Trim(rd(5) & "") = "Y", Trim(rd(6) & ""), Trim(rd(7) & ""))
+            End If
         End While
         cmd = Nothing
         rd = Nothing

@@ -1639,8 +1639,8 @@ Public Class frmPayBill
     End Function
 
     ''' <summary>
-    ''' Returns the number of attendance rows already saved for the month plus 1, which is the next
-    ''' Sr. No.
+    ''' Returns the number of attendance rows already saved with the month's pay bills (not the
+    ''' 'ForNewBill' rows of Attendance Entry) plus 1, which is the next Sr. No.
     ''' </summary>
     Private Function GetNewBillStartSrNo() As Integer
         Dim MyConn As Object = New OleDbConnection
@@ -1651,7 +1651,7 @@ Public Class frmPayBill
             .ConnectionString = ConString
             .open()
         End With
-        MyCom = New OleDbCommand("Select Count(*) From PS_PayBillEmpDetails Where P_Year=? And P_Mon=?", MyConn)
+        MyCom = New OleDbCommand("Select Count(*) From PS_PayBillEmpDetails Where P_Year=? And P_Mon=? And PayBillID<>'ForNewBill'", MyConn)
         MyCom.Parameters.Add(New OleDbParameter("@P_Year", txtYear.Text))
         MyCom.Parameters.Add(New OleDbParameter("@P_Mon", GetMonthNumber(cmbMonth.Text)))
         MyRead = MyCom.ExecuteReader

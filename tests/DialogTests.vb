@@ -158,4 +158,55 @@ Public Class DialogTests
         Assert.Equal({"5", "15"}, {f.Grid.TextMatrix(6, 4), f.Grid.TextMatrix(6, 2)})
         f.Close()
     End Sub
+
+    ' Employee 5 (basic 20000) in pay rule R1, whose heads are stored in head-ID order with
+    ' sequence numbers that sort otherwise (as text, 10 and 11 would come before 2).
+    Private Shared Sub AddPayRule()
+        SetAllBuiltPayHeads() : G__STARTMONTHOFYEAR = 3 : G__CUR_DATE = New Date(2025, 8, 10)
+        Scalar("Insert Into PS_Employee (Emp_ID,Emp_Name,Designation,Address,Category,BasicPay,DOR,IsActive) Values (5,'Amal Roy','Clerk','Town','Staff',20000,'2050-01-31','Y')")
+        Scalar("Insert Into PS_PayRule (PayRuleID,PayBillTitle,IsActive,IsGPFFeature,GFPHead,LoanRecoveryHead,TDSDeductionHead,NetAmountHead) Values ('R1','Pay Bill','Y','N','','','','Net')")
+        Scalar("Insert Into PS_PayRule_PayHeads (PayRuleID,PayHeadID,PH_Title,PH_SeqNo,IsPrintInPayBill,IsPrintHeadTotal,IsRoundOff,IsEffectedOnAttendance,ColumnWidth,PHHeadType,Expression) Values " &
+               "('R1','Basic Pay [v1001]','Basic Pay',2,'Y','Y','N','N',1000,'NI_',''),('R1','DA','D.A.',10,'Y','Y','N','N',1000,'NI_','Basic Pay [v1001]*50/100')," &
+               "('R1','Employee Name','Name',1,'Y','N','N','N',2000,'S__',''),('R1','Net','Net Pay',11,'Y','Y','N','N',1000,'NS_','Basic Pay [v1001]+DA')")
+        Scalar("Insert Into PS_PayRule_Employee (PayRuleID,Emp_ID,SeqNo) Values ('R1',5,1)")
+    End Sub
+
+    ' The head IDs of a bill or register grid's columns, from its first head column (6) on.
+    Private Shared Function HeadColumns(g As AxMSFlexGridLib.AxMSFlexGrid) As String()
+        Return Enumerable.Range(6, g.Cols - 6).Select(Function(c) g.TextMatrix(0, c)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PayBillLaysOutAndSavesItsColumnsInThePayRulesSequence()
+        FreshDatabase() : LoginAsAdmin() : AddPayRule()
+        ' Attendance Entry's row for the month's next bill does not count as a billed employee.
+        Scalar("Insert Into PS_PayBillEmpDetails (EmpID,P_Year,P_Mon,PayBillID,SeqNo,DaysInMonth,DaysPresent) Values (5,2025,7,'ForNewBill',1,31,31)")
+        ShowPayBillForm(7, 2025)
+        Dim f = Application.OpenForms.OfType(Of frmPayBill).Single()
+        AnswerDialogs(Sub() Click(f.cmdShowBill))
+        Assert.Equal({"Employee Name", "Basic Pay [v1001]", "DA", "Net"}, HeadColumns(f.Grid))
+        Assert.Equal({"1", "Amal Roy", "30,000.00"}, {f.Grid.TextMatrix(6, 5), f.Grid.TextMatrix(6, 6), f.Grid.TextMatrix(6, 9)})
+        AnswerDialogs(Sub() Click(f.cmdSave), "Yes")
+        Application.OpenForms.OfType(Of frmPayBill).Last().Close()
+        Assert.Equal("Employee Name,Basic Pay [v1001],DA,Net", Scalar("Select String_Agg(PayHeadID, ',' Order By PH_SeqNo) From PS_PayBillHeadDetails"))
+    End Sub
+
+    <Fact>
+    Public Sub DetailPayBillRegisterListsEachHeadOnceOverSeveralPayBills()
+        FreshDatabase() : LoginAsAdmin() : AddPayRule()
+        For Each bytMonth As Byte In {6, 7, 8}
+            ShowPayBillForm(bytMonth, 2025)
+            Dim b = Application.OpenForms.OfType(Of frmPayBill).Single()
+            AnswerDialogs(Sub() Click(b.cmdShowBill))
+            AnswerDialogs(Sub() Click(b.cmdSave), "Yes")
+            Application.OpenForms.OfType(Of frmPayBill).Last().Close() : Application.DoEvents()
+        Next
+        ShowDetailPayBillRegister()
+        Dim f = Application.OpenForms.OfType(Of frmDetailPayBillRegister).Single()
+        f.txtYear.Text = "2025"
+        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtYear, {EventArgs.Empty})
+        ' The register takes the heads with amounts saved: the name head has none.
+        Assert.Equal({"Basic Pay [v1001]", "DA", "Net"}, HeadColumns(f.Grid))
+        f.Close()
+    End Sub
 End Class
