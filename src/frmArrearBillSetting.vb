@@ -173,6 +173,7 @@ Public Class frmArrearBillSetting
             CmbPayHeadType.Enabled = False
         Else
             CmbPayHeadType.Enabled = True
+            txtExpression.Enabled = True
         End If
     End Sub
 

@@ -155,7 +155,7 @@ Public Class frmFooterSettingGPFRegister
         ElseIf Trim(txtColumnWidth.Text) = "" Then
             MsgBox("Column Width Should Not Be Blank.", MsgBoxStyle.Critical)
             txtColumnWidth.Focus()
-        ElseIf Not IsBuiltInGPFHead(cmbGPFHeadID.Text) And Trim(txtExpression.Text) = "" Then
+        ElseIf Not IsBuiltInGPFFooterHead(cmbGPFHeadID.Text) And Trim(txtExpression.Text) = "" Then
             MsgBox("Expression Should Not Be Blank.", MsgBoxStyle.Critical)
             txtExpression.Focus()
         Else
@@ -171,7 +171,7 @@ Public Class frmFooterSettingGPFRegister
                 Exit Sub
             End If
 
-            If Not IsBuiltInGPFHead(cmbGPFHeadID.Text) Then
+            If Not IsBuiltInGPFFooterHead(cmbGPFHeadID.Text) Then
                 'Note:-Check Expression or formula validation.
                 If Not IsExpressionRight(txtExpression.Text) Then
                     MsgBox("Wrong Expression/Formula.", MsgBoxStyle.Critical)
@@ -207,7 +207,7 @@ Public Class frmFooterSettingGPFRegister
         ElseIf Trim(txtColumnWidth.Text) = "" Then
             MsgBox("Column Width Should Not Be Blank.", MsgBoxStyle.Critical)
             txtColumnWidth.Focus()
-        ElseIf Not IsBuiltInGPFHead(cmbGPFHeadID.Text) And Trim(txtExpression.Text) = "" Then
+        ElseIf Not IsBuiltInGPFFooterHead(cmbGPFHeadID.Text) And Trim(txtExpression.Text) = "" Then
             MsgBox("Expression Should Not Be Blank.", MsgBoxStyle.Critical)
             txtExpression.Focus()
         Else
@@ -224,7 +224,7 @@ Public Class frmFooterSettingGPFRegister
                 Exit Sub
             End If
 
-            If Not IsBuiltInGPFHead(cmbGPFHeadID.Text) Then
+            If Not IsBuiltInGPFFooterHead(cmbGPFHeadID.Text) Then
                 'Note:-Check Expression or formula validation.
                 If Not IsExpressionRight(txtExpression.Text) Then
                     MsgBox("Wrong Expression/Formula.", MsgBoxStyle.Critical)

@@ -187,6 +187,7 @@ Public Class frmPayRuleCreation
             CmbPayHeadType.Enabled = False
         Else
             CmbPayHeadType.Enabled = True
+            txtExpression.Enabled = True
         End If
     End Sub
 
