@@ -145,4 +145,49 @@ Public Class MasterFormTests
         Opened(Of frmIncrementInBasicPay)().Close()
     End Sub
 
+    ' On a form of pay heads: the built-in Basic Pay is chosen and added (its formula box is cleared
+    ' and locked), then a head of the user's own is typed and left, and given a formula.
+    Private Shared Sub AddFormulaHeadAfterBuiltInHead(f As Form, intFormulaCol As Integer)
+        Dim c As Func(Of String, Control) = Function(strName) f.Controls.Find(strName, True)(0)
+        CType(c("CmbPayHeadType"), ComboBox).SelectedItem = "Income" ' Basic Pay's own type: a change of type would unlock the box
+        c("txtSeqNo").Text = "1" : CType(c("cmbPayHeadID"), ComboBox).SelectedItem = "Basic Pay [v1001]" : c("txtColumnWidth").Text = "900"
+        Assert.False(c("txtExpression").Enabled)
+        Assert.Empty(AnswerDialogs(Sub() Raise(c("cmdAdd"), "OnClick")))
+        c("txtSeqNo").Text = "2" : c("cmbPayHeadID").Text = "DA" : Raise(c("cmbPayHeadID"), "OnLostFocus")
+        Assert.True(c("txtExpression").Enabled)
+        c("txtExpression").Text = "Basic Pay [v1001]*38/100"
+        Assert.Empty(AnswerDialogs(Sub() Raise(c("cmdAdd"), "OnClick")))
+        Dim grid = CType(c("Grid"), AxMSFlexGridLib.AxMSFlexGrid)
+        Assert.Equal({"DA", "Basic Pay [v1001]*38/100"}, {grid.get_TextMatrix(2, 6), grid.get_TextMatrix(2, intFormulaCol)})
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AHeadWithAFormulaCanFollowABuiltInHead()
+        FreshDatabase() : LoginAsAdmin()
+        ShowPayRuleCreationForm(1)
+        AddFormulaHeadAfterBuiltInHead(Opened(Of frmPayRuleCreation)(), 14)
+        ShowArrearBillSettingForm(1)
+        AddFormulaHeadAfterBuiltInHead(Opened(Of frmArrearBillSetting)(), 15)
+    End Sub
+
+    <Fact>
+    Public Sub BuiltInGPFFooterHeadIsAddedAndIsInTheRegistersFooter()
+        FreshDatabase() : LoginAsAdmin()
+        Scalar("Insert Into PS_GPFRule (GPFRuleID) Values ('G1')")
+        Scalar("Insert Into PS_GPFRule_GPFHeads (GPFRuleID,GPFHeadID,GPFHead_Title,GPFHead_SeqNo,IsPrintInGPGRegister,IsPrintHeadTotal,IsRoundOff,ColumnWidth,Expression) Values ('G1','Subscription','Subscription',1,'Y','N','N',900,'<Blank Head>')")
+        ShowGPFFooterHeadSettingForm(1)
+        Dim f = Opened(Of frmFooterSettingGPFRegister)()
+        f.cmbGPFRuleID.SelectedItem = "G1"
+        f.txtSeqNo.Text = "1" : f.cmbGPFHeadID.SelectedItem = "GPF_%" : f.txtGPFHeadTitle.Text = "GPF %" : f.txtColumnWidth.Text = "900"
+        Assert.False(f.txtExpression.Enabled)
+        Assert.Empty(AnswerDialogs(Sub() Raise(f.cmdAdd, "OnClick")))
+        AnswerDialogs(Sub() Raise(f.cmdSave, "OnClick"), "Yes")
+        Opened(Of frmFooterSettingGPFRegister)().Close()
+        Assert.Empty(AnswerDialogs(Sub() ShowGPFRegister()))
+        Dim r = Opened(Of frmGPFRegister)()
+        Assert.Equal({"GPF_%", "A", "GPF %"}, {r.Grid1.get_TextMatrix(0, 6), r.Grid1.get_TextMatrix(4, 6), r.Grid1.get_TextMatrix(5, 6)})
+        r.Close()
+    End Sub
+
 End Class
