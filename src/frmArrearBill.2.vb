@@ -343,6 +343,7 @@ Partial Public Class frmArrearBill
                     Grid.CellFontBold = True
                 End If
             Next iCols
+            iColNetAmt = 0 : iColGPF = 0 : iColTax = 0 : iColCash = 0 : iColEduCess = 0 : iColTotTax = 0 : iColEPF = 0 : iColNPS = 0
             ' Only Total ("T") columns are matched against the configured special heads. If two
             ' configured IDs are equal, the earlier ElseIf branch takes the column.
             For iCols = Grid.FixedCols To Grid.Cols - 1

@@ -82,9 +82,10 @@ Partial Public Class frmArrearBill
         TxtTemp.BringToFront()
     End Sub
     Private Sub Grid_EnterCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Grid.EnterCell
-        ' A cell is editable only outside the last row, when header row 6 of its column is "M" and
-        ' either row 0 holds the income tax, GPF or cash head ID or row 4 starts with "ND".
-        If (Grid.Row < Grid.Rows - 1) And Trim(Grid.TextMatrix(6, Grid.Col)) = "M" And (Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strIncomeTaxHeadID) Or Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strGPFHeadID) Or Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strCashHeadID) Or Mid(Trim(Grid.TextMatrix(4, Grid.Col)), 1, 2) = "ND") Then
+        ' A cell is editable only below the fixed rows and outside the last row, when header row 6
+        ' of its column is "M" and either row 0 holds the income tax, GPF or cash head ID or row 4
+        ' starts with "ND".
+        If (Grid.Row >= Grid.FixedRows) And (Grid.Row < Grid.Rows - 1) And Trim(Grid.TextMatrix(6, Grid.Col)) = "M" And (Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strIncomeTaxHeadID) Or Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strGPFHeadID) Or Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strCashHeadID) Or Mid(Trim(Grid.TextMatrix(4, Grid.Col)), 1, 2) = "ND") Then
             TxtTemp.Visible = True
             SetText()
             ' Visible is set before Text so the TextChanged that follows also recalculates the
@@ -97,7 +98,7 @@ Partial Public Class frmArrearBill
 
         ' This uses the same column test as EnterCell, minus the last-row check, and rewrites the
         ' cell with 2 decimals, so values typed as "1200" are stored as formatted numbers.
-        If Trim(Grid.TextMatrix(6, Grid.Col)) = "M" And (Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strIncomeTaxHeadID) Or Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strGPFHeadID) Or Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strCashHeadID) Or Mid(Trim(Grid.TextMatrix(4, Grid.Col)), 1, 2) = "ND") Then
+        If (Grid.Row >= Grid.FixedRows) And Trim(Grid.TextMatrix(6, Grid.Col)) = "M" And (Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strIncomeTaxHeadID) Or Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strGPFHeadID) Or Trim(Grid.TextMatrix(0, Grid.Col)) = Trim(strCashHeadID) Or Mid(Trim(Grid.TextMatrix(4, Grid.Col)), 1, 2) = "ND") Then
             Grid.TextMatrix(Grid.Row, Grid.Col) = FormatNum(DeformatNum(Grid.TextMatrix(Grid.Row, Grid.Col)), 2)
         End If
 
