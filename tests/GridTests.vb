@@ -60,4 +60,41 @@ Public Class GridTests
         f.Close()
     End Sub
 
+    ' An arrear bill of D.A. at 14% from July 2025 over pay bills of July to September 2025 at 10%, its
+    ' difference all to G.P.F.: header row 5, and each employee's ID and totals of due, drawn,
+    ' difference and G.P.F.
+    <Fact>
+    Public Sub ArrearBillWithAGPFHeadShowsSavesAndOpensAgainAsOldBill()
+        FreshDatabase() : LoginAsAdmin() : SetAllBuiltPayHeads() : G__STARTMONTHOFYEAR = 3
+        Scalar("Insert Into PS_Employee (Emp_ID,Emp_Name,Designation,Address,Category,BasicPay,GPF_PER,IsGlobalDA,DA_Percentage,DOR,IsActive) Values (5,'Amal Roy','Clerk','Town','Staff',20000,0,'N',10,'2050-01-31','Y'),(7,'Tara Sen','Clerk','Town','Staff',30000,0,'N',10,'2050-01-31','Y')")
+        Scalar("Insert Into PS_PayRule (PayRuleID,PayBillTitle,IsActive,IsGPFFeature,GFPHead,LoanRecoveryHead,TDSDeductionHead,NetAmountHead) Values ('R1','Pay Bill','Y','N','','','','DA [v1001]')")
+        Scalar("Insert Into PS_PayRule_PayHeads (PayRuleID,PayHeadID,PH_Title,PH_SeqNo,IsPrintInPayBill,IsPrintHeadTotal,IsRoundOff,IsEffectedOnAttendance,ColumnWidth,PHHeadType,Expression) Values ('R1','DA [v1001]','D.A.',1,'Y','Y','N','N',1000,'NI_','')")
+        Scalar("Insert Into PS_PayRule_Employee (PayRuleID,Emp_ID,SeqNo) Values ('R1',5,1),('R1',7,2)")
+        For m As Byte = 7 To 9
+            ShowPayBillForm(m, 2025)
+            Dim p = Application.OpenForms.OfType(Of frmPayBill).Single()
+            AnswerDialogs(Sub() p.cmdShowBill.PerformClick()) : AnswerDialogs(Sub() p.cmdSave.PerformClick(), "Yes")
+            Application.OpenForms.OfType(Of frmPayBill).Single().Close() : Application.DoEvents()
+        Next
+        Scalar("Insert Into PS_DAHistory (EffectiveYear,EffectiveMonth,DARate) Values (2025,7,14)")
+        Scalar("Insert Into PS_ArrearSettingHead (ArrearFormatID,ArrearBillTitle,IsActive,NetAmtHeadID,DistIncomeTaxHID,DistGPFHID,DistCashHID,DistEduCess,DistTotTax,DistEPF,DistNPS) Values ('DA-14','D.A. Arrear','Y','Diff','','GPF','','','','','')")
+        Scalar("Insert Into PS_ArrearBillSetting (ArrearFormatID,PayHeadID,PH_Title,PH_SeqNo,IsPrintInPayBill,IsPrintHeadTotal,IsRoundOff,IsEffectedOnAttendance,ColumnWidth,PHHeadType,Due_Drawn,Expression) Values " &
+               "('DA-14','DADue','D.A. Due',1,'Y','Y','N','N',1000,'NI_','Due','Basic Pay [v1001]*DA Rate [v1]/100'),('DA-14','DADrawn','D.A. Drawn',2,'Y','Y','N','N',1000,'NI_','Drawn','DA [v1001]')," &
+               "('DA-14','Diff','Difference',3,'Y','Y','N','N',1000,'NI_','None','DADue-DADrawn'),('DA-14','GPF','G.P.F.',4,'Y','Y','N','N',1000,'ND_','Due','Diff')")
+        Dim Shown = Function(f As frmArrearBill) {String.Join(" ", Enumerable.Range(10, 16).Select(Function(c) f.Grid.TextMatrix(5, c)))}.Concat(
+            {10, 11}.Select(Function(r) String.Join(" ", {4, 13, 17, 21, 25}.Select(Function(c) f.Grid.TextMatrix(r, c)))).OrderBy(Function(s) s))
+        Dim expected = {"Due Due Due Due Drawn Drawn Drawn Drawn None None None . Due Due Due Due", "5 8,400.00 6,000.00 2,400.00 2,400.00", "7 12,600.00 9,000.00 3,600.00 3,600.00"}
+        ShowArrearPayBillForm()
+        Dim a = Application.OpenForms.OfType(Of frmArrearBill).Single()
+        a.dtBillFrom.Value = New Date(2025, 7, 1) : a.dtBillTo.Value = New Date(2025, 9, 1)
+        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(a.dtBillFrom, {EventArgs.Empty})
+        a.cmdShowBill.PerformClick()
+        Assert.Equal(expected, Shown(a))
+        Assert.Empty(AnswerDialogs(Sub() a.cmdSave.PerformClick(), "Yes").Where(Function(s) Not s.StartsWith("Do you want")))
+        a = Application.OpenForms.OfType(Of frmArrearBill).Single()
+        a.rbOldBill.Checked = True : a.cmdShowBill.PerformClick()
+        Assert.Equal(expected, Shown(a))
+        a.Close()
+    End Sub
+
 End Class
