@@ -157,9 +157,13 @@ Module IntactPrinting
             End If
         End Sub
         Public Sub ShowPrintPreviewDialog()
+            ' Mono's preview keeps a status-dialog controller it finds on the document (a print's),
+            ' and its print dialog wraps the one it finds (a preview's): each starts from the standard.
+            PrnPreviewDialog.Document.PrintController = New Printing.StandardPrintController
             PrnPreviewDialog.ShowDialog()
         End Sub
         Public Sub ShowPrintDialog()
+            PrnDialog.Document.PrintController = New Printing.StandardPrintController
             If PrnDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' Printing happens only on OK, using the page range and printer chosen in the
                 ' dialog.

@@ -27,10 +27,21 @@ Public Class PrintingTests
         Return f
     End Function
 
+    ' The PDF that the queue writes after dtStart (waits up to 30 seconds), or Nothing.
+    Private Shared Function NewPdf(dtStart As Date) As FileInfo
+        Dim strOut As String = "/var/spool/cups-pdf/" & Environment.UserName
+        Dim pdf As FileInfo = Nothing
+        For i = 1 To 150
+            If Directory.Exists(strOut) Then pdf = New DirectoryInfo(strOut).GetFiles("*.pdf").FirstOrDefault(Function(x) x.LastWriteTime >= dtStart AndAlso x.Length > 0)
+            If pdf IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Return pdf
+    End Function
+
     <Fact>
     Public Sub PayBillPrintsToAPdfOnItsSavedPageSetup()
         Dim f = ShowPayBill()
-        Dim strOut As String = "/var/spool/cups-pdf/" & Environment.UserName
         Dim dtStart As Date = Now.AddSeconds(-1)
         Dim pages As New List(Of PageSettings)
         AddHandler f.PD.PrintPage, Sub(s, e) pages.Add(e.PageSettings)
@@ -38,12 +49,7 @@ Public Class PrintingTests
         Assert.NotEmpty(pages)
         Assert.True(pages(0).Landscape)
         Assert.Equal(PaperKind.A4, pages(0).PaperSize.Kind)
-        Dim pdf As FileInfo = Nothing
-        For i = 1 To 150
-            If Directory.Exists(strOut) Then pdf = New DirectoryInfo(strOut).GetFiles("*.pdf").FirstOrDefault(Function(x) x.LastWriteTime >= dtStart AndAlso x.Length > 0)
-            If pdf IsNot Nothing Then Exit For
-            Threading.Thread.Sleep(200)
-        Next
+        Dim pdf As FileInfo = NewPdf(dtStart)
         Assert.NotNull(pdf)
         Assert.StartsWith("%PDF", File.ReadAllText(pdf.FullName, Text.Encoding.ASCII))
         f.Close()
@@ -66,6 +72,20 @@ Public Class PrintingTests
             Click(f.cmdPrintPreview)
         End Using
         Assert.True(pages > 0)
+        f.Close()
+    End Sub
+
+    ' Print after Print Preview on the same form still goes to the printer.
+    <Fact>
+    Public Sub PayBillPrintsAfterItsPreview()
+        Dim f = ShowPayBill()
+        Dim pages As Integer = 0
+        AddHandler f.PD.PrintPage, Sub() pages += 1
+        AnswerDialogs(Sub() Click(f.cmdPrintPreview))
+        Assert.True(pages > 0)
+        Dim dtStart As Date = Now
+        AnswerDialogs(Sub() Click(f.cmdPrintReport), "Print")
+        Assert.NotNull(NewPdf(dtStart))
         f.Close()
     End Sub
 End Class
