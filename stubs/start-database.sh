@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Stands in for the SQL Server that the program connects to: starts PostgreSQL on this machine (Debian's
-# postgresql), makes the login role named in src/ConnectionString.Txt and, where it is missing, the database
+# postgresql), makes the login role named in src/ConnectionString.Txt (a member of pg_signal_backend, so that
+# the tests' Drop Database With (Force) may end an autovacuum worker too) and, where it is missing, the database
 # named there (IntactPayRoll_v1) from stubs/tsql-compat.sql and src/IntactPayRoll_v1.sql. It also keeps
 # <database>_template, a copy of the two scripts' result that the tests clone for a fresh database (remade
 # when the scripts change). Run as root; running it again changes nothing else.
@@ -32,6 +33,7 @@ exists() { [ "$(su_psql -Atc "SELECT count(*) FROM pg_database WHERE datname = '
 su_psql -c "DO \$\$BEGIN
     IF NOT EXISTS (SELECT FROM pg_roles WHERE rolname = '$user') THEN CREATE ROLE \"$user\"; END IF;
     ALTER ROLE \"$user\" LOGIN CREATEDB PASSWORD '$pass';
+    GRANT pg_signal_backend TO \"$user\";
 END\$\$"
 
 sum="$(cat "${scripts[@]}" | sha1sum | cut -c1-40)"
