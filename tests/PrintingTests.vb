@@ -27,6 +27,26 @@ Public Class PrintingTests
         Return f
     End Function
 
+    ' Print Preview of f: the preview is closed once it has drawn its pages (Mono draws them later, on a
+    ' paint of its own), or after five seconds. Returns the pages drawn.
+    Private Shared Function Preview(f As frmPayBill) As Integer
+        Dim pages As Integer = 0
+        Dim count As PrintPageEventHandler = Sub() pages += 1
+        AddHandler f.PD.PrintPage, count
+        Dim ticks As Integer = 0
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       ticks += 1
+                                       Dim d = Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault()
+                                       If d IsNot Nothing AndAlso (pages > 0 OrElse ticks > 50) Then d.Close()
+                                   End Sub
+            timer.Start()
+            Click(f.cmdPrintPreview)
+        End Using
+        RemoveHandler f.PD.PrintPage, count
+        Return pages
+    End Function
+
     ' The PDF that the queue writes after dtStart (waits up to 30 seconds), or Nothing.
     Private Shared Function NewPdf(dtStart As Date) As FileInfo
         Dim strOut As String = "/var/spool/cups-pdf/" & Environment.UserName
@@ -58,20 +78,7 @@ Public Class PrintingTests
     <Fact>
     Public Sub PayBillPreviewRendersItsPages()
         Dim f = ShowPayBill()
-        Dim pages As Integer = 0
-        AddHandler f.PD.PrintPage, Sub() pages += 1
-        ' The preview is closed once it has drawn its pages, or after five seconds.
-        Dim ticks As Integer = 0
-        Using timer As New Timer With {.Interval = 100}
-            AddHandler timer.Tick, Sub()
-                                       ticks += 1
-                                       Dim d = Application.OpenForms.OfType(Of PrintPreviewDialog)().FirstOrDefault()
-                                       If d IsNot Nothing AndAlso (pages > 0 OrElse ticks > 50) Then d.Close()
-                                   End Sub
-            timer.Start()
-            Click(f.cmdPrintPreview)
-        End Using
-        Assert.True(pages > 0)
+        Assert.True(Preview(f) > 0)
         f.Close()
     End Sub
 
@@ -79,10 +86,7 @@ Public Class PrintingTests
     <Fact>
     Public Sub PayBillPrintsAfterItsPreview()
         Dim f = ShowPayBill()
-        Dim pages As Integer = 0
-        AddHandler f.PD.PrintPage, Sub() pages += 1
-        AnswerDialogs(Sub() Click(f.cmdPrintPreview))
-        Assert.True(pages > 0)
+        Assert.True(Preview(f) > 0)
         Dim dtStart As Date = Now
         AnswerDialogs(Sub() Click(f.cmdPrintReport), "Print")
         Assert.NotNull(NewPdf(dtStart))
