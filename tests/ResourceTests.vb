@@ -17,4 +17,13 @@ Public Class ResourceTests
         Assert.Empty(failed)
         Assert.True(forms.Count > 70)
     End Sub
+
+    ' The help file that frmMenu's F1 opens (User Manual|Help File) lies beside the program, compiled.
+    <Fact>
+    Public Sub MenusHelpFileIsBesideTheProgram()
+        Using f As New frmMenu
+            Dim strFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmMenu).Assembly.Location), f.Helps.HelpNamespace)
+            Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(strFile), 0, 4))
+        End Using
+    End Sub
 End Class
