@@ -169,6 +169,7 @@ Module ArrearLib
         Dim i, j As Integer
         Dim strR As String = "", strS As String = ""
         Dim strElementPH, PHExpression As String
+        Dim strNestedDueDrawn As String = ""
         PHExpression = Trim(strPayHeadExpr) : j = PHExpression.Length : i = 1 : strElementPH = ""
         Do Until i > j
             If IsOperator(Mid(PHExpression, i, 1)) Or IsParenthesis(Mid(PHExpression, i, 1)) Then
@@ -204,11 +205,11 @@ Module ArrearLib
                     Else
                         If Trim(strElementPH) <> "" Then
                             G__DigitStr = Trim(G__DigitStr) & Trim(strR)
-                            ' DueDrawn is ByRef all the way down, and GetArrearHeadExpression
-                            ' overwrites it with the nested head's Due_Drawn setting. So after a
-                            ' nested head is expanded, every later built-in value in this formula
-                            ' and in the calling formulas uses that head's setting.
-                            Call ConvertExpressionInDigitExpression("(" & Trim(GetArrearHeadExpression(strElementPH, ArrearFormatID, DueDrawn)) & ")", EmpID, forYear, forMonthNumber, ArrearFormatID, DueDrawn)
+                            ' GetArrearHeadExpression writes the nested head's Due_Drawn setting
+                            ' into a local copy, and the nested head is expanded with it. Later
+                            ' built-in values in this formula and in the calling formulas keep
+                            ' the caller's setting.
+                            Call ConvertExpressionInDigitExpression("(" & Trim(GetArrearHeadExpression(strElementPH, ArrearFormatID, strNestedDueDrawn)) & ")", EmpID, forYear, forMonthNumber, ArrearFormatID, strNestedDueDrawn)
                             G__DigitStr = Trim(G__DigitStr) & Trim(strS)
                             G__DigitStr = Trim(G__DigitStr) & " " & Mid(PHExpression, i, 1)
                         Else
@@ -251,7 +252,7 @@ Module ArrearLib
             Else
                 If Trim(strElementPH) <> "" Then
                     G__DigitStr = Trim(G__DigitStr) & Trim(strR)
-                    Call ConvertExpressionInDigitExpression("(" & Trim(GetArrearHeadExpression(strElementPH, ArrearFormatID, DueDrawn)) & ")", EmpID, forYear, forMonthNumber, ArrearFormatID, DueDrawn)
+                    Call ConvertExpressionInDigitExpression("(" & Trim(GetArrearHeadExpression(strElementPH, ArrearFormatID, strNestedDueDrawn)) & ")", EmpID, forYear, forMonthNumber, ArrearFormatID, strNestedDueDrawn)
                     G__DigitStr = Trim(G__DigitStr) & Trim(strS)
                     G__DigitStr = Trim(G__DigitStr) & " " & Mid(PHExpression, i, 1)
                 Else

@@ -97,4 +97,15 @@ Public Class GridTests
         a.Close()
     End Sub
 
+    ' In a "PA" format a head of the formula that comes after a nested head of its own Due/Drawn
+    ' setting keeps the formula's setting: July's drawn basic plus October's due basic.
+    <Fact>
+    Public Sub ArrearHeadAfterANestedDrawnHeadIsStillDue()
+        FreshDatabase() : LoginAsAdmin() : SetAllBuiltPayHeads() : G__PAYARREARTYPE = "BasicPay" : G__tmpDATE1 = New Date(2025, 10, 1)
+        Scalar("Insert Into PS_PayHistoryOfEmployee (Emp_ID,P_Year,P_Mon,PayHead,PayAmt) Values (5,2025,7,'Basic Pay [v1001]',20000),(5,2025,10,'Basic Pay [v1001]',25000)")
+        Scalar("Insert Into PS_ArrearBillSetting (ArrearFormatID,PayHeadID,PH_Title,PH_SeqNo,IsPrintInPayBill,IsPrintHeadTotal,IsRoundOff,IsEffectedOnAttendance,ColumnWidth,PHHeadType,Due_Drawn,Expression) Values " &
+               "('PA-1','BDrawn','Basic Drawn',1,'Y','Y','N','N',1000,'NI_','Drawn','Basic Pay [v1001]'),('PA-1','Tot','Total',2,'Y','Y','N','N',1000,'NI_','Due','BDrawn+Basic Pay [v1001]')")
+        Assert.Equal(45000.0, GetArrearHeadValue("Tot", 5, 2025, 7, "PA-1", 1, "Due"))
+    End Sub
+
 End Class
