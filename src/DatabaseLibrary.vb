@@ -32,12 +32,13 @@ Module DatabaseLibrary
             str = ""
             ins = FreeFile()
             FileOpen(ins, My.Application.Info.DirectoryPath & "\ConnectionString.Txt", OpenMode.Input)
-            Input(ins, str)
+            str = LineInput(ins)
             FileClose(ins)
             ConString = str
             boolReturn = True
         Catch ex As Exception
             MsgBox("Geting Database Connection Error...", MsgBoxStyle.Critical)
+            If ins <> 0 Then FileClose(ins)
         End Try
         Return (boolReturn)
     End Function
@@ -66,6 +67,7 @@ Module DatabaseLibrary
         Catch ex As Exception
             MsgBox("Connection Error...", MsgBoxStyle.Critical)
         End Try
+        oledbCon.Close()
         Return (boolReturn)
     End Function
     Private Sub MakeConnectionStringForMasterDatabase(ByVal cString As String)
@@ -492,6 +494,7 @@ Module DatabaseLibrary
             MsgBox("Deletion Error. Transaction Not Accepted.", MsgBoxStyle.Critical)
             odjTrans.Rollback()
         End Try
+        odjCon.Close()
     End Sub
     Public Sub ClearEmployeeDetails()
         Dim odjCon = New System.Data.OleDb.OleDbConnection
@@ -524,6 +527,7 @@ Module DatabaseLibrary
             MsgBox("Deletion Error. Transaction Not Accepted.", MsgBoxStyle.Critical)
             odjTrans.Rollback()
         End Try
+        odjCon.Close()
     End Sub
     Public Sub ClearEmployeeDesignation()
         Dim odjCon = New System.Data.OleDb.OleDbConnection
@@ -543,6 +547,7 @@ Module DatabaseLibrary
             MsgBox("Deletion Error. Transaction Not Accepted.", MsgBoxStyle.Critical)
             odjTrans.Rollback()
         End Try
+        odjCon.Close()
     End Sub
     Public Function GetCurrentTimeStamp() As DateTime
         Dim tServerDateTime As DateTime
@@ -854,6 +859,8 @@ Module DatabaseLibrary
             End If
 
         End While
+        odjRd.Close()
+        odjCon.close()
         getRetirementMsg = msg
     End Function
 End Module

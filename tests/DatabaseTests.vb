@@ -8,6 +8,17 @@ Public Class DatabaseTests
         Assert.Equal("Provider=SQLOLEDB.1;Password=payroll;Persist Security Info=True;User ID=payroll;Initial Catalog=Master;Data Source=localhost", MasterDatabaseConString)
         Assert.Equal(ConnectionState.Open, G__CONNECTION.State)
         Assert.Equal(1L, Scalar("Select Count(*) From P_Duel"))
+        ' A server given with its port ("host,port") is read whole.
+        Dim strFile As String = IO.Path.Combine(BriraTo.My.MyProject.Application.Info.DirectoryPath, "ConnectionString.Txt")
+        Dim strSaved As String = IO.File.ReadAllText(strFile)
+        Try
+            IO.File.WriteAllText(strFile, ConString & ",5432" & vbCrLf)
+            Assert.True(SetConnectionString())
+            Assert.EndsWith("Data Source=localhost,5432", ConString)
+        Finally
+            IO.File.WriteAllText(strFile, strSaved)
+            SetConnectionString()
+        End Try
     End Sub
 
     <Fact>

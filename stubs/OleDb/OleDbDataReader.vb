@@ -9,6 +9,7 @@ Namespace Global.System.Data.OleDb
         Private strNames As New List(Of String)
         Private objRows As New List(Of Object())
         Private intRow As Integer = -1
+        Private boolClosed As Boolean
 
         Friend Sub New(ByVal rd As NpgsqlDataReader)
             If rd Is Nothing Then Return
@@ -22,13 +23,25 @@ Namespace Global.System.Data.OleDb
             End While
         End Sub
 
+        Public ReadOnly Property IsClosed As Boolean
+            Get
+                Return boolClosed
+            End Get
+        End Property
+
+        Public Sub Close()
+            boolClosed = True
+        End Sub
+
         Public Function Read() As Boolean
+            If boolClosed Then Throw New InvalidOperationException("Invalid attempt to call Read when reader is closed.")
             If intRow < objRows.Count Then intRow += 1
             Return intRow < objRows.Count
         End Function
 
         Default Public ReadOnly Property Item(ByVal ordinal As Integer) As Object
             Get
+                If boolClosed Then Throw New InvalidOperationException("Invalid attempt to read when reader is closed.")
                 If intRow < 0 OrElse intRow >= objRows.Count Then Throw New InvalidOperationException("No data exists for the row/column.")
                 Return objRows(intRow)(ordinal)
             End Get
