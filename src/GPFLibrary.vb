@@ -150,7 +150,7 @@ Partial Module GPFLibrary
                 If IsStrDigits(strTmp) Then
                     G__DigitStr = Trim(G__DigitStr) & " " & Trim(strTmp) & " " & Mid(c, i, 1)
                 Else
-                    If IsRoundOffPH(GPFRuleID, strTmp) Then
+                    If IsRoundOffGPFPH(GPFRuleID, strTmp) Then
                         strIsRoundOff = "R" : strAfter = "S"
                     Else
                         strIsRoundOff = "" : strAfter = ""
@@ -183,7 +183,7 @@ Partial Module GPFLibrary
         If IsStrDigits(strTmp) Then
             G__DigitStr = Trim(G__DigitStr) & " " & Trim(strTmp) & " " & Mid(c, i, 1)
         Else
-            If IsRoundOffPH(GPFRuleID, strTmp) Then
+            If IsRoundOffGPFPH(GPFRuleID, strTmp) Then
                 strIsRoundOff = "R" : strAfter = "S"
             Else
                 strIsRoundOff = "" : strAfter = ""
@@ -260,7 +260,7 @@ Partial Module GPFLibrary
         Dim cmd As OleDb.OleDbCommand
 
         oCon.ConnectionString = ConString : oCon.open()
-        cmd = New OleDb.OleDbCommand("Select IsRoundOff From PS_GPFRule_GPFHeads Where GPFRuleID=? And PayHeadID=? ", oCon)
+        cmd = New OleDb.OleDbCommand("Select IsRoundOff From PS_GPFRule_GPFHeads Where GPFRuleID=? And GPFHeadID=? ", oCon)
         cmd.Parameters.Add(New OleDb.OleDbParameter("@GPFRuleID", Trim(GPFRuleID)))
         cmd.Parameters.Add(New OleDb.OleDbParameter("@PayHeadID", Trim(GPFHeadID)))
 
@@ -280,7 +280,7 @@ Partial Module GPFLibrary
         Dim cmd As OleDb.OleDbCommand
 
         oCon.ConnectionString = ConString : oCon.open()
-        cmd = New OleDb.OleDbCommand("Select Expression From PS_PayRule_PayHeads Where PayRuleID=? And PayHeadID=? ", oCon)
+        cmd = New OleDb.OleDbCommand("Select Expression From PS_GPFRule_GPFHeads Where GPFRuleID=? And GPFHeadID=? ", oCon)
         cmd.Parameters.Add(New OleDb.OleDbParameter("@PayRuleID", Trim(GPFRuleID)))
         cmd.Parameters.Add(New OleDb.OleDbParameter("@PayHeadID", Trim(GPFHeadID)))
 
@@ -445,7 +445,7 @@ Partial Module GPFLibrary
                     If r2.Read Then
                         If Trim(strTmp) = "" Then
                             strTmp = Trim(r.GetString(2))
-                        ElseIf Not Trim(strTmp) = Trim(r.GetString(2)) Then
+                        ElseIf InStr(", " & Trim(strTmp) & ", ", ", " & Trim(r.GetString(2)) & ", ") = 0 Then
                             strTmp = Trim(strTmp) & ", " & Trim(r.GetString(2))
                         End If
                     End If
@@ -461,7 +461,7 @@ Partial Module GPFLibrary
                     If r3.Read Then
                         If Trim(strTmp) = "" Then
                             strTmp = Trim(r.GetString(2))
-                        ElseIf Not Trim(strTmp) = Trim(r.GetString(2)) Then
+                        ElseIf InStr(", " & Trim(strTmp) & ", ", ", " & Trim(r.GetString(2)) & ", ") = 0 Then
                             strTmp = Trim(strTmp) & ", " & Trim(r.GetString(2))
                         End If
                     End If
@@ -603,9 +603,11 @@ Partial Module GPFLibrary
         cmd4 = New OleDb.OleDbCommand("Select RecoveryAmount From PS_LoanRecoveryOfGPF Where Emp_ID=? And Month(RecoveryDate)=" & byteMonthNumber & " And Year(RecoveryDate)=" & intYear & "", oCon)
         cmd4.Parameters.Add(New OleDb.OleDbParameter("@Emp_ID", lngEmpID))
         r4 = cmd4.ExecuteReader
-        ' Only the first row the reader returns is added.
+        ' Every row the reader returns is added.
         If r4.Read Then
-            dblTmp = dblTmp + r4.GetDouble(0)
+            Do
+                dblTmp = dblTmp + r4.GetDouble(0)
+            Loop While r4.Read
         Else
             dblTmp = dblTmp + 0
         End If
@@ -742,8 +744,8 @@ Partial Module GPFLibrary
 
     ''' <summary>
     ''' Settings are read oldest first. Until a setting dated inside the financial year is seen,
-    ''' each row overwrites the label. The label therefore starts with the last earlier rate, or
-    ''' with the last rate of all when none falls inside the year. Each in-year change is then
+    ''' each earlier row overwrites the label. The label therefore starts with the last earlier
+    ''' rate, also when none falls inside the year. Each in-year change is then
     ''' appended as ", Mon:rate%".
     ''' </summary>
     Public Function GetGPFInterestLabel(ByVal intYearCode As Integer) As String
@@ -764,7 +766,7 @@ Partial Module GPFLibrary
                 strTmp = strTmp & ", " & Format(r.GetDateTime(1), "MMM") & ":" & MFNum(r.GetDouble(0)) & "%"
                 blnFirstTime = False
             End If
-            If blnFirstTime Then strTmp = MFNum(r.GetDouble(0)) & "%"
+            If blnFirstTime And r.GetDateTime(1) < New Date(intYearCode, G__STARTMONTHOFYEAR + 1, 1) Then strTmp = MFNum(r.GetDouble(0)) & "%"
         End While
 
         GetGPFInterestLabel = strTmp : oCon.Close()
@@ -813,7 +815,7 @@ Partial Module GPFLibrary
 
     ''' <summary>
     ''' Loans taken over the whole financial year intYearCode. With a start value of 1 the range is
-    ''' February to December of the same year. Otherwise it runs from the month after the start
+    ''' February to January of the next year. Otherwise it runs from the month after the start
     ''' value to the start month of the next year.
     ''' </summary>
     Public Function GetLoanOnGPF(ByVal lngEmpID As Long, ByVal intYearCode As Integer) As Double
@@ -822,7 +824,7 @@ Partial Module GPFLibrary
 
         byteMonthFrom = G__STARTMONTHOFYEAR + 1 : intYearFrom = intYearCode
         If G__STARTMONTHOFYEAR = 1 Then
-            byteMonthTo = 12 : intYearTo = intYearCode
+            byteMonthTo = 1 : intYearTo = intYearCode + 1
         Else
             byteMonthTo = G__STARTMONTHOFYEAR : intYearTo = intYearCode + 1
         End If
@@ -930,7 +932,7 @@ Partial Module GPFLibrary
         byteMonthFrom = 0 : intYearFrom = 0 : intYear = 0
 
         If G__STARTMONTHOFYEAR = 1 Then
-            byteMonthTo = 12 : intYearTo = intYearCode
+            byteMonthTo = 1 : intYearTo = intYearCode + 1
         Else
             byteMonthTo = G__STARTMONTHOFYEAR : intYearTo = intYearCode + 1
         End If

@@ -139,6 +139,19 @@ Public Class PostingAndReportTests
         f.Close()
     End Sub
 
+    ' Two recoveries in one month both count; a first pay bill in the start month (March) is
+    ' deposited in that year's G.P.F. year, so the stored opening balance stands.
+    <Fact>
+    Public Sub GPFRecoveriesOfAMonthAddUpAndTheFirstYearsOpeningBalanceIsTheStoredOne()
+        Fresh() : AddEmployee(5, "Amal Roy") : G__STARTMONTHOFYEAR = 3
+        Scalar("Insert Into PS_LoanRecoveryOfGPF (Emp_ID,RecoveryDate,RecoveryAmount,Description) Values (5,'2025-08-05',500,''),(5,'2025-08-20',300,'')")
+        Assert.Equal(800.0, GetLoanRecoveryOnGPF(5, 8, 2025))
+        Scalar("Update PS_Employee Set GPF_Op_Bal=10000 Where Emp_ID=5")
+        Scalar("Insert Into PS_PayBillDetails (PayBillID,P_Year,P_Mon,Emp_ID,PayHead,PayAmt) Values ('PAY 2025-03 N:001',2025,3,5,'Basic Pay [v1001]',20000)")
+        Scalar("Insert Into PS_GPFInterestSetting (EffectiveYear,GPFInterestRate) Values ('2020-04-01',8)")
+        Assert.Equal(10000.0, GetGPFOpeningBalance(5, 2025))
+    End Sub
+
     <Fact>
     Public Sub GPFInterestRateSettingGivesTheRateFromItsDate()
         Fresh()
