@@ -55,11 +55,11 @@ Public Class MDIParent1
             If Not CheckAuthentication(520, G__CURRENT_UID) Then
                 ConnectionToDatabaseToolStripMenuItem.Enabled = False
             End If
-            ' Code 130 switches off only the Utility menu entry. The TSImageMngt toolbar button
-            ' opens the same frmImageManagement form, and nothing in this method changes that
-            ' button.
+            ' Code 130 switches off the Utility menu entry and the TSImageMngt toolbar button,
+            ' which opens the same frmImageManagement form.
             If Not CheckAuthentication(130, G__CURRENT_UID) Then
                 ImageManagementToolStripMenuItem.Enabled = False
+                TSImageMngt.Enabled = False
             End If
             If Not CheckAuthentication(600, G__CURRENT_UID) Then
                 PayRuleCreationToolStripMenuItem.Enabled = False
@@ -90,14 +90,14 @@ Public Class MDIParent1
                 MNGPFInterestRateSettingToolStripMenuItem.Enabled = False
             End If
 
-            ' Code 810 switches off only the menu entry for the employee profile. TSMemberEntry on
-            ' the toolbar opens the same form through ShowEmployeeEntryForm(1, 0), and nothing
-            ' here changes that button.
+            ' Code 810 switches off the menu entry for the employee profile and TSMemberEntry on
+            ' the toolbar, which opens the same form through ShowEmployeeEntryForm(1, 0).
             If Not CheckAuthentication(800, G__CURRENT_UID) Then
                 mnEmployeeDesignationEntry.Enabled = False
             End If
             If Not CheckAuthentication(810, G__CURRENT_UID) Then
                 mnEmployeeEntryForm.Enabled = False
+                TSMemberEntry.Enabled = False
             End If
             If Not CheckAuthentication(820, G__CURRENT_UID) Then
                 SetEmployeeUnderPayRuleToolStripMenuItem.Enabled = False
@@ -153,10 +153,11 @@ Public Class MDIParent1
                 RecoveryOfLoanToolStripMenuItem.Enabled = False
             End If
 
-            ' Code 1020 switches off only the Reports entry. TSBookEntry on the toolbar also calls
-            ' ShowDetailPayBillRegister, and nothing here changes that button.
+            ' Code 1020 switches off the Reports entry and TSBookEntry on the toolbar, which also
+            ' calls ShowDetailPayBillRegister.
             If Not CheckAuthentication(1020, G__CURRENT_UID) Then
                 ToolStripMenuItem1.Enabled = False
+                TSBookEntry.Enabled = False
             End If
             If Not CheckAuthentication(1030, G__CURRENT_UID) Then
                 ToolStripMenuItem2.Enabled = False
