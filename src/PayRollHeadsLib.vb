@@ -576,9 +576,9 @@ Module PayRollHeadsLib
                     ' default even rounding gives 4560.
                     tmpTotVal = Math.Round(tmpTotVal, 0, MidpointRounding.AwayFromZero)
                 End If
-                ' The resolved value is written back with ToString, which follows the number
-                ' format of the current culture.
-                tmpOutPut = Left(tmpExpr, tmpst - 1) + tmpTotVal.ToString + Right(tmpExpr, tmpLen - I)
+                ' The resolved value is written back with ToString in the invariant number
+                ' format, so the decimal separator is always a period.
+                tmpOutPut = Left(tmpExpr, tmpst - 1) + tmpTotVal.ToString(System.Globalization.CultureInfo.InvariantCulture) + Right(tmpExpr, tmpLen - I)
                 Exit While
             End If
             I += 1
@@ -1523,13 +1523,16 @@ Module PayRollHeadsLib
         myconnection.ConnectionString = DatabaseLibrary.ConString
         tmpReturn = G__DAPERCENT
         myconnection.open()
-        mycmd = New OleDb.OleDbCommand("Select IsGlobalDA,DA_Percentage From PS_Employee Where Emp_ID=?", myconnection)
-        mycmd.Parameters.Add(New OleDb.OleDbParameter("@Emp_ID", lngEmpID))
-        myreader = mycmd.ExecuteReader
-        If myreader.Read Then
-            If Not Trim(myreader.GetString(0)) = "Y" Then tmpReturn = myreader.GetDouble(1) Else tmpReturn = G__DAPERCENT
-        End If
-        myconnection.Close()
+        Try
+            mycmd = New OleDb.OleDbCommand("Select IsGlobalDA,DA_Percentage From PS_Employee Where Emp_ID=?", myconnection)
+            mycmd.Parameters.Add(New OleDb.OleDbParameter("@Emp_ID", lngEmpID))
+            myreader = mycmd.ExecuteReader
+            If myreader.Read Then
+                If Not Trim(myreader.GetString(0)) = "Y" Then tmpReturn = myreader.GetDouble(1) Else tmpReturn = G__DAPERCENT
+            End If
+        Finally
+            myconnection.Close()
+        End Try
         Return tmpReturn
     End Function
 
@@ -1590,18 +1593,21 @@ Module PayRollHeadsLib
         Dim tmpReturn As Double
         myconnection.ConnectionString = DatabaseLibrary.ConString
         myconnection.open()
-        mycmd = New OleDb.OleDbCommand("Select PayHeadValue From PS_DeductionSetting Where Emp_ID=? And MonthNo=? And PayHeadID=? And PayRuleID=?", myconnection)
-        mycmd.Parameters.Add(New OleDb.OleDbParameter("@Emp_ID", lngEmpID))
-        mycmd.Parameters.Add(New OleDb.OleDbParameter("@MonthNo", byteMonthNumber))
-        mycmd.Parameters.Add(New OleDb.OleDbParameter("@PayHeadID", Trim(PHID)))
-        mycmd.Parameters.Add(New OleDb.OleDbParameter("@PayRuleID", Trim(PayRuleID)))
-        myreader = mycmd.ExecuteReader
-        If myreader.Read Then
-            tmpReturn = myreader.GetDouble(0)
-        Else
-            tmpReturn = 0.0
-        End If
-        myconnection.Close()
+        Try
+            mycmd = New OleDb.OleDbCommand("Select PayHeadValue From PS_DeductionSetting Where Emp_ID=? And MonthNo=? And PayHeadID=? And PayRuleID=?", myconnection)
+            mycmd.Parameters.Add(New OleDb.OleDbParameter("@Emp_ID", lngEmpID))
+            mycmd.Parameters.Add(New OleDb.OleDbParameter("@MonthNo", byteMonthNumber))
+            mycmd.Parameters.Add(New OleDb.OleDbParameter("@PayHeadID", Trim(PHID)))
+            mycmd.Parameters.Add(New OleDb.OleDbParameter("@PayRuleID", Trim(PayRuleID)))
+            myreader = mycmd.ExecuteReader
+            If myreader.Read Then
+                tmpReturn = myreader.GetDouble(0)
+            Else
+                tmpReturn = 0.0
+            End If
+        Finally
+            myconnection.Close()
+        End Try
         Return tmpReturn
     End Function
 
@@ -1937,14 +1943,17 @@ Module PayRollHeadsLib
         Dim myreader As OleDb.OleDbDataReader
         myconnection.ConnectionString = DatabaseLibrary.ConString
         myconnection.open()
-        mycmd = New OleDb.OleDbCommand("Select DOR From PS_Employee Where Emp_ID=" + CStr(lngEmpID) + " ", myconnection)
-        myreader = mycmd.ExecuteReader
-        If myreader.Read Then
-            tmpReturn = myreader.GetDateTime(0)
-        Else
-            tmpReturn = Date.Today
-        End If
-        myconnection.Close()
+        Try
+            mycmd = New OleDb.OleDbCommand("Select DOR From PS_Employee Where Emp_ID=" + CStr(lngEmpID) + " ", myconnection)
+            myreader = mycmd.ExecuteReader
+            If myreader.Read Then
+                tmpReturn = myreader.GetDateTime(0)
+            Else
+                tmpReturn = Date.Today
+            End If
+        Finally
+            myconnection.Close()
+        End Try
         Return tmpReturn
     End Function
 
