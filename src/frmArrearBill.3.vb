@@ -204,10 +204,10 @@ Partial Public Class frmArrearBill
             Val4 = DeformatNum(Grid.TextMatrix(i, iColEPF))
             Val5 = DeformatNum(Grid.TextMatrix(i, iColNPS))
             Val6 = DeformatNum(Grid.TextMatrix(i, iColCash))
-            ' The values are compared exactly, so even a 0.01 difference prompts. For example, net
+            ' The values are compared to the paisa, so even a 0.01 difference prompts. For example, net
             ' 1000 against tax 200, GPF 500 and cash 250 reports a difference of 50. OK moves to
             ' the next row and Cancel stops checking.
-            If Val1 <> Val2 + Val3 + Val4 + Val5 + Val6 Then
+            If Math.Round(Val1 - (Val2 + Val3 + Val4 + Val5 + Val6), 2) <> 0 Then
                 If MsgBox("There is difference of Rs. " & Val1 - (Val2 + Val3 + Val4 + Val5 + Val6) & " while distribution of Net Amount among Income Tax, GPF and Cash at Sr.No." & Grid.TextMatrix(i, IGridCol.ArrearSerialNumber) & ".", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
             End If
         Next
