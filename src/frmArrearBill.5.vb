@@ -34,8 +34,8 @@ Partial Public Class frmArrearBill
                 Exit Sub
             End If
         End If
-        ' Compares the full date values, so the from and to dates in the same month pass.
-        If Me.dtBillFrom.Value > Me.dtBillTo.Value Then
+        ' Compares year and month only, so the from and to dates in the same month pass.
+        If Me.dtBillFrom.Value.Year * 12 + Me.dtBillFrom.Value.Month > Me.dtBillTo.Value.Year * 12 + Me.dtBillTo.Value.Month Then
             MsgBox("Invalid Months Range of Arrear Bill.", MsgBoxStyle.Critical)
             Me.dtBillFrom.Focus()
             objConn.Close()
@@ -332,6 +332,7 @@ Partial Public Class frmArrearBill
             Me.Close()
             ShowArrearPayBillForm()
         Else
+            objConn.Close()
             ' If the user declines a delete, the form returns to modify mode instead of staying in
             ' delete.
             If byteOperation = 3 Then
