@@ -79,7 +79,7 @@ Partial Public Class frmArrearBill
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Bold, GraphicsUnit.Pixel)
                 e.Graphics.DrawString(Trim$(G__COMPANYNAME) & ", " & Trim$(G__COMPANYADDRESSLINE1) & ", " & Trim$(G__COMPANYADDRESSLINE2), MyTempFont, Brushes.Black, _
                                                 New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), CenterAline)
-                YCo_ordinate = YCo_ordinate + MyFont.GetHeight(e.Graphics)
+                YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
                 e.Graphics.DrawString("From :" & Format(dtBillFrom.Value, "MMM-yyyy") & " To " & Format(dtBillTo.Value, "MMM-yyyy"), MyTempFont, Brushes.Black, _
                                                New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), CenterAline)
@@ -223,6 +223,7 @@ Partial Public Class frmArrearBill
             ' The last grid row is kept back for the totals line printed after this loop.
             Do While iRR < Grid.Rows - 1
 
+                If MyFont IsNot Nothing Then MyFont.Dispose()
                 MyFont = Nothing
                 MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Regular, GraphicsUnit.Pixel)
                 If chkMonthDetails.Checked = True Then
@@ -325,10 +326,13 @@ Partial Public Class frmArrearBill
                 iCC = Grid.FixedCols - 1
                 Do While iCC < Grid.Cols
                     If chkMonthDetails.Checked = True Then
+                        If Not MyFont.Bold Then
+                        MyFont.Dispose()
                         MyFont = Nothing
                         ' With month details, the employee's own line follows the months in bold
                         ' and is labelled "Total->" in the month slot.
                         MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
+                        End If
                         If iCC = mCol Then
                             prnObj.PrintField(e, "Total->", Val(Trim(Grid.TextMatrix(2, iCC)) / PrnPixelRatioX), 5, 1, MyFont, Brushes.Black)
 
@@ -434,11 +438,12 @@ Partial Public Class frmArrearBill
                 e.Graphics.DrawLine(Pens.Black, VLine_XL, VLine_Y1, VLine_XL, VLine_Y2)
                 VLine_Y1 = VLine_Y2
                 YCo_ordinate = prnObj.CurLine
-                If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
+                If iRR < Grid.Rows - 1 And YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
                     IsPageHeader = True
                     e.HasMorePages = True
                     YCo_ordinate = e.MarginBounds.Top
                     Page = Page + 1
+                    iRR = iRR + 1
                     Exit Sub
                 End If
                 iRR = iRR + 1
