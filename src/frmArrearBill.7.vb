@@ -78,7 +78,7 @@ Partial Public Class frmArrearBill
         TxtTemp.Top = Grid.Top + Grid.CellTop / 15
         TxtTemp.Left = Grid.Left + Grid.CellLeft / 15
         TxtTemp.Width = Grid.CellWidth / 15
-        TxtTemp.Height = Grid.CellHeight
+        TxtTemp.Height = Grid.CellHeight / 15
         TxtTemp.BringToFront()
     End Sub
     Private Sub Grid_EnterCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Grid.EnterCell
@@ -144,7 +144,7 @@ Partial Public Class frmArrearBill
             End If
         End If
 
-        If (dtBillFrom.Value > dtBillTo.Value) Then
+        If dtBillFrom.Value.Year * 12 + dtBillFrom.Value.Month > dtBillTo.Value.Year * 12 + dtBillTo.Value.Month Then
             MsgBox("Invalid Months Range of Arrear Bill.", MsgBoxStyle.Critical)
             dtBillFrom.Focus()
             Exit Sub
@@ -204,7 +204,9 @@ Partial Public Class frmArrearBill
         If rs.Read Then
             txtBillTitle.Text = Trim(rs.GetString(0))
         End If
+        rs.Close()
         cmd = Nothing : rs = Nothing
+        conn.Close()
 
         If WantChange = True Then
             RefreshEmpList()
@@ -377,6 +379,9 @@ Partial Public Class frmArrearBill
 
         Dim TmpSource As String
         PrintReport()
+        If Perm.Print <> "Y" Then
+            Exit Sub
+        End If
         'Printer Setup Option
         If rbOldBill.Checked = True Then
             If IsAnyRecord("IntactPageSetupEnvironment", "SetupFor='" & Replace(Trim(cmbReferenceID.Text), "'", "''") & "'") = True Then
@@ -398,6 +403,9 @@ Partial Public Class frmArrearBill
 
         Dim TmpSource As String
         PrintReport()
+        If Perm.Print <> "Y" Then
+            Exit Sub
+        End If
         'Printer Setup Option
         If rbOldBill.Checked = True Then
             If IsAnyRecord("IntactPageSetupEnvironment", "SetupFor='" & Replace(Trim(cmbReferenceID.Text), "'", "''") & "'") = True Then

@@ -121,6 +121,7 @@ Partial Public Class frmBonusBil
 
     Private Sub cmdPrintReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrintReport.Click
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
         Dim RefID As String
         If rbOldBill.Checked Then
             ' This uses the same lookup as Page Setup, so printing uses the setup chosen there.
@@ -140,6 +141,7 @@ Partial Public Class frmBonusBil
 
     Private Sub cmdPrintPreview_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrintPreview.Click
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
         Dim RefID As String
         If rbOldBill.Checked Then
             If IsAnyRecord("IntactPageSetupEnvironment", "SetupFor='" & Replace(Trim(cmbReferenceID.Text), "'", "''") & "'") Then

@@ -388,6 +388,7 @@ Public Class frmDeductionSlip
         ' both.
         Call SetGrid()
         Call PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
 
         Dim objectPrintSetup As New ObdeVo("Deduction Slip", PD)
         objectPrintSetup.ShowPrintDialog()
@@ -402,6 +403,7 @@ Public Class frmDeductionSlip
 
         Call SetGrid()
         Call PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
 
         Dim objectPrintSetup As New ObdeVo("Deduction Slip", PD)
         objectPrintSetup.ShowPrintPreviewDialog()

@@ -592,6 +592,7 @@ Public Class frmDetailPayBillRegister
             CalculateColumnTotal()
         End If
         Call PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
         Dim PrinterSetupObj As New IntactPrinting.ObdeVo("Detail Pay Bill Resister", PD)
         PrinterSetupObj.ShowPrintDialog()
     End Sub
@@ -615,6 +616,7 @@ Public Class frmDetailPayBillRegister
             CalculateColumnTotal()
         End If
         Call PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
         Dim PrinterSetupObj As New IntactPrinting.ObdeVo("Detail Pay Bill Resister", PD)
         PrinterSetupObj.ShowPrintPreviewDialog()
     End Sub

@@ -1198,6 +1198,7 @@ Public Class frmGPFRegister
         End If
 
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
 
         Dim PS As New IntactPrinting.ObdeVo("G.P.F. Register", PD)
         PS.ShowPrintDialog()
@@ -1226,6 +1227,7 @@ Public Class frmGPFRegister
         End If
 
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
 
         Dim PS As New IntactPrinting.ObdeVo("G.P.F. Register", PD)
         PS.ShowPrintPreviewDialog()

@@ -598,6 +598,7 @@ Public Class frmGpfSlip
         ' dialog triggers PD_PrintPage.
         SetGrid()
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
         Dim temppdID As IntactPrinting.ObdeVo
         temppdID = New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
         temppdID.ShowPrintDialog()
@@ -610,6 +611,7 @@ Public Class frmGpfSlip
 
         SetGrid()
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
         Dim temppdID As IntactPrinting.ObdeVo
         temppdID = New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
         temppdID.ShowPrintPreviewDialog()

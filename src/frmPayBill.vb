@@ -1387,7 +1387,7 @@ Public Class frmPayBill
         TxtTemp.Top = Grid.Top + (Grid.CellTop / 15)
         TxtTemp.Left = Grid.Left + (Grid.CellLeft / 15)
         TxtTemp.Width = Grid.CellWidth / 15
-        TxtTemp.Height = Grid.CellHeight
+        TxtTemp.Height = Grid.CellHeight / 15
         TxtTemp.BringToFront()
     End Sub
 
@@ -1562,6 +1562,7 @@ Public Class frmPayBill
 
     Private Sub cmdPrintReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintReport.Click
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
 
         Dim strSetupFor As String
 
@@ -1581,6 +1582,7 @@ Public Class frmPayBill
 
     Private Sub cmdPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintPreview.Click
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
 
         Dim strSetupFor As String
 

@@ -332,7 +332,7 @@ Public Class frmPayHistoryOfEmployee
             TxtTemp.Top = CInt(Grid.Top + Grid.CellTop / 15)
             TxtTemp.Left = CInt(Grid.Left + Grid.CellLeft / 15)
             TxtTemp.Width = CInt(Grid.CellWidth / 15)
-            TxtTemp.Height = Grid.CellHeight
+            TxtTemp.Height = CInt(Grid.CellHeight / 15)
             TxtTemp.BringToFront()
         End If
     End Sub

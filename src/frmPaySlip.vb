@@ -617,6 +617,7 @@ Public Class frmPaySlip
         Me.Grid.Row = 6 : Me.Grid.Col = 5 : Me.Grid.Col = 6
         ' Settings must be loaded before the dialog, which can start PrintPage.
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
         Dim objPrinterSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
         objPrinterSetup.ShowPrintDialog()
     End Sub
@@ -629,6 +630,7 @@ Public Class frmPaySlip
         End If
         Me.Grid.Row = 6 : Me.Grid.Col = 5 : Me.Grid.Col = 6
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
         Dim objPrinterSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
         objPrinterSetup.ShowPrintPreviewDialog()
     End Sub

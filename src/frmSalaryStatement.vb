@@ -761,6 +761,7 @@ Public Class frmSalaryStatement
         If Grid.Cols > 6 Then FillGridByOldData()
 
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
         'Print Report
         Dim StrSource As String = "Salaray Statement"
         Dim objPrintSetup As New IntactPrinting.ObdeVo(StrSource, PD)
@@ -782,6 +783,7 @@ Public Class frmSalaryStatement
         If Grid.Cols > 6 Then FillGridByOldData()
 
         PrintReport()
+        If Perm.Print <> "Y" Then Exit Sub
 
         'Print Preview
         Dim StrSource As String = "Salaray Statement"
