@@ -4,6 +4,7 @@ Imports IntactJpackage
 
 Public Class frmArrearBillSetting
     Public byteOperation As Byte
+    Private strLoadedArrearFormatID As String = ""
     Dim Perm As New PermissionOnCCC(610)
     Private Sub frmArrearBillSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim cmdGetBillSettingFormatList As OleDbCommand
@@ -65,6 +66,7 @@ Public Class frmArrearBillSetting
     End Sub
 
     Private Sub cmbArrearFormatID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbArrearFormatID.LostFocus
+        If byteOperation = 2 And Trim(cmbArrearFormatID.Text) = strLoadedArrearFormatID Then Exit Sub
         CheckExistanceOfArrearFormatID()
     End Sub
 
@@ -171,6 +173,7 @@ Public Class frmArrearBillSetting
                 CmbPayHeadType.Text = "String (Built In)"
             End If
             CmbPayHeadType.Enabled = False
+            txtExpression.Enabled = False
         Else
             CmbPayHeadType.Enabled = True
             txtExpression.Enabled = True
@@ -334,7 +337,7 @@ Public Class frmArrearBillSetting
         Dim I As Byte
         ' The row removed is the one with the typed sequence number, whatever pay head ID is
         ' showing.
-        For I = 1 To Grid.Rows - 1
+        For I = 1 To Grid.Rows - 2
             If Trim(Grid.get_TextMatrix(I, 5)) = Trim(txtSeqNo.Text) Then
                 Grid.RemoveItem(I)
                 txtSeqNo.Text = ""
@@ -523,6 +526,8 @@ Public Class frmArrearBillSetting
             I = I + 1
         End While
 
+        drGetGridInfo.Close()
+        MyConLocal.Close()
         cmdGetGridInfo = Nothing
         drGetGridInfo = Nothing
 
@@ -557,6 +562,7 @@ Public Class frmArrearBillSetting
             Exit Sub
         ElseIf Perm.Delete <> "Y" And byteOperation = 3 Then
             MsgBox("You are not authorised to delete arrear bill setting.", MsgBoxStyle.Information)
+            byteOperation = 2
             Exit Sub
         ElseIf byteOperation = 5 Then
             Exit Sub
@@ -689,6 +695,7 @@ Public Class frmArrearBillSetting
             Me.Close()
             ShowArrearBillSettingForm(1)
         Else
+            MyCon.Close()
             ' A declined delete falls back to modify, because a delete can only start from a
             ' loaded format.
             If byteOperation = 3 Then
@@ -727,6 +734,7 @@ Public Class frmArrearBillSetting
         If drGetSetup.Read Then
             byteOperation = 2
             txtOperation.Text = "MODIFY"
+            strLoadedArrearFormatID = Trim(strArrearFormatID)
 
             txtArrearBillTitle.Text = Trim(drGetSetup.GetString(0))
             cmbIsActive.Text = IIf(Trim(drGetSetup.GetString(1)) = "Y", "Yes", "No")
@@ -770,10 +778,9 @@ Public Class frmArrearBillSetting
                         ' which evaluates to 12 and passes.
                         strTemporary = Trim(strTemporary) & " " & IIf(Trim(strOutput) = "", "", Str(intCurPos)) & " " & Mid(strExp, intCurPos, 1)
                     Else
-                        ' An unknown literal only raises a message and is left out of the
-                        ' rewritten text, so the result then depends on whether what remains still
-                        ' evaluates.
+                        ' An unknown literal raises a message and makes the formula invalid.
                         MsgBox(strOutput & " Not a valid literal.", vbCritical)
+                        Return False
                     End If
                 End If
                 strOutput = ""
@@ -791,6 +798,7 @@ Public Class frmArrearBillSetting
                 strTemporary = Trim(strTemporary) & " " & IIf(Trim(strOutput) = "", "", Str(intCurPos)) & " " & Mid(strExp, intCurPos, 1)
             Else
                 MsgBox(strOutput & " Not a valid literal.", vbCritical)
+                Return False
             End If
         End If
 
@@ -846,7 +854,7 @@ Public Class frmArrearBillSetting
             TxtTemp.Top = Grid.Top + Grid.CellTop / 15
             TxtTemp.Left = Grid.Left + Grid.CellLeft / 15
             TxtTemp.Width = Grid.CellWidth / 15
-            TxtTemp.Height = Grid.CellHeight
+            TxtTemp.Height = Grid.CellHeight / 15
             TxtTemp.BringToFront()
         End If
     End Sub
