@@ -40,6 +40,7 @@ Partial Public Class frmBonusBil
 
         adoConn.ConnectionString = ConString
         adoConn.Open()
+        Try
 
         ' Rows 0–8 and columns 0–8 are hidden metadata. Per column, row 0 is the head ID, 1 the
         ' total flag, 2 the width, 3 the expression, 4 the head type, 7 the month, 8 the year and
@@ -69,6 +70,7 @@ Partial Public Class frmBonusBil
                 strEPFID = Trim(adoReader.GetString(6))
                 strNPSID = Trim(adoReader.GetString(7))
             End If
+            adoReader.Close()
             adoCmd = Nothing : adoReader = Nothing
 
             adoCmd = New OleDbCommand("Select BonusFormatID,BillTitle,PostOnMonth,PostOnYear,FootNote,PostedComments,BonusMonth,BonusYear From PS_BonusBillHead Where BonusBillID=?", adoConn)
@@ -90,6 +92,7 @@ Partial Public Class frmBonusBil
                 txtFootNote.Text = Trim(adoReader.GetString(4))
                 txtPostingComments.Text = Trim(adoReader.GetString(5))
             End If
+            adoReader.Close()
             adoCmd = Nothing : adoReader = Nothing
         Else
             adoCmd = New OleDbCommand("Select NetAmtHeadID,DistIncomeTaxHID,DistGPFHID,DistCashHID,DistEduCess,DistTotTax,DistEPF,DistNPS From PS_BonusSettingHead Where BonusFormatID=?", adoConn)
@@ -106,6 +109,7 @@ Partial Public Class frmBonusBil
                 strEPFID = Trim(adoReader.GetString(6))
                 strNPSID = Trim(adoReader.GetString(7))
             End If
+            adoReader.Close()
             adoCmd = Nothing : adoReader = Nothing
         End If
 
@@ -164,9 +168,13 @@ Partial Public Class frmBonusBil
                 Grid.ColWidth(Grid.Cols - 1) = adoReader.GetInt64(3)
             End If
         Loop
+        adoReader.Close()
         adoCmd = Nothing
 
-        adoConn.Close()
+        Finally
+            If adoReader IsNot Nothing AndAlso Not adoReader.IsClosed Then adoReader.Close()
+            adoConn.Close()
+        End Try
 
         ' No pay head column was added, so the form is closed.
         If Grid.Cols <= Grid.FixedCols Then
@@ -289,10 +297,10 @@ PassControl:
             dblNet = DeformatNum(Grid.TextMatrix(iRow, iColNetAmt)) : dblTax = DeformatNum(Grid.TextMatrix(iRow, iColTotTax))
             dblGPF = DeformatNum(Grid.TextMatrix(iRow, iColGPF)) : dblEPF = DeformatNum(Grid.TextMatrix(iRow, iColEPF))
             dblNPS = DeformatNum(Grid.TextMatrix(iRow, iColNPS)) : dblCash = DeformatNum(Grid.TextMatrix(iRow, iColCash))
-            ' Doubles are compared exactly, so the split must add up to the exact net amount. For
+            ' Doubles are compared to the paisa, so the split must add up to the net amount. For
             ' example, net 10000 with tax 1000, GPF 3000 and cash 5000 reports a difference of
             ' 1000. The TotTax column is used here, not the income tax column.
-            If dblNet <> (dblTax + dblGPF + dblEPF + dblNPS + dblCash) Then
+            If Math.Round(dblNet - (dblTax + dblGPF + dblEPF + dblNPS + dblCash), 2) <> 0 Then
                 ' Cancel stops checking the remaining rows.
                 If MsgBox("There is difference of Rs. " & (dblNet - (dblTax + dblGPF + dblEPF + dblNPS + dblCash)) & " while distribution of Bonus Amount among Income Tax, GPF and Cash at Sr.No." & Grid.TextMatrix(iRow, 9) & ".", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
             End If
