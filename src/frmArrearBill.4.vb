@@ -74,11 +74,11 @@ Partial Public Class frmArrearBill
                 dblTaxAmt = MSNum(Grid.TextMatrix(i, iColTotTax))
                 ' Reads the total tax as it stands in the grid, so the tax distribution must run
                 ' before this. Column 4 must hold a numeric ID, or CLng throws.
-                dblAmt = dblNetAmt - dblTaxAmt
+                dblAmt = dblNetAmt - dblTaxAmt - MSNum(Grid.TextMatrix(i, iColNPS))
                 If IsGPFApplicable(CLng(Grid.TextMatrix(i, 4))) = False Then
-                    Grid.TextMatrix(i, iColEPF) = FormatNum(dblAmt, 2)
+                    Grid.TextMatrix(i, iColEPF) = FormatNum(dblAmt - MSNum(Grid.TextMatrix(i, iColGPF)), 2)
                 Else
-                    Grid.TextMatrix(i, iColGPF) = FormatNum(dblAmt, 2)
+                    Grid.TextMatrix(i, iColGPF) = FormatNum(dblAmt - MSNum(Grid.TextMatrix(i, iColEPF)), 2)
                 End If
                 CalcCashAmt(i)
             End If

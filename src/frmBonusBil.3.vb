@@ -26,13 +26,12 @@ Partial Public Class frmBonusBil
             If Val(Grid.TextMatrix(r, 9)) >= iMinSrNo And Val(Grid.TextMatrix(r, 9)) <= iMaxSrNo Then
                 dNetAmt = MSNum(Grid.TextMatrix(r, iColNetAmt))
                 dTax = MSNum(Grid.TextMatrix(r, iColTotTax))
-                d = dNetAmt - dTax
+                d = dNetAmt - dTax - MSNum(Grid.TextMatrix(r, iColNPS))
 
                 ' The remainder goes to EPF when GPF does not apply, otherwise to GPF. Because
-                ' CalcCashAmt also subtracts both PF columns and NPS, cash becomes zero only when
-                ' EPF and NPS are empty. For a GPF row, cash works out to minus whatever EPF and
-                ' NPS already hold.
-                If Not IsGPFApplicable(CLng(Grid.TextMatrix(r, 4))) Then Grid.TextMatrix(r, iColEPF) = FormatNum(d, 2) Else Grid.TextMatrix(r, iColGPF) = FormatNum(d, 2)
+                ' CalcCashAmt also subtracts both PF columns and NPS, the remainder is taken after
+                ' NPS and the other PF column, so cash works out to zero.
+                If Not IsGPFApplicable(CLng(Grid.TextMatrix(r, 4))) Then Grid.TextMatrix(r, iColEPF) = FormatNum(d - MSNum(Grid.TextMatrix(r, iColGPF)), 2) Else Grid.TextMatrix(r, iColGPF) = FormatNum(d - MSNum(Grid.TextMatrix(r, iColEPF)), 2)
                 CalcCashAmt(r)
             End If
             r = r + 1
