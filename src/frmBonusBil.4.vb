@@ -127,6 +127,11 @@ Partial Public Class frmBonusBil
                     cmd.Transaction = Trans
                     cmd.ExecuteNonQuery()
                     cmd = Nothing
+                    cmd = New OleDb.OleDbCommand("Delete From PS_ArearRestDistField Where ArrearBillID=?", cn)
+                    cmd.Parameters.Add(New OleDb.OleDbParameter("@ArrearBillID", cmbReferenceID.Text))
+                    cmd.Transaction = Trans
+                    cmd.ExecuteNonQuery()
+                    cmd = Nothing
                     ' Print and page setups are removed only on delete, so a modified bill keeps
                     ' them.
                     If byteOperation = 3 Then
@@ -304,6 +309,7 @@ Partial Public Class frmBonusBil
             Me.Close()
             ShowBonusPayBillForm()
         Else
+            cn.Close()
             ' When the user declines a delete, the form drops back to modify mode.
             If byteOperation = 3 Then
                 byteOperation = 2
