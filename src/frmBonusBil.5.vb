@@ -59,7 +59,7 @@ Partial Public Class frmBonusBil
                 MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Bold, System.Drawing.GraphicsUnit.Pixel)
                 e.Graphics.DrawString(Trim(G__COMPANYNAME) & ", " & Trim(G__COMPANYADDRESSLINE1) & ", " & Trim(G__COMPANYADDRESSLINE2), MyTempFont, System.Drawing.Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), CenterAline)
-                YCo_ordinate = YCo_ordinate + MyFont.GetHeight(e.Graphics)
+                YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
                 e.Graphics.DrawString("Year :" & Trim(dtBonusMonthYear.Value.Year), MyTempFont, System.Drawing.Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                 YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
@@ -251,11 +251,12 @@ Partial Public Class frmBonusBil
                 e.Graphics.DrawLine(Pens.Black, VLine_XL, VLine_Y1, VLine_XL, VLine_Y2)
                 VLine_Y1 = VLine_Y2
                 YCo_ordinate = prnObj.CurLine
-                If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
+                If iRR < Grid.Rows - 1 And YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
                     IsPageHeader = True
                     e.HasMorePages = True
                     YCo_ordinate = e.MarginBounds.Top
                     Page = Page + 1
+                    iRR = iRR + 1
                     Exit Sub
                 End If
                 iRR = iRR + 1
@@ -360,7 +361,7 @@ Partial Public Class frmBonusBil
             TxtTemp.Top = ((Grid.Top) + Grid.CellTop / 15)
             TxtTemp.Left = ((Grid.Left) + Grid.CellLeft / 15)
             TxtTemp.Width = Grid.CellWidth / 15
-            TxtTemp.Height = Grid.CellHeight
+            TxtTemp.Height = Grid.CellHeight / 15
             TxtTemp.BringToFront()
         End If
     End Sub
