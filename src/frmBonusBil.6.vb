@@ -21,8 +21,10 @@ Partial Public Class frmBonusBil
         If ObjDR.Read Then
             txtBillTitle.Text = Trim(ObjDR.GetString(0))
         End If
+        ObjDR.Close()
         ObjCmd = Nothing
         ObjDR = Nothing
+        ObjCon.Close()
 
         ' The employee list is rebuilt only while WantChange is set. Otherwise the format change
         ' leaves the list as it is.
