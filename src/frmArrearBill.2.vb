@@ -23,6 +23,7 @@ Partial Public Class frmArrearBill
             cmbArrearFormatID.Items.Add(Trim(dtrArrearBill.GetString(0)))
             cmbArrearFormatID.Text = Trim(dtrArrearBill.GetString(0))
         End While
+        dtrArrearBill.Close()
         cmdArrearBill = Nothing
 
         ' Because of the descending order, the text left in this combo is the lowest bill ID.
@@ -32,6 +33,7 @@ Partial Public Class frmArrearBill
             cmbReferenceID.Items.Add(Trim(dtrArrearBill.GetString(0)))
             cmbReferenceID.Text = Trim(dtrArrearBill.GetString(0))
         End While
+        dtrArrearBill.Close()
         cmdArrearBill = Nothing
 
         ' WantChange stays False while the combos are filled, and is set True only after both
@@ -142,6 +144,7 @@ Partial Public Class frmArrearBill
                 strEPFID = Trim(dtrGrid.GetString(6))
                 strNPSID = Trim(dtrGrid.GetString(7))
             End If
+            dtrGrid.Close()
             CmdGrid = Nothing
             dtrGrid = Nothing
 
@@ -179,6 +182,7 @@ Partial Public Class frmArrearBill
                 dtAsPerPay.Value = datCur
                 datCur = datCur.MinValue
             End If
+            dtrGrid.Close()
             CmdGrid = Nothing
             dtrGrid = Nothing
         Else
@@ -195,6 +199,7 @@ Partial Public Class frmArrearBill
                 strEPFID = Trim(dtrGrid.GetString(6))
                 strNPSID = Trim(dtrGrid.GetString(7))
             End If
+            dtrGrid.Close()
             CmdGrid = Nothing
             dtrGrid = Nothing
         End If
@@ -307,6 +312,7 @@ Partial Public Class frmArrearBill
                 Grid.ColWidth(Grid.Cols - 1) = dtrGrid.GetInt64(3)
             End If
         End While
+        dtrGrid.Close()
         CmdGrid = Nothing
 
         Call ConGrid.Close()

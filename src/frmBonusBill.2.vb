@@ -12,11 +12,12 @@ Partial Public Class frmBonusBil
     Private Sub frmBonusBill_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         Dim mcomand As OleDb.OleDbCommand
-        Dim mReder As OleDb.OleDbDataReader
+        Dim mReder As OleDb.OleDbDataReader = Nothing
         Dim ObjCOnnection As Object = New OLEDBConnection
 
         ObjCOnnection.ConnectionString = DatabaseLibrary.ConString
         ObjCOnnection.Open()
+        Try
         ' Stays False until every list is filled and the employee list is prepared.
         IsFormLoded = False
         IsAttSheetRequiredRefress = True
@@ -34,6 +35,7 @@ Partial Public Class frmBonusBil
             ' are no rows, the text is left as it was.
             cmbBonusFormatID.Text = Trim(mReder.GetString(0))
         Loop
+        mReder.Close()
 
         'All bill numbers are loded
         mcomand = Nothing
@@ -45,6 +47,7 @@ Partial Public Class frmBonusBil
             ' is the lowest one. If there are no bills, the text is left unchanged.
             cmbReferenceID.Text = Trim(mReder.GetString(0))
         Loop
+        mReder.Close()
 
         'Loading all categories
         mcomand = Nothing
@@ -58,6 +61,7 @@ Partial Public Class frmBonusBil
             ' point.
             cmbCategory.Items.Add(Trim(mReder.GetString(0)))
         Loop
+        mReder.Close()
         mcomand = Nothing
         cmbCategory.Text = "All"
 
@@ -71,7 +75,10 @@ Partial Public Class frmBonusBil
 
         IsFormLoded = True
 
-        ObjCOnnection.Close()
+        Finally
+            If mReder IsNot Nothing AndAlso Not mReder.IsClosed Then mReder.Close()
+            ObjCOnnection.Close()
+        End Try
 
     End Sub
 
