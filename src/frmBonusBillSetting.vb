@@ -2,6 +2,7 @@ Imports System.Data.OleDb
 
 Public Class frmBonusBillSetting
     Public byteOperation As Byte
+    Private strLoadedBonusFormatID As String = ""
     Dim Perm As PermissionOnCCC = New PermissionOnCCC(620)
 
     Private Sub frmBonusBillSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -60,6 +61,7 @@ Public Class frmBonusBillSetting
 
 #Region "PayHeadIDValidation"
     Private Sub cmbBonusFormatID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbBonusFormatID.LostFocus
+        If byteOperation = 2 And Trim(cmbBonusFormatID.Text) = strLoadedBonusFormatID Then Exit Sub
         CheckExistanceOfBonusFormatID()
     End Sub
 
@@ -171,6 +173,7 @@ Public Class frmBonusBillSetting
                 CmbPayHeadType.Text = "String (Built In)"
             End If
             CmbPayHeadType.Enabled = False
+            txtExpression.Enabled = False
         Else
             CmbPayHeadType.Enabled = True
             txtExpression.Enabled = True
@@ -546,6 +549,7 @@ Public Class frmBonusBillSetting
             Exit Sub
         ElseIf Perm.Delete <> "Y" And byteOperation = 3 Then
             MsgBox("You are not authorised to delete Bonus Bill Setting.", MsgBoxStyle.Information)
+            byteOperation = 2
             Exit Sub
         ElseIf byteOperation = 5 Then
             Exit Sub
@@ -673,6 +677,7 @@ Public Class frmBonusBillSetting
             Me.Close()
             ShowBonusBillSettingForm(1)
         Else
+            cn.Close()
             ' The Delete Format button set 3. A cancelled delete drops back to modify, so a later
             ' Save rewrites the format instead of deleting it.
             If byteOperation = 3 Then
@@ -708,6 +713,7 @@ Public Class frmBonusBillSetting
         If DR.Read Then
             byteOperation = 2
             txtOperation.Text = "MODIFY"
+            strLoadedBonusFormatID = Trim(strBonusFormatID)
             txtBonusBillTitle.Text = Trim(DR.GetString(0))
             cmbIsActive.Text = IIf(Trim(DR.GetString(1)) = "Y", "Yes", "No")
             cmbNetAmtHeadID.Text = Trim(DR.GetString(2))
@@ -757,6 +763,7 @@ Public Class frmBonusBillSetting
                         StrVar = Trim(StrVar) & " " & IIf(Trim(StrNum) = "", "", Str(IntCount)) & " " & Mid(strExp, IntCount, 1)
                     Else
                         MsgBox(StrNum & " Not a valid literal.", MsgBoxStyle.Critical)
+                        Return False
                     End If
                 End If
                 StrNum = ""
@@ -774,6 +781,7 @@ Public Class frmBonusBillSetting
                 StrVar = Trim(StrVar) & " " & IIf(Trim(StrNum) = "", "", Str(IntCount)) & " " & Mid(strExp, IntCount, 1)
             Else
                 MsgBox(StrNum & " Not a valid literal.", MsgBoxStyle.Critical)
+                Return False
             End If
         End If
 
