@@ -53,7 +53,9 @@ Public Class frmDeductionSlip
             ' Text ends as the last rule read, and the employee list below is built for that rule.
             cmbPayRuleID.Text = Trim(dtrFill.GetString(0))
         End While
+        dtrFill.Close()
         cmd = Nothing
+        MyConn.Close()
         Grid.Visible = False
         frmObjEmpList = New frmEmployeeList
         RefreshEmpList()
@@ -79,6 +81,14 @@ Public Class frmDeductionSlip
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Call ExitPoint()
     End Sub
+
+    Private Function HasTickedEmpAfter(ByVal iFrom As Integer) As Boolean
+        Dim i As Integer
+        For i = iFrom + 1 To frmObjEmpList.Grid.RowCount - 1
+            If frmObjEmpList.Grid.Item(4, i).Value = True Then Return True
+        Next
+        Return False
+    End Function
 
     Private Sub PD_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PD.PrintPage
         If RepSection = 1 Then
@@ -132,11 +142,14 @@ Public Class frmDeductionSlip
             While iRow < frmObjEmpList.Grid.RowCount
                 If frmObjEmpList.Grid.Item(4, iRow).Value = True Then
                     empID = CLng(frmObjEmpList.Grid.Item(1, iRow).Value)
+                    Dim SlipTop As Single = YCo_ordinate
 
+                    If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                     MyTempFont = Nothing
                     MyTempFont = New Font(NormalFontFace, NormalFontSize + 6, FontStyle.Bold, GraphicsUnit.Pixel)
                     e.Graphics.DrawString("DEDUCTION SLIP", MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL - LeftMarg, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                     YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
+                    MyTempFont.Dispose()
                     MyTempFont = Nothing
                     MyTempFont = New Font(NormalFontFace, NormalFontSize + 4, FontStyle.Bold, GraphicsUnit.Pixel)
                     e.Graphics.DrawString("For The Current Session", MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL - LeftMarg, MyTempFont.GetHeight(e.Graphics)), CenterAline)
@@ -154,6 +167,7 @@ Public Class frmDeductionSlip
                     e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
                     VLine_Y1 = YCo_ordinate
 
+                    MyTempFont.Dispose()
                     MyTempFont = Nothing
                     MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
@@ -232,8 +246,8 @@ Public Class frmDeductionSlip
 
                     YCo_ordinate = prnObj.CurLine
                     ' Page room is checked only after a whole slip is drawn, so a slip is never
-                    ' split across pages.
-                    If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
+                    ' split across pages, and no page is started after the last ticked employee.
+                    If YCo_ordinate + (YCo_ordinate - SlipTop) > e.MarginBounds.Bottom AndAlso HasTickedEmpAfter(iRow) Then
                         IsPageHeader = True
                         e.HasMorePages = True
                         YCo_ordinate = e.MarginBounds.Top
