@@ -181,7 +181,7 @@ Public Class frmPayBillStatement
 
     Private Sub SendInMSExcel()
 
-        Dim oXL As New Excel.Application
+        Dim oXL As Excel.Application
         Dim irow, irowTemp As Long
         Dim i As Integer
         Dim TotDiffAmt, phTotAmt As Double
@@ -190,6 +190,7 @@ Public Class frmPayBillStatement
             MsgBox("You are not authorised to show Pay Bill Summary.", MsgBoxStyle.Information)
             Exit Sub
         End If
+        oXL = New Excel.Application
 
         oXL.Caption = "Pay Bill Statement"
 

@@ -46,6 +46,7 @@ Public Class frmDeptPaySummary
 
         Conn.ConnectionString = ConString
         Conn.Open()
+        Try
 
         ' Grid layout: row 0 holds pay head IDs used for lookups, row 4 holds the headings, and
         ' department rows start at 5. Columns 0 and 1 are Sr.No. and Department, so pay heads
@@ -67,6 +68,7 @@ Public Class frmDeptPaySummary
                 Grid.TextMatrix(4, Grid.Cols - 1) = PGTitleToId(dReader.GetString(0))
             End If
         End While
+        dReader.Close()
         comm = Nothing
         dReader = Nothing
 
@@ -81,7 +83,9 @@ Public Class frmDeptPaySummary
         End While
         comm = Nothing
         dReader = Nothing
-        Conn.Close()
+        Finally
+            Conn.Close()
+        End Try
     End Sub
 
     Private Function IsPHInGrid(ByVal PHID As String) As Boolean
@@ -145,7 +149,7 @@ Public Class frmDeptPaySummary
 
     Private Sub SendInMSExcel()
         Dim CurColNo As Integer
-        Dim xlApp As New Excel.Application
+        Dim xlApp As Excel.Application
 
         Dim CurRow As Long
         Dim CurCol As String
@@ -154,6 +158,7 @@ Public Class frmDeptPaySummary
             MsgBox("You are not authorised to show Department Summary.", MsgBoxStyle.Information)
             Exit Sub
         End If
+        xlApp = New Excel.Application
         
         With xlApp
             .Caption = "Department Summary"
@@ -202,10 +207,15 @@ Public Class frmDeptPaySummary
                     Else
                         .Cells.Range(Trim(CurCol) & Trim(CStr(Chr(CurColNo))) & Trim(CStr(CurRow))).Value = Grid.TextMatrix(j, k)
                     End If
-                    If Trim(CStr(Chr(CurColNo))) = "Z" Then
-                        CurCol = "A"
-                    End If
                     CurColNo = CurColNo + 1
+                    If CurColNo > 90 And k < Grid.Cols - 1 Then
+                        If Trim(CurCol) = "" Then
+                            CurCol = "A"
+                        Else
+                            CurCol = Chr(Asc(CurCol) + 1)
+                        End If
+                        CurColNo = 65
+                    End If
                 Next
                 CurRow = CurRow + 1
             Next

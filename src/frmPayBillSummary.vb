@@ -437,7 +437,7 @@ Public Class frmPayBillSummary
 
     Private Sub SendInMSExcel()
 
-        Dim AppExcel As New Excel.Application
+        Dim AppExcel As Excel.Application
         Dim TotalDeduc As Double
         Dim TotalDeducPre As Double
         Dim CurRow As Long
@@ -457,6 +457,7 @@ Public Class frmPayBillSummary
             MsgBox("You are not authorised to show Pay Bill Summary.", MsgBoxStyle.Information)
             Exit Sub
         End If
+        AppExcel = New Excel.Application
 
         '======================Heading Part Setting =======================================
         AppExcel.Caption = "Pay Bill Summary"
