@@ -268,6 +268,7 @@ Public Class frmDetailPayBillRegister
                     YCo_ordinate = e.MarginBounds.Top
 
                     Page += 1
+                    iRR = iRR + 1
                     Exit Sub
                 End If
 
@@ -313,12 +314,13 @@ Public Class frmDetailPayBillRegister
 
                 YCo_ordinate = prnObj.CurLine
 
-                If (YCo_ordinate + HeightOfNextLine) > e.MarginBounds.Bottom Then
+                If iRR < Grid.Rows - 1 And (YCo_ordinate + HeightOfNextLine) > e.MarginBounds.Bottom Then
                     IsPageHeader = True
                     e.HasMorePages = True
                     YCo_ordinate = e.MarginBounds.Top
 
                     Page += 1
+                    iRR = iRR + 1
                     Exit Sub
                 End If
 
@@ -399,6 +401,7 @@ Public Class frmDetailPayBillRegister
         Dim MyConnG As Object = New OleDb.OleDbConnection
         MyConnG.ConnectionString = ConString
         MyConnG.Open()
+        Try
 
         cmd1 = New OleDb.OleDbCommand("Select Emp_Name,Designation From PS_Employee Where Emp_ID=" & EmployeeID & " ", MyConnG)
         dtRd1 = cmd1.ExecuteReader
@@ -415,7 +418,9 @@ Public Class frmDetailPayBillRegister
         End If
         cmd1 = Nothing
         dtRd1 = Nothing
-        MyConnG.Close()
+        Finally
+            MyConnG.Close()
+        End Try
     End Sub
 
     ''' <summary>
