@@ -95,6 +95,8 @@ Public Class frmDeveloperPanel
     Private Sub RestoreDataToDatabaseFromExcell()
         Dim dbconnection = New OleDbConnection
         Dim xl As New Excel.Application
+        Dim xlApp As Excel.Application = xl
+        Try
         xl.Workbooks.Open("C:\\EmployeeDetails.xls")
         With dbconnection
             Dim counterRow As Integer = 4
@@ -361,6 +363,9 @@ Public Class frmDeveloperPanel
             MsgBox("Employee Details Are Stored Successfully.")
 
         End With
+        Finally
+            xlApp.Quit()
+        End Try
     End Sub
     Private Sub cmdExecute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExecute.Click
         If Trim(txtCommand.Text) = "" Then
@@ -403,6 +408,7 @@ Public Class frmDeveloperPanel
             Try
                 Dim Sql As String = "                                      "
                 Dim fn As Short = FreeFile
+                Dim applied As Boolean = False
                 FileOpen(fn, My.Application.Info.DirectoryPath & "\DataUpdater.int", OpenMode.Input)
                 Try
                     While True
@@ -417,6 +423,7 @@ Public Class frmDeveloperPanel
                         End If
                     End While
                     dbtransaction.Commit()
+                    applied = True
                     dbconnection.Close()
                     MsgBox("Database Updation Is Successful.", MsgBoxStyle.Information)
                 Catch ex As Exception
@@ -426,9 +433,11 @@ Public Class frmDeveloperPanel
                     dbconnection.Close()
                 End Try
                 FileClose(fn)
-                fn = FreeFile()
-                FileOpen(fn, My.Application.Info.DirectoryPath & "\DataUpdater.int", OpenMode.Output)
-                FileClose(fn)
+                If applied Then
+                    fn = FreeFile()
+                    FileOpen(fn, My.Application.Info.DirectoryPath & "\DataUpdater.int", OpenMode.Output)
+                    FileClose(fn)
+                End If
             Catch ex As Exception
                 MsgBox("Error in reading DataUpdater file.", vbCritical)
                 End

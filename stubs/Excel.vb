@@ -65,6 +65,15 @@ Namespace Global.Microsoft.Office.Interop.Excel
             End Set
         End Property
 
+        Public Property DisplayAlerts As Boolean = True
+
+        ' Quitting closes every open workbook without writing it out.
+        Public Sub Quit()
+            mWorkbooks.List.Clear()
+            mWorkbooks.Active = Nothing
+            mVisible = False
+        End Sub
+
         Private Sub WriteSheets()
             Directory.CreateDirectory(OutputFolder)
             Dim baseName As String = Caption
