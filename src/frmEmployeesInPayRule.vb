@@ -101,6 +101,7 @@ Public Class frmEmployeesInPayRule
             i = i + 1
         End While
         MyCommand = Nothing
+        MyReader.Close()
         MyReader = Nothing
 
         i = 1
@@ -205,7 +206,7 @@ Line:
                     i = 1
                     ' Stops before Rows - 1 so the trailing blank row is never inserted.
                     While i < Grid.Rows - 1
-                        If Trim(Grid.TextMatrix(i, 2)) <> "" Then
+                        If Trim(Grid.TextMatrix(i, 3)) <> "" Then
                             MyCommand = New OleDb.OleDbCommand("Insert Into PS_PayRule_Employee (PayRuleID,Emp_ID,SeqNo) Values(?,?,?)", MyConnection)
                             MyCommand.Parameters.Add(New OleDb.OleDbParameter("@PayRuleID", CType(Trim(cmbPayRuleID.Text), String)))
                             MyCommand.Parameters.Add(New OleDb.OleDbParameter("@Emp_ID", CType(Trim(Grid.TextMatrix(i, 3)), String)))
@@ -264,10 +265,10 @@ Line:
         ' Only a data row with an Emp. ID can move, which rules out the header row and the
         ' trailing blank row.
         If GridAll.Row > 0 And GridAll.Row < GridAll.Rows And Trim(GridAll.TextMatrix(GridAll.Row, 2)) <> "" Then
-            ' The employee is written into Grid's blank last row, and the row index becomes its
-            ' SeqNo. With three filled rows, Rows is 5, so the employee goes into row 4 with SeqNo
-            ' 4 and Rows becomes 6.
-            Grid.TextMatrix(Grid.Rows - 1, 1) = Grid.Rows - 1
+            ' The employee is written into Grid's blank last row, and its SeqNo is one more than
+            ' the highest SeqNo in Grid. With three filled rows, Rows is 5, so the employee goes
+            ' into row 4 and Rows becomes 6.
+            Grid.TextMatrix(Grid.Rows - 1, 1) = NextSeqNo()
             Grid.TextMatrix(Grid.Rows - 1, 2) = GridAll.TextMatrix(GridAll.Row, 1)
             Grid.TextMatrix(Grid.Rows - 1, 3) = GridAll.TextMatrix(GridAll.Row, 2)
             Grid.TextMatrix(Grid.Rows - 1, 4) = GridAll.TextMatrix(GridAll.Row, 3)
@@ -278,6 +279,15 @@ Line:
             GridAll.RemoveItem(GridAll.Row)
         End If
     End Sub
+    Private Function NextSeqNo() As Integer
+        Dim r As Integer = 1
+        Dim m As Integer = 0
+        While r < Grid.Rows
+            If Trim(Grid.TextMatrix(r, 3)) <> "" AndAlso Val(Grid.TextMatrix(r, 1)) > m Then m = CInt(Val(Grid.TextMatrix(r, 1)))
+            r = r + 1
+        End While
+        Return m + 1
+    End Function
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         If Grid.Row > 0 And Grid.Row < Grid.Rows And Trim(Grid.TextMatrix(Grid.Row, 3)) <> "" Then
             GridAll.TextMatrix(GridAll.Rows - 1, 1) = Grid.TextMatrix(Grid.Row, 2)
