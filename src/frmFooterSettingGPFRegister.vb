@@ -372,6 +372,8 @@ Public Class frmFooterSettingGPFRegister
             Grid.Rows = Grid.Rows + 1
             Row += 1
         Loop
+        dataGetData.Close()
+        CON.Close()
         cmdGetData = Nothing
         dataGetData = Nothing
         Grid.Row = 1
@@ -394,6 +396,7 @@ Public Class frmFooterSettingGPFRegister
             Exit Sub
         ElseIf Not Perm.Delete = "Y" And byteOperation = 3 Then
             MsgBox("You are not authorised to delete G.P.F. footer.", MsgBoxStyle.Information)
+            byteOperation = 2
             Exit Sub
         ElseIf byteOperation = 5 Then
             Exit Sub
@@ -485,6 +488,7 @@ Public Class frmFooterSettingGPFRegister
             If byteOperation = 3 Then
                 byteOperation = 2
             End If
+            CON.Close()
         End If
     End Sub
 
@@ -504,7 +508,10 @@ Public Class frmFooterSettingGPFRegister
             SetDataInGrid(strGPFRuleID)
             'Note:-Fill Data In GPF Footer Head ID.
             FillDataInPHID()
+            byteOperation = 2
+            txtOperation.Text = "MODIFY"
         End If
+        CON.Close()
     End Sub
 
     Private Function IsExpressionRight(ByVal strExp As String) As Boolean
@@ -540,9 +547,9 @@ Public Class frmFooterSettingGPFRegister
                     If IsValidLiteralInExpression(strTemp) Then
                         temp = Trim(temp) + " " & IIf(Trim(strTemp) = "", "", Str(j)) & " " & Mid(strExp, j, 1)
                     Else
-                        ' An invalid name is reported, but neither it nor the operator after it is
-                        ' added to temp.
+                        ' An invalid name is reported and makes the formula invalid.
                         MsgBox(strTemp + " Not a valid literal.", MsgBoxStyle.Critical)
+                        Return False
                     End If
                 End If
                 strTemp = ""
@@ -563,6 +570,7 @@ Public Class frmFooterSettingGPFRegister
                 temp = Trim(temp) + " " & IIf(Trim(strTemp) = "", "", Str(j)) & " " & Mid(strExp, j, 1)
             Else
                 MsgBox(strTemp + " Not a valid literal.", MsgBoxStyle.Critical)
+                Return False
             End If
         End If
 
