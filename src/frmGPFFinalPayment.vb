@@ -50,7 +50,9 @@ Public Class frmGPFFinalPayment
         ' the permission check and confirmation treat it as a delete.
         If KeyCode = Keys.D And Shift = 2 And ByteOperation <> 1 Then
             txtOperation.Text = "DELETE" : ByteOperation = 3
-            Call SaveData() : Exit Sub
+            Call SaveData()
+            If ByteOperation = 3 AndAlso Not Me.IsDisposed Then ByteOperation = 2 : txtOperation.Text = "MODIFY"
+            Exit Sub
         End If
 
 
@@ -215,6 +217,7 @@ Public Class frmGPFFinalPayment
         End If
 
         Call ShowQuit(ByteOperation)
+        If MYQUIT <> 1 Then connection.Close()
         ' Nothing is written unless MYQUIT equals 1 after ShowQuit.
         If MYQUIT = 1 Then
 
