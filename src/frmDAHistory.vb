@@ -118,7 +118,7 @@ Public Class frmDAHistory
         ' Each early exit closes the connection that was already opened.
         If Perm.AddNew <> "Y" And ByteOperation = 1 Then MsgBox("You are not authorised to set history of D.A. Rate.", MsgBoxStyle.Information, Nothing) : Cn.Close() : Exit Sub
         If Perm.Modify <> "Y" And ByteOperation = 2 Then MsgBox("You are not authorised to modify history of D.A. Rate.", MsgBoxStyle.Information, Nothing) : Cn.Close() : Exit Sub
-        If Perm.Delete <> "Y" And ByteOperation = 3 Then MsgBox("You are not authorised to delete history of D.A. Rate.", MsgBoxStyle.Information, Nothing) : Cn.Close() : Exit Sub
+        If Perm.Delete <> "Y" And ByteOperation = 3 Then MsgBox("You are not authorised to delete history of D.A. Rate.", MsgBoxStyle.Information, Nothing) : Cn.Close() : ByteOperation = 2 : txtOperation.Text = "MODIFY" : Exit Sub
         ' The year must be at least 1900, and the month and rate must be above zero.
         If Val(txtYear.Text) < 1900 Then MsgBox("Wrong Effective Year.", MsgBoxStyle.Critical, Nothing) : txtYear.Focus() : Cn.Close() : Exit Sub
         If Val(txtMonth.Text) <= 0 Then MsgBox("Wrong Effective Month.", MsgBoxStyle.Critical, Nothing) : txtMonth.Focus() : Cn.Close() : Exit Sub

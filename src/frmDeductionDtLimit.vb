@@ -62,6 +62,7 @@ Public Class frmDeductionDtLimit
             txtOperation.Text = "DELETE"
             ByteOperation = 3
             Call SaveData()
+            If ByteOperation = 3 AndAlso Not Me.IsDisposed Then ByteOperation = 2 : txtOperation.Text = "MODIFY"
         ElseIf KeyCode = Keys.F And Shift = 2 And ByteOperation = 1 Then
             CommonLibrary.ShowFindAndSetEmpID(txtEmpID)
         End If
@@ -260,6 +261,7 @@ Public Class frmDeductionDtLimit
         End If
 
         Call ShowQuit(ByteOperation)
+        If MYQUIT <> 1 Then cn_local.Close()
 
         ' The write happens only when MYQUIT is 1 after the confirmation step.
         If MYQUIT = 1 Then

@@ -43,6 +43,7 @@ Public Class frmGPFInterestAdjustment
             txtOperation.Text = "DELETE"
             ByteOperation = 3
             SaveData()
+            If ByteOperation = 3 AndAlso Not Me.IsDisposed Then ByteOperation = 2 : txtOperation.Text = "MODIFY"
         ElseIf tKeyCode = 70 And tRowCol = 2 And ByteOperation = 1 Then
             ShowFindAndSetEmpID(txtEmpID)
         End If
@@ -177,6 +178,8 @@ Public Class frmGPFInterestAdjustment
             Exit Sub
         ElseIf Not Perm.Delete = "Y" And ByteOperation = 3 Then
             MsgBox("You are not authorised to delete loan on G.P.F.", MsgBoxStyle.Information)
+            ByteOperation = 2
+            txtOperation.Text = "MODIFY"
             Exit Sub
         End If
         Dim Trans, Trans1 As OleDbTransaction
@@ -255,6 +258,7 @@ Public Class frmGPFInterestAdjustment
             ByteOperation = 2
             txtOperation.Text = "MODIFY"
         End If
+        cn.Close()
     End Sub
     Private Sub PrintData(ByVal EmpID As String)
         Dim Cn, Cmd, data1

@@ -89,7 +89,7 @@ Public Class frmGPFInterestRateSetting
     Private Sub SaveData()
         If Perm.AddNew <> "Y" And ByteOperation = 1 Then MsgBox("You are not authorised to set G.P.F. interest rate.", MsgBoxStyle.Information, Nothing) : Exit Sub
         If Perm.Modify <> "Y" And ByteOperation = 2 Then MsgBox("You are not authorised to modify G.P.F. interest rate.", MsgBoxStyle.Information, Nothing) : Exit Sub
-        If Perm.Delete <> "Y" And ByteOperation = 3 Then MsgBox("You are not authorised to delete G.P.F. interest rate.", MsgBoxStyle.Information, Nothing) : Exit Sub
+        If Perm.Delete <> "Y" And ByteOperation = 3 Then MsgBox("You are not authorised to delete G.P.F. interest rate.", MsgBoxStyle.Information, Nothing) : ByteOperation = 2 : txtOperation.Text = "MODIFY" : Exit Sub
         If Val(txtRate.Text) <= 0 Then MsgBox("Interest Rate Should Not be Blank Or Less Than 0.", MsgBoxStyle.Critical, Nothing) : txtRate.Focus() : Exit Sub
         ShowQuit(ByteOperation)
         If MYQUIT = 1 Then

@@ -48,6 +48,7 @@ Public Class frmLoanOnGPF
             txtOperation.Text = "DELETE"
             ByteOperation = 3
             SaveData()
+            If ByteOperation = 3 AndAlso Not Me.IsDisposed Then ByteOperation = 2 : txtOperation.Text = "MODIFY"
         ElseIf KeyCode = Keys.F And Shift = 2 And ByteOperation = 1 Then 'Ctrl+F For Find
             ShowFindAndSetEmpID(Me.txtEmpID)
         End If

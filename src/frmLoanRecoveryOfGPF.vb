@@ -49,6 +49,7 @@ Public Class frmLoanRecoveryOfGPF
             txtOperation.Text = "DELETE"
             ByteOperation = 3
             SaveData()
+            If ByteOperation = 3 AndAlso Not Me.IsDisposed Then ByteOperation = 2 : txtOperation.Text = "MODIFY"
         ElseIf KeyCode = System.Windows.Forms.Keys.F And Shift = 2 And ByteOperation = 1 Then
             ShowFindAndSetEmpID(txtEmpID)
         End If
@@ -259,6 +260,7 @@ Public Class frmLoanRecoveryOfGPF
             Me.Close()
             Call ShowLoanRecoveryOfGPF()
         Else
+            G__CONNECTIONLocal.Close()
             If ByteOperation = 3 Then
                 ByteOperation = 2
                 txtOperation.Text = "MODIFY"
