@@ -102,9 +102,11 @@ Public Class frmGPFRegister
         If KeyCode = Keys.S And Shift = 4 And byteOperation <> 5 And Me.ActiveControl.Name <> txtYear.Name Then
             e.SuppressKeyPress = True : SaveData()
         ElseIf KeyCode = Keys.D And Shift = 4 And byteOperation <> 5 And Me.ActiveControl.Name <> txtYear.Name Then
+            Dim PrevOperation As Byte = byteOperation
             byteOperation = 3
             e.SuppressKeyPress = True
             SaveData()
+            byteOperation = PrevOperation
         ElseIf KeyCode = Keys.F And Shift = 2 And byteOperation <> 5 Then
             ShowFindAndSetEmpID(txtEmpID)
         End If
@@ -132,7 +134,7 @@ Public Class frmGPFRegister
             ' anything.
             PrintDetails(txtEmpID.Text)
             FillGrid1()
-            CalculateAnnualSummary(txtEmpID.Text, txtYear.Text)
+            If Trim(txtYear.Text) <> "" Then CalculateAnnualSummary(txtEmpID.Text, txtYear.Text)
         End If
     End Sub
 
@@ -302,6 +304,7 @@ Public Class frmGPFRegister
             ' A declined delete falls back to modify mode, so the next Alt+S is not treated as a
             ' delete.
             If byteOperation = 3 Then byteOperation = 2
+            MyConn.Close()
             Exit Sub
         End If
     End Sub
@@ -324,7 +327,7 @@ Public Class frmGPFRegister
             End If
 
             If IsReportHeader Then
-                MyFont = Nothing
+                If MyFont IsNot Nothing Then MyFont.Dispose() : MyFont = Nothing
                 MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Regular, GraphicsUnit.Pixel)
                 HeightOfNextLine = MyFont.GetHeight(e.Graphics)
 
@@ -347,13 +350,13 @@ Public Class frmGPFRegister
                 Next
                 VLine_XL = VLine_XL + 3
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 6, FontStyle.Regular, GraphicsUnit.Pixel)
 
                 e.Graphics.DrawString("G.P.F. Details", MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                 YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 6, FontStyle.Regular, GraphicsUnit.Pixel)
                 e.Graphics.DrawString(Trim(txtYear.Text) & "-" & Trim(txtYearTo.Text), MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                 YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
@@ -364,7 +367,7 @@ Public Class frmGPFRegister
                 e.Graphics.DrawString("" & Trim(txtName.Text) & " (" & Trim(txtDesignation.Text) & ")", MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                 YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Bold, GraphicsUnit.Pixel)
                 e.Graphics.DrawString(Trim(G__COMPANYNAME) & ", " & Trim(G__COMPANYADDRESSLINE1) & ", " & Trim(G__COMPANYADDRESSLINE2), MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                 YCo_ordinate = YCo_ordinate + MyFont.GetHeight(e.Graphics)
@@ -372,7 +375,7 @@ Public Class frmGPFRegister
                 IsReportHeader = False
             End If
             If IsPageHeader Then
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
                 e.Graphics.DrawString("Page : " & Page, MyTempFont, Brushes.Black, e.MarginBounds.Width - 100, YCo_ordinate)
@@ -440,7 +443,7 @@ Public Class frmGPFRegister
                 End If
                 iRR = iRR + 1
             Loop
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
             ' Only the totals row is left. It prints bold and right-aligned in every column.
@@ -475,7 +478,7 @@ Public Class frmGPFRegister
             Loop
             ' From here to the end everything is drawn on the current page. No further page break
             ' is requested for the summary box or the footer grid.
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
             e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
             YCo_ordinate = YCo_ordinate + 3
 
@@ -484,7 +487,7 @@ Public Class frmGPFRegister
             leftOffset = e.MarginBounds.Width / 2 - 300
             '-----------------------------
             'Draw the top boundary.
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
             MyTempFont = New Font(NormalFontFace, 14, FontStyle.Bold Or FontStyle.Underline, GraphicsUnit.Pixel)
             e.Graphics.DrawRectangle(Pens.Black, LeftMarg + leftOffset - 15, YCo_ordinate, 640, 150)
 
@@ -494,15 +497,15 @@ Public Class frmGPFRegister
             YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics) + 10
 
             '-----------------------------
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
             ' The summary figures are read from the on-screen labels, so the print shows whatever
             ' CalculateAnnualSummary last put there.
             MyTempFont = New Font(NormalFontFace, 12, FontStyle.Regular, GraphicsUnit.Pixel)
 
-            MyBoldFont = Nothing
+            If MyBoldFont IsNot Nothing Then MyBoldFont.Dispose() : MyBoldFont = Nothing
             MyBoldFont = New Font(NormalFontFace, 12, FontStyle.Bold, GraphicsUnit.Pixel)
 
-            MyBoldItalicFont = Nothing
+            If MyBoldItalicFont IsNot Nothing Then MyBoldItalicFont.Dispose() : MyBoldItalicFont = Nothing
             MyBoldItalicFont = New Font(NormalFontFace, 12, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Pixel)
 
             '-----------
@@ -613,9 +616,9 @@ Public Class frmGPFRegister
             e.Graphics.DrawLine(Pens.Black, VLine_XL, VLine_Y1, VLine_XL, VLine_Y2)
             VLine_Y1 = VLine_Y2
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose() : MyTempFont = Nothing
 
             YCo_ordinate = prnObj.CurLine
 
@@ -665,6 +668,7 @@ Public Class frmGPFRegister
     ''' for typed keys.
     ''' </summary>
     Private Sub PrintDetails(ByVal EmployeeID As Long)
+        ClearGridData()
         Dim MyConn = New OleDb.OleDbConnection
         MyConn.ConnectionString = ConString
         MyConn.Open()
@@ -691,6 +695,7 @@ Public Class frmGPFRegister
             MsgBox("Wrong Employee ID.", MsgBoxStyle.Critical)
 
             txtEmpID.Focus()
+            DtRd1.Close() : MyConn.Close()
             Exit Sub
         End If
 
@@ -698,6 +703,7 @@ Public Class frmGPFRegister
             MsgBox("Year Should Not Be Blank.", MsgBoxStyle.Critical)
             txtYear.Focus()
 
+            DtRd1.Close() : MyConn.Close()
             Exit Sub
         End If
 
@@ -705,6 +711,7 @@ Public Class frmGPFRegister
             MsgBox("Not Any GPF Rule Is Created. First Create GPF Rule From Create GPF Rule Menu Option.", MsgBoxStyle.Critical)
             txtYear.Focus()
 
+            DtRd1.Close() : MyConn.Close()
             Exit Sub
         End If
 
@@ -876,6 +883,17 @@ Public Class frmGPFRegister
         CalculateColumnTotal()
     End Sub
 
+    Private Sub ClearGridData()
+        For i As Integer = Grid.FixedRows To Grid.Rows - 1
+            For j As Integer = Grid.FixedCols To Grid.Cols - 1
+                Grid.TextMatrix(i, j) = ""
+            Next j
+        Next i
+        For j As Integer = Grid1.FixedCols To Grid1.Cols - 1
+            Grid1.TextMatrix(Grid1.FixedRows, j) = ""
+        Next j
+    End Sub
+
     Private Sub CalculateColumnTotal()
         Dim amount As Double = 0, i, j As Integer
 
@@ -1019,7 +1037,7 @@ Public Class frmGPFRegister
         TxtTemp.Top = Me.Grid.Top + Grid.CellTop / 15
         TxtTemp.Left = Me.Grid.Left + Grid.CellLeft / 15
         TxtTemp.Width = Grid.CellWidth / 15
-        TxtTemp.Height = Grid.CellHeight
+        TxtTemp.Height = Grid.CellHeight / 15
         TxtTemp.BringToFront()
     End Sub
 
