@@ -1,5 +1,6 @@
 Public Class frmGPFRuleCreation
     Public byteOperation As Byte
+    Private strLoadedGPFRuleID As String = ""
     Dim Perm As New PermissionOnCCC(630)
 
     Private Sub frmGPFHeadSetting_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -53,6 +54,7 @@ Public Class frmGPFRuleCreation
     End Sub
 
     Private Sub cmbGPFRuleID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbGPFRuleID.LostFocus
+        If byteOperation = 2 And Trim(cmbGPFRuleID.Text) = strLoadedGPFRuleID Then Exit Sub
         Call CheckExistanceOfGPFRuleID()
     End Sub
 
@@ -135,7 +137,9 @@ Public Class frmGPFRuleCreation
                 cmbIsRoundOff.Text = "No"
                 cmbIsRoundOff.Enabled = False
             Else
+                Dim strSavedExpression As String = txtExpression.Text
                 chkBlankHead.Checked = False
+                txtExpression.Text = strSavedExpression
                 txtExpression.Enabled = True
                 chkBlankHead.Enabled = True
                 cmbIsRoundOff.Enabled = True
@@ -415,6 +419,8 @@ Public Class frmGPFRuleCreation
             Me.Grid.Rows = Me.Grid.Rows + 1
             M = M + 1
         Loop
+        Dr.Close()
+        Conn.Close()
         cmd = Nothing
         Dr = Nothing
 
@@ -446,7 +452,7 @@ Public Class frmGPFRuleCreation
 
         If Perm.AddNew <> "Y" And byteOperation = 1 Then MsgBox("You are not authorised to create G.P.F. Rule.", MsgBoxStyle.Information) : Exit Sub
         If Perm.Modify <> "Y" And byteOperation = 2 Then MsgBox("You are not authorised to modify G.P.F. Rule.", MsgBoxStyle.Information) : Exit Sub
-        If Perm.Delete <> "Y" And byteOperation = 3 Then MsgBox("You are not authorised to delete G.P.F. Rule.", MsgBoxStyle.Information) : Exit Sub
+        If Perm.Delete <> "Y" And byteOperation = 3 Then MsgBox("You are not authorised to delete G.P.F. Rule.", MsgBoxStyle.Information) : byteOperation = 2 : Exit Sub
 
         If byteOperation = 5 Then Exit Sub
         Conn.ConnectionString = ConString
@@ -555,6 +561,7 @@ Public Class frmGPFRuleCreation
             Me.Close()
             Call ShowGPFRuleCreationForm(1)
         Else
+            Conn.Close()
             ' If a delete is cancelled, the form goes back to modify mode for the rule on screen.
             If byteOperation = 3 Then
                 byteOperation = 2
@@ -585,6 +592,7 @@ Public Class frmGPFRuleCreation
             If Dr.Read Then
                 byteOperation = 2
                 txtOperation.Text = "MODIFY"
+                strLoadedGPFRuleID = Trim(strGPFRuleID)
                 txtGPFRegisterTitle.Text = Trim(Dr.GetString(0))
                 cmbIsActive.Text = IIf(Trim(Dr.GetString(1)) = "Y", "Yes", "No")
             End If
@@ -632,6 +640,7 @@ Public Class frmGPFRuleCreation
                         strNewExp = Trim(strNewExp) + " " + IIf(Trim(M) = "", "", Str(iAsc)) + " " + Mid(strExp, iAsc, 1)
                     Else
                         MsgBox(M + " Not a valid literal.", MsgBoxStyle.Critical)
+                        Return False
                     End If
                 End If
                 M = ""
@@ -650,6 +659,7 @@ Public Class frmGPFRuleCreation
                 strNewExp = Trim(strNewExp) + " " + IIf(Trim(M) = "", "", Str(iAsc)) + " " + Mid(strExp, iAsc, 1)
             Else
                 MsgBox(M + " Not a valid literal.", MsgBoxStyle.Critical)
+                Return False
             End If
         End If
 
