@@ -44,7 +44,7 @@ Public Class frmGetEmpIDList
         ' Escape closes without setting lngRegNo, so the caller keeps its earlier value.
         If KeyAscii = 27 Then ExitPoint()
         If KeyAscii = 13 Then
-            lngRegNo = Int64.Parse(GridFind.TextMatrix(GridFind.Row, 2))
+            If GridFind.Row > 0 Then lngRegNo = Int64.Parse(GridFind.TextMatrix(GridFind.Row, 2))
             ExitPoint()
         End If
         e.KeyChar = Chr(KeyAscii)
