@@ -307,7 +307,7 @@ Public Class frmGpfSlip
             End If
 
             If IsReportHeader = True Then
-                MyFont = Nothing
+                If MyFont IsNot Nothing Then MyFont.Dispose()
                 ' Pixel units make NormalFontSize mean pixels on the print surface. Font rejects a
                 ' size of zero or less.
                 MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Regular, GraphicsUnit.Pixel)
@@ -343,18 +343,21 @@ Public Class frmGpfSlip
             ' because that row holds the column totals added by SetGrid, which must not print as a
             ' slip.
             Do While iRR < (Grid.Rows - 1)
+                Dim SlipTop As Single = YCo_ordinate
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 6, FontStyle.Bold, GraphicsUnit.Pixel)
-                e.Graphics.DrawString("G.P.F. Slip", MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL, MyTempFont.GetHeight(e.Graphics)), CenterAline)
+                e.Graphics.DrawString("G.P.F. Slip", MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL - LeftMarg, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                 YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 4, FontStyle.Regular, GraphicsUnit.Pixel)
                 e.Graphics.DrawString("Session: " & Trim(txtYear.Text) & "-" & Trim(txtYearTo.Text), MyTempFont, Brushes.Black, LeftMarg, YCo_ordinate)
                 e.Graphics.DrawString("Interest Rate: " & InterestRate, MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL - LeftMarg, MyTempFont.GetHeight(e.Graphics)), RightAline)
                 YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
-                e.Graphics.DrawString(Trim(G__COMPANYNAME) & ", " & Trim(G__COMPANYADDRESSLINE1) & ", " & Trim(G__COMPANYADDRESSLINE2), MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL, MyTempFont.GetHeight(e.Graphics)), CenterAline)
+                e.Graphics.DrawString(Trim(G__COMPANYNAME) & ", " & Trim(G__COMPANYADDRESSLINE1) & ", " & Trim(G__COMPANYADDRESSLINE2), MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL - LeftMarg, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                 YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
                 ' prnObj is re-synced to YCo_ordinate first because the DrawString calls above
@@ -368,6 +371,7 @@ Public Class frmGpfSlip
                 e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
                 YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
@@ -433,6 +437,7 @@ Public Class frmGpfSlip
 
                 YCo_ordinate = prnObj.CurLine
 
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 tmpStr = DatabaseLibrary.GetPrintSetupEnvironment("FLine1", Trim(strPrintSetupSource))
@@ -459,6 +464,7 @@ Public Class frmGpfSlip
                 prnObj.NewLine(iSigGap)
                 YCo_ordinate = prnObj.CurLine
 
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Bold, GraphicsUnit.Pixel)
 
@@ -490,9 +496,9 @@ Public Class frmGpfSlip
                 prnObj.NewLine(iSlipGap)
                 YCo_ordinate = prnObj.CurLine
 
-                ' A page ends only when not even one more line of the normal font fits below the
-                ' cursor.
-                If (YCo_ordinate + HeightOfNextLine) > e.MarginBounds.Bottom Then
+                ' A page ends when another slip of the same height would not fit below the
+                ' cursor, unless this was the last slip.
+                If (YCo_ordinate + (YCo_ordinate - SlipTop)) > e.MarginBounds.Bottom AndAlso iRR + 1 < (Grid.Rows - 1) Then
                     IsPageHeader = True
 
                     e.HasMorePages = True
@@ -597,6 +603,7 @@ Public Class frmGpfSlip
         ' Order matters: SetGrid fills the rows and PrintReport loads the settings before the
         ' dialog triggers PD_PrintPage.
         SetGrid()
+        If Me.IsDisposed OrElse Grid.Rows <= Grid.FixedRows Then Exit Sub
         PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
         Dim temppdID As IntactPrinting.ObdeVo
@@ -610,6 +617,7 @@ Public Class frmGpfSlip
         End If
 
         SetGrid()
+        If Me.IsDisposed OrElse Grid.Rows <= Grid.FixedRows Then Exit Sub
         PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
         Dim temppdID As IntactPrinting.ObdeVo
