@@ -55,6 +55,7 @@ EventExitSub:           'Event Exit Point
         Dim PhotoCon As Object = New OleDbConnection
         PhotoCon.ConnectionString = ConString
         PhotoCon.Open()
+        Try
         If Trim(txtEmpID.Text) <> "" Then
             Dim DBCom As New OleDbCommand("Select Emp_ID From P_Photograph Where Emp_ID=? ", PhotoCon)
             DBCom.Parameters.Add(New OleDbParameter("@Emp_ID", Long.Parse(txtEmpID.Text)))
@@ -79,7 +80,9 @@ EventExitSub:           'Event Exit Point
                 txtDesignation.Text = ""
             End If
         End If
-        PhotoCon.Close()
+        Finally
+            PhotoCon.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -133,9 +136,9 @@ EventExitSub:           'Event Exit Point
     End Sub
 
     Private Sub cmbSetPhotograph_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSetPhotograph.Click
-        ' The dialog result is ignored. On cancel FileName keeps its last value, which is
+        ' On cancel the photo is left as it is. FileName keeps its last value, which is
         ' "OpenFileDialog1" until a file is picked.
-        StudentPhotoDia.ShowDialog()
+        If StudentPhotoDia.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
             picPhotograph.ImageLocation = StudentPhotoDia.FileName
         Catch ex As Exception
@@ -265,7 +268,7 @@ Event_Exit:
     End Sub
 
     Private Sub SetImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetImage.Click
-        StudentPhotoDia.ShowDialog()
+        If StudentPhotoDia.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
             picImage.ImageLocation = StudentPhotoDia.FileName
         Catch ex As Exception
@@ -308,7 +311,7 @@ Event_Exit:
             ImageRawData = GetRawdataOfImage(picImage.ImageLocation)
             If Trim(txtOperation1.Text) = "NEW" Then
                 TranCommand = New OleDbCommand("Insert Into P_UsedPicture (PictureID,Picture) Values(?,?)", SQLCon)
-                TranCommand.Parameters.Add(New OleDbParameter("@PictureID", CType(txtImageID.Text, String)))
+                TranCommand.Parameters.Add(New OleDbParameter("@PictureID", Trim(txtImageID.Text)))
                 TranCommand.Parameters.Add(New OleDbParameter("@Picture", ImageRawData))
                 TranCommand.Transaction = DBTran
                 TranCommand.ExecuteNonQuery()
@@ -316,10 +319,10 @@ Event_Exit:
                 ' form.
                 txtImageID.Items.Add(Trim(txtImageID.Text))
             Else
-                ' The row is matched by the trimmed ID, while PictureID is rewritten with the text
-                ' as typed, spaces included.
+                ' The row is matched by the trimmed ID, and PictureID is rewritten with the same
+                ' trimmed ID.
                 TranCommand = New OleDbCommand("Update P_UsedPicture Set PictureID=? ,Picture=? Where PictureID=? ", SQLCon)
-                TranCommand.Parameters.Add(New OleDbParameter("@PictureID", CType(txtImageID.Text, String)))
+                TranCommand.Parameters.Add(New OleDbParameter("@PictureID", Trim(txtImageID.Text)))
                 TranCommand.Parameters.Add(New OleDbParameter("@Picture", ImageRawData))
                 TranCommand.Parameters.Add(New OleDbParameter("@OldPictureID", Trim(txtImageID.Text)))
                 TranCommand.Transaction = DBTran
@@ -327,6 +330,7 @@ Event_Exit:
             End If
             DBTran.Commit()
             SQLCon.Close()
+            txtOperation1.Text = "MODIFY"
         Catch ex As Exception
             MsgBox(ex.Message)
             MsgBox("Database Updation Error. Transaction Not Saved.", MsgBoxStyle.Critical)
@@ -357,19 +361,28 @@ Event_Exit:
                     Dim gr As Graphics = System.Drawing.Graphics.FromImage(bmp)
                     gr.Clear(Color.White)
                     gr.DrawImage(Me.picPhotograph.Image, 0, 0)
-                    ' ".png" is always appended, so a chosen name of "photo.png" becomes
-                    ' "photo.png.png".
-                    bmp.Save(Trim(Me.SaveFileDialog1.FileName) & ".png")
+                    ' ".png" is appended unless the chosen name already ends with it.
+                    bmp.Save(PngFileName(Me.SaveFileDialog1.FileName))
+                    gr.Dispose()
+                    bmp.Dispose()
                 ElseIf Trim(Me.TabControl1.SelectedTab.Name) = "TabPage3" Then
                     Dim bmp As New Bitmap(Me.picImage.Image.Width, Me.picImage.Image.Height)
                     Dim gr As Graphics = System.Drawing.Graphics.FromImage(bmp)
                     gr.Clear(Color.White)
                     gr.DrawImage(Me.picImage.Image, 0, 0)
-                    bmp.Save(Trim(Me.SaveFileDialog1.FileName) & ".png")
+                    bmp.Save(PngFileName(Me.SaveFileDialog1.FileName))
+                    gr.Dispose()
+                    bmp.Dispose()
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
         End If
     End Sub
+
+    Private Function PngFileName(ByVal FileName As String) As String
+        FileName = Trim(FileName)
+        If FileName.EndsWith(".png", StringComparison.OrdinalIgnoreCase) Then Return FileName
+        Return FileName & ".png"
+    End Function
 End Class
