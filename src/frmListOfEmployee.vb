@@ -11,6 +11,7 @@ Public Class frmListOfEmployee
         Dim cnDB As Object = New OleDb.OleDbConnection
         cnDB.ConnectionString = DatabaseLibrary.ConString
         cnDB.Open()
+        Try
 
         cmd = New OleDb.OleDbCommand("Select Distinct Category From PS_Employee", cnDB)
         rs = cmd.ExecuteReader
@@ -21,6 +22,7 @@ Public Class frmListOfEmployee
         While rs.Read
             cmbCategory.Items.Add(Trim(rs.GetString(0)))
         End While
+        rs.Close()
         cmd = Nothing
 
         cmd = New OleDb.OleDbCommand("Select Distinct Designation From PS_Employee", cnDB)
@@ -30,6 +32,7 @@ Public Class frmListOfEmployee
         While rs.Read
             cmbDesignation.Items.Add(Trim(rs.GetString(0)))
         End While
+        rs.Close()
         cmd = Nothing
 
         cmd = New OleDb.OleDbCommand("Select Distinct PayScale From PS_Employee", cnDB)
@@ -39,6 +42,7 @@ Public Class frmListOfEmployee
         While rs.Read
             cmbPayScale.Items.Add(Trim(rs.GetString(0)))
         End While
+        rs.Close()
         cmd = Nothing
 
         cmd = New OleDb.OleDbCommand("Select Distinct City From PS_Employee", cnDB)
@@ -46,6 +50,7 @@ Public Class frmListOfEmployee
         While rs.Read
             cmbCity.Items.Add(Trim(rs.GetString(0)))
         End While
+        rs.Close()
         cmd = Nothing
 
         cmd = New OleDb.OleDbCommand("Select Distinct State From PS_Employee", cnDB)
@@ -53,9 +58,13 @@ Public Class frmListOfEmployee
         While rs.Read
             cmbState.Items.Add(Trim(rs.GetString(0)))
         End While
+        rs.Close()
         cmd = Nothing
 
-        cnDB.Close()
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            cnDB.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -116,8 +125,8 @@ Public Class frmListOfEmployee
         Dim cmd As OleDb.OleDbCommand
         Dim strfromdate As String
         Dim rs As OleDb.OleDbDataReader
-        'Start Excel and get Application object.
-        Dim oXL As New Excel.Application
+        'Excel Application object, started only when the export runs.
+        Dim oXL As Excel.Application
         Dim cnDB As Object
         Dim rowcnt As Long
 
@@ -125,9 +134,11 @@ Public Class frmListOfEmployee
         If Perm.Display <> "Y" Then
             MsgBox("You are not authorised to show this query.", MsgBoxStyle.Information)
         Else
+            oXL = New Excel.Application
             cnDB = New OleDb.OleDbConnection
             cnDB.ConnectionString = DatabaseLibrary.ConString
             cnDB.Open()
+            Try
 
             strfromdate = ""
 
@@ -298,6 +309,8 @@ Public Class frmListOfEmployee
                 ' TabPage2 has no query, so the click ends here after closing the connection.
                 If Trim(TabControl1.SelectedTab.Name) = "TabPage2" Then
                     cnDB.Close()
+                    oXL.DisplayAlerts = False
+                    oXL.Quit()
                     Exit Sub
                 End If
             End If
@@ -387,6 +400,13 @@ Public Class frmListOfEmployee
             ' The connection is closed only after the sheet is filled, because the reader needs it
             ' open until the last row.
             cnDB.Close()
+            Catch ex As Exception
+                oXL.DisplayAlerts = False
+                oXL.Quit()
+                Throw
+            Finally
+                cnDB.Close()
+            End Try
         End If
     End Sub
 End Class
