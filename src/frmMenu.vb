@@ -173,7 +173,10 @@ Public Class frmMenu
         Dim ConnectionObject As Object
         ConnectionObject = New OleDbConnection
         ConnectionObject.ConnectionString = ConString
-        ConnectionObject.Open()
+        Try
+            ConnectionObject.Open()
+        Catch ex As Exception
+        End Try
         ShowQuit(4)
         If MYQUIT = 0 Then
             ConnectionObject.Close()
@@ -204,8 +207,7 @@ Public Class frmMenu
         ' Any error jumps to the end and leaves the current picture shown.
         On Error GoTo SynErr
         OpenFileDialog1.InitialDirectory = My.Application.Info.DirectoryPath & "\" & "Picture Galery"
-        OpenFileDialog1.ShowDialog()
-        If Len(Trim(OpenFileDialog1.FileName)) > 0 Then
+        If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK AndAlso Len(Trim(OpenFileDialog1.FileName)) > 0 Then
             G__DESKTOPIMAGEFILE = OpenFileDialog1.FileName
             DeskTopImage.Image = Image.FromFile(G__DESKTOPIMAGEFILE)
         End If
