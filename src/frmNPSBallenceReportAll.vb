@@ -72,6 +72,7 @@ Public Class frmNPSBallenceReportAll
         Dim conn As New OleDbConnection
         conn.ConnectionString = ConString
         conn.Open()
+        Try
         Dim tmpCurRow As Long
         ' This key must match the one passed to the setup form in lnkExtSetting_LinkClicked, so
         ' both read and write the same header and footer lines.
@@ -281,7 +282,9 @@ Public Class frmNPSBallenceReportAll
         End If
         ' Excel is shown only after every row is written.
         oXLApp.Visible = True
-        conn.Close()
+        Finally
+            conn.Close()
+        End Try
     End Sub
     Private Sub lnkExtSetting_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkExtSetting.LinkClicked
         Dim frmITHeading As New frmTransferListOfDeductionsSetup
