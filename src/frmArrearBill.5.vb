@@ -10,6 +10,7 @@ Partial Public Class frmArrearBill
             Exit Sub
         ElseIf Perm.Delete <> "Y" And byteOperation = 3 Then
             MsgBox("You are not authorised to delete Arrear Bill.", MsgBoxStyle.Information)
+            If rbNewBill.Checked = True Then byteOperation = 1 Else byteOperation = 2
             Exit Sub
         ElseIf chkTotAmt = 0 Then
             MsgBox("Total bill amount is zero. Click first on Show Arear Bill button", MsgBoxStyle.Information)
@@ -333,11 +334,11 @@ Partial Public Class frmArrearBill
             ShowArrearPayBillForm()
         Else
             objConn.Close()
-            ' If the user declines a delete, the form returns to modify mode instead of staying in
-            ' delete.
+            ' If the user declines a delete, the form returns to the mode of the selected radio
+            ' button instead of staying in delete.
             If byteOperation = 3 Then
                 'if deleting
-                byteOperation = 2
+                If rbNewBill.Checked = True Then byteOperation = 1 Else byteOperation = 2
             End If
         End If
     End Sub

@@ -249,6 +249,9 @@ Partial Public Class frmArrearBill
             TempCount = 0
         End If
         TempCount = TempCount + 1
+        Do While rbNewBill.Checked AndAlso IsExistStrValue("PS_ArrearBillHead", "ArrearBillID", Trim(TempString) + "_" + TempCount.ToString)
+            TempCount = TempCount + 1
+        Loop
 
         ' For an old bill the suffix is the current count, pointing at the latest bill for the
         ' range instead of the next one.

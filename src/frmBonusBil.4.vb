@@ -26,6 +26,7 @@ Partial Public Class frmBonusBil
         End If
         If Perm.Delete <> "Y" And byteOperation = 3 Then
             MsgBox("You are not authorised to delete Bonus Bill.", MsgBoxStyle.Information)
+            If rbNewBill.Checked = True Then byteOperation = 1 Else byteOperation = 2
             Exit Sub
         End If
         If byteOperation = 5 Then Exit Sub
@@ -310,9 +311,9 @@ Partial Public Class frmBonusBil
             ShowBonusPayBillForm()
         Else
             cn.Close()
-            ' When the user declines a delete, the form drops back to modify mode.
+            ' When the user declines a delete, the form drops back to the selected radio button's mode.
             If byteOperation = 3 Then
-                byteOperation = 2
+                If rbNewBill.Checked = True Then byteOperation = 1 Else byteOperation = 2
             End If
         End If
     End Sub

@@ -61,6 +61,9 @@ Partial Public Class frmBonusBil
             myMaxRecords = 0
         End If
         myMaxRecords = myMaxRecords + 1
+        Do While rbNewBill.Checked AndAlso IsExistStrValue("PS_BonusBillHead", "BonusBillID", Trim(NewSalaryReferenceID) & "_" & myMaxRecords.ToString)
+            myMaxRecords = myMaxRecords + 1
+        Loop
         ' An old bill takes back the +1 so the ID names the latest existing bill for that year,
         ' not the next one. With 3 bills in 2023, a new bill gets "Bonus 2023_4" and an old bill
         ' "Bonus 2023_3".

@@ -653,6 +653,7 @@ Public Class frmPayBill
             Exit Sub
         ElseIf Not Perm.Delete = "Y" And byteOperation = 3 Then
             MsgBox("You are not authorised to delete Pay Bill.", MsgBoxStyle.Information)
+            If rbNewBill.Checked = True Then byteOperation = 1 Else byteOperation = 2
             Exit Sub
         End If
 
@@ -696,6 +697,7 @@ Public Class frmPayBill
                 MsgBox("Year Can Only Delete The Last Pay Bill.", MsgBoxStyle.Critical)
                 txtYear.Focus()
                 MyConn.Close()
+                If rbNewBill.Checked = True Then byteOperation = 1 Else byteOperation = 2
                 Exit Sub
             End If
         End If
@@ -721,6 +723,7 @@ Public Class frmPayBill
             '*************WORK STARTES HERE***************
 
             Dim MyTran As OleDbTransaction = MyConn.BeginTransaction
+            Dim Committed As Boolean = False
             Try
                 ' A modify deletes the header, the amounts and the typed blank heads, then inserts
                 ' them again below from the grid.
@@ -914,6 +917,7 @@ Public Class frmPayBill
                 End If
 
                 MyTran.Commit()
+                Committed = True
                 MyConn.Close()
 
                 ' Pay history is built after the commit, on its own connection outside the
@@ -922,9 +926,11 @@ Public Class frmPayBill
 
             Catch ex As Exception
                 MsgBox(ex.Message)
-                MsgBox("Database Updation Error. Transaction Not Saved.", MsgBoxStyle.Critical)
-                MyTran.Rollback()
-                MyConn.Close()
+                If Committed = False Then
+                    MsgBox("Database Updation Error. Transaction Not Saved.", MsgBoxStyle.Critical)
+                    MyTran.Rollback()
+                    MyConn.Close()
+                End If
             End Try
             ' The form closes after both success and failure. Reopening with 0, 0 makes Load fall
             ' back to the previous month.
@@ -932,8 +938,10 @@ Public Class frmPayBill
             ShowPayBillForm(0, 0)
 
         Else
-            ' Declining a Ctrl+D delete returns the form to modify mode.
-            If byteOperation = 3 Then byteOperation = 2
+            ' Declining a Ctrl+D delete returns the form to the mode of the selected radio button.
+            If byteOperation = 3 Then
+                If rbNewBill.Checked = True Then byteOperation = 1 Else byteOperation = 2
+            End If
         End If
     End Sub
 
@@ -999,7 +1007,7 @@ Public Class frmPayBill
                 MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 14, FontStyle.Bold, GraphicsUnit.Pixel)
                 e.Graphics.DrawString(Trim(G__COMPANYNAME) + ", " + Trim(G__COMPANYADDRESSLINE1) + ", " + Trim(G__COMPANYADDRESSLINE2), MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), CenterAline)
-                YCo_ordinate = YCo_ordinate + MyFont.GetHeight(e.Graphics)
+                YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
                 MyTempFont = Nothing
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Bold, GraphicsUnit.Pixel)
@@ -1284,12 +1292,13 @@ Public Class frmPayBill
                 VLine_Y1 = VLine_Y2
 
                 YCo_ordinate = prnObj.CurLine
-                If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
+                If iRR < Grid.Rows - 1 And YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
                     IsPageHeader = True
                     e.HasMorePages = True
 
                     YCo_ordinate = e.MarginBounds.Top
                     Page = Page + 1
+                    iRR = iRR + 1
                     Exit Sub
                 End If
                 iRR = iRR + 1
@@ -1473,7 +1482,7 @@ Public Class frmPayBill
 
     ''' <summary>
     ''' Builds "PAY &lt;year&gt;-&lt;mm&gt; N:&lt;nnn&gt;" from the number of bills already saved
-    ''' for the month plus 1. With one bill already in month 3, the next ID is "PAY &lt;year&gt;-03
+    ''' for the month plus 1, moving on past any number already in use. With one bill already in month 3, the next ID is "PAY &lt;year&gt;-03
     ''' N:002".
     ''' </summary>
     Private Function GetNewBillReferenceID() As String
@@ -1503,6 +1512,9 @@ Public Class frmPayBill
             intMax = 0
         End If
         intMax = intMax + 1
+        Do While IsExistStrValue("PS_PayBill", "PayBillID", Trim(strTemp) + " N:" + Format(intMax, "00#"))
+            intMax = intMax + 1
+        Loop
         strTemp = Trim(strTemp) + " N:" + Format(intMax, "00#")
 
         MyCom = Nothing

@@ -191,6 +191,21 @@ Public Class DialogTests
         Assert.Equal("Employee Name,Basic Pay [v1001],DA,Net", Scalar("Select String_Agg(PayHeadID, ',' Order By PH_SeqNo) From PS_PayBillHeadDetails"))
     End Sub
 
+    ' A delete (Ctrl+D) declined on a new bill leaves it new: saved, it is added beside the bill before.
+    <Fact>
+    Public Sub NewPayBillAfterADeclinedDeleteIsSavedBesideTheBillBefore()
+        FreshDatabase() : LoginAsAdmin() : AddPayRule()
+        For Each bytMonth As Byte In {7, 8}
+            ShowPayBillForm(bytMonth, 2025)
+            Dim b = Application.OpenForms.OfType(Of frmPayBill).Single()
+            AnswerDialogs(Sub() Click(b.cmdShowBill))
+            If bytMonth = 8 Then AnswerDialogs(Sub() GetType(Form).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {New KeyEventArgs(Keys.Control Or Keys.D)}), "No")
+            AnswerDialogs(Sub() Click(b.cmdSave), "Yes")
+            Application.OpenForms.OfType(Of frmPayBill).Last().Close() : Application.DoEvents()
+        Next
+        Assert.Equal(2L, Scalar("Select Count(*) From PS_PayBill"))
+    End Sub
+
     <Fact>
     Public Sub DetailPayBillRegisterListsEachHeadOnceOverSeveralPayBills()
         FreshDatabase() : LoginAsAdmin() : AddPayRule()
