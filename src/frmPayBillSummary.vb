@@ -30,6 +30,7 @@ Public Class frmPayBillSummary
 
         Con.ConnectionString = ConString
         Call Con.Open()
+        Try
 
         Me.MdiParent = MDIParent1
         ' This stays False while the combos are filled, so the rule-ID handlers do not rebuild the
@@ -67,7 +68,9 @@ Public Class frmPayBillSummary
         ' Set only after both rule combos have their first item, so those initial selections
         ' trigger no rebuild.
         isChange = True
+        Finally
         Call Con.Close()
+        End Try
 
         Grid.Visible = False
         GridPre.Visible = False
@@ -100,6 +103,7 @@ Public Class frmPayBillSummary
         Con.ConnectionString = ConString
         Call Con.Open()
 
+        Try
         '=================Set Fixed Rows and Columns======================
         Grid.Clear()
 
@@ -184,7 +188,9 @@ Public Class frmPayBillSummary
             End If
         End While
         cmdToExecute = Nothing
+        Finally
         Call Con.Close()
+        End Try
         ' No head column was appended, so the form is closed. When there are no employees, the
         ' method returns before adding the totals row and filling, which leaves only headings in
         ' the grid.
@@ -216,6 +222,7 @@ Public Class frmPayBillSummary
         Dim lastWorkedDays As Double
         Con.ConnectionString = ConString
         Call Con.Open()
+        Try
 
         '========================Set Fixed Rows and Columns======================
         GridPre.Clear()
@@ -287,7 +294,9 @@ Public Class frmPayBillSummary
             End If
         End While
         cmdToExecute = Nothing
+        Finally
         Call Con.Close()
+        End Try
         If GridPre.Cols <= GridPre.FixedCols Then
             MsgBox("No any Pay Head is set in the selected Rule ID.", MsgBoxStyle.Critical)
             Call ExitPoint()
