@@ -47,10 +47,12 @@ Public Class frmPayHistoryOfEmployee
         ElseIf KeyCode = Windows.Forms.Keys.D And Shift = 2 And byteOperation <> 5 Then
 
             'Ctrl +D, so delete
+            Dim PrevOperation As Byte = byteOperation
             byteOperation = 3
 
             e.SuppressKeyPress = True
             Call SaveData()      'Save
+            byteOperation = PrevOperation
 
         End If
     End Sub
@@ -77,6 +79,7 @@ Public Class frmPayHistoryOfEmployee
         ConBankDetails = New System.Data.OleDb.OleDbConnection()
         ConBankDetails.ConnectionString = ConString
         ConBankDetails.Open()
+        Try
 
         Grid.Clear()
         Grid.Cols = 6
@@ -137,7 +140,9 @@ Public Class frmPayHistoryOfEmployee
 
         Next j
 
+        Finally
         ConBankDetails.Close()
+        End Try
 
         ' Rows 0 to 2 are headers, so three or fewer rows means no active employee was read.
         If Grid.Rows <= 3 Then
@@ -317,7 +322,7 @@ Public Class frmPayHistoryOfEmployee
         If Grid.Row > Grid.FixedRows Then Grid.Row = Grid.Row - 1
     End Sub
     Private Sub MoveDown()
-        If Grid.Row < Grid.Rows - 2 Then Grid.Row = Grid.Row + 1
+        If Grid.Row < Grid.Rows - 1 Then Grid.Row = Grid.Row + 1
     End Sub
     Private Sub MoveLeft()
         If Grid.Col > Grid.FixedCols Then Grid.Col = Grid.Col - 1
@@ -384,7 +389,7 @@ Public Class frmPayHistoryOfEmployee
             Exit Sub
         End If
 
-        If Grid.Col > Grid.FixedCols And byteOperation <> 5 Then
+        If Grid.Col >= Grid.FixedCols And byteOperation <> 5 Then
             GetDigit(TxtTemp.Text, KeyAscii, Mode.UnsignedFloat)
         End If
 
