@@ -17,6 +17,8 @@ Public Class frmPayRuleCreation
 
     Private Perm As New PermissionOnCCC(600)
 
+    Private strLoadedPayRuleID As String = ""
+
     Private Sub frmPayRuleCreation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
@@ -75,6 +77,7 @@ Public Class frmPayRuleCreation
     End Sub
 
     Private Sub cmbPayRuleID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbPayRuleID.LostFocus
+        If byteOperation = 2 And Trim(cmbPayRuleID.Text) = strLoadedPayRuleID Then Exit Sub
         Call CheckExistanceOfPayRuleID()
     End Sub
 
@@ -185,6 +188,7 @@ Public Class frmPayRuleCreation
                 CmbPayHeadType.Text = "Adjustment"
             End If
             CmbPayHeadType.Enabled = False
+            txtExpression.Enabled = False
         Else
             CmbPayHeadType.Enabled = True
             txtExpression.Enabled = True
@@ -577,6 +581,7 @@ Public Class frmPayRuleCreation
         End If
         If Perm.Delete <> "Y" And byteOperation = 3 Then
             MsgBox("You are not authorised to delete pay rule.", vbInformation)
+            byteOperation = 2
             Exit Sub
         End If
         If byteOperation = 5 Then Exit Sub
@@ -725,6 +730,7 @@ Public Class frmPayRuleCreation
             ' A declined delete goes back to modify mode, so a later Save updates the rule instead
             ' of deleting it.
             If byteOperation = 3 Then byteOperation = 2
+            Con.Close()
         End If
     End Sub
 
@@ -751,6 +757,7 @@ Public Class frmPayRuleCreation
         If (Rdr.Read) Then
             byteOperation = 2
             txtOperation.Text = "MODIFY"
+            strLoadedPayRuleID = Trim(strPayRuleID)
             dtEffectiveFrom.Value = Rdr.GetDateTime(0)
             txtPayBillTitle.Text = Trim(Rdr.GetString(1))
             cmbIsActive.Text = IIf(Trim(Rdr.GetString(2)) = "Y", "Yes", "No")
@@ -767,7 +774,7 @@ Public Class frmPayRuleCreation
     ''' Checks formula syntax only. It splits at operator and parenthesis characters. Digit runs are
     ''' kept, and a valid head ID becomes its end position, so the evaluator sees a plain number.
     ''' For example, "BP+10" becomes "3 + 10", apart from spacing, because "BP" ends at the "+" in
-    ''' position 3. Returns True if Evaluate succeeds and False if it throws.
+    ''' position 3. Returns False for an invalid token or if Evaluate throws, and True otherwise.
     ''' </summary>
     Private Function IsExpressionRight(ByVal strExp As String) As Boolean
         Dim dblResult As Double
@@ -796,6 +803,7 @@ Public Class frmPayRuleCreation
                     StrInfix = Trim(StrInfix) & " " & IIf(Trim(strTemp) = "", "", Str(intTempIndex)) & " " & Mid(strExp, intTempIndex, 1)
                 Else
                     MsgBox(strTemp & " Not a valid literal.", vbCritical)
+                    Return False
                 End If
                 strTemp = ""
             Else
@@ -812,6 +820,7 @@ Public Class frmPayRuleCreation
                 StrInfix = Trim(StrInfix) & " " & IIf(Trim(strTemp) = "", "", Str(intTempIndex)) & " " & Mid(strExp, intTempIndex, 1)
             Else
                 MsgBox(strTemp & " Not a valid literal.", vbCritical)
+                Return False
             End If
         End If
         blnTrue = False

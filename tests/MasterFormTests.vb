@@ -159,6 +159,10 @@ Public Class MasterFormTests
         Assert.Empty(AnswerDialogs(Sub() Raise(c("cmdAdd"), "OnClick")))
         Dim grid = CType(c("Grid"), AxMSFlexGridLib.AxMSFlexGrid)
         Assert.Equal({"DA", "Basic Pay [v1001]*38/100"}, {grid.get_TextMatrix(2, 6), grid.get_TextMatrix(2, intFormulaCol)})
+        ' A name that is no head of the form makes the formula wrong.
+        c("txtSeqNo").Text = "3" : c("cmbPayHeadID").Text = "HRA" : Raise(c("cmbPayHeadID"), "OnLostFocus")
+        c("txtExpression").Text = "Basic Pay [v1001]*XYZ*2"
+        Assert.Equal({"XYZ Not a valid literal.", "Wrong Expression/Formula."}, AnswerDialogs(Sub() Raise(c("cmdAdd"), "OnClick")))
         f.Close()
     End Sub
 
