@@ -185,6 +185,14 @@ Public Class frmPaySlip
         End If
     End Function
 
+    Private Function HasTickedEmpAfter(ByVal iFrom As Integer) As Boolean
+        Dim i As Integer
+        For i = iFrom + 1 To Me.frmObjEmpList.Grid.RowCount - 1
+            If Me.frmObjEmpList.Grid.Item(4, i).Value = True Then Return True
+        Next
+        Return False
+    End Function
+
     Private Sub ExitPoint()
         Me.Close()
     End Sub
@@ -245,17 +253,22 @@ Public Class frmPaySlip
                 While iRow < Me.frmObjEmpList.Grid.RowCount
                     If Me.frmObjEmpList.Grid.Item(4, iRow).Value = True Then
                         empID = Me.frmObjEmpList.Grid.Item(1, iRow).Value
+                        Dim SlipTop As Single = YCo_ordinate
+                        Dim SlipHeight As Single
 
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = Nothing
                         MyTempFont = New Font(NormalFontFace, NormalFontSize + 6, FontStyle.Bold, GraphicsUnit.Pixel)
                         e.Graphics.DrawString("Pay Slip", MyTempFont, System.Drawing.Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL - LeftMarg, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                         YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = Nothing
                         MyTempFont = New Font(NormalFontFace, NormalFontSize + 4, FontStyle.Bold, GraphicsUnit.Pixel)
                         e.Graphics.DrawString("Month: " & Format(Me.dtMonYear.Value, "MMM-yyyy"), MyTempFont, System.Drawing.Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL - LeftMarg, MyTempFont.GetHeight(e.Graphics)), CenterAline)
                         YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
 
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = Nothing
                         MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Bold, GraphicsUnit.Pixel)
                         e.Graphics.DrawString(Trim(G__COMPANYNAME) & ", " & Trim(G__COMPANYADDRESSLINE1) & ", " & Trim(G__COMPANYADDRESSLINE2), MyTempFont, System.Drawing.Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL - LeftMarg, MyTempFont.GetHeight(e.Graphics)), CenterAline)
@@ -386,6 +399,7 @@ Public Class frmPaySlip
                         e.Graphics.DrawString("Net Amount", MyTempFont, System.Drawing.Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, VLine_XL_Half, MyTempFont.GetHeight(e.Graphics)), LeftAline)
 
 
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = Nothing
                         MyTempFont = New Font(NormalFontFace, NormalFontSize + 4, FontStyle.Bold, GraphicsUnit.Pixel)
 
@@ -406,6 +420,7 @@ Public Class frmPaySlip
                         YCo_ordinate = prnObj.CurLine
 
                         '-------------------------------------------------------------
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = Nothing
                         MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
 
@@ -435,6 +450,7 @@ Public Class frmPaySlip
                         YCo_ordinate = prnObj.CurLine
 
                         '-------------------------------------------------------------
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = Nothing
                         MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Bold, GraphicsUnit.Pixel)
 
@@ -462,6 +478,7 @@ Public Class frmPaySlip
                             YCo_ordinate = YCo_ordinate + actual.Height
                         End If
 
+                        SlipHeight = YCo_ordinate - SlipTop
                         prnObj.StartPrintFrom(LeftMarg, YCo_ordinate)
                         prnObj.NewLine(iSlipGap)
                         YCo_ordinate = prnObj.CurLine
@@ -470,9 +487,9 @@ Public Class frmPaySlip
                         YCo_ordinate = prnObj.CurLine
 
                         ' Fit is checked only after a whole slip is drawn, so a slip is never
-                        ' split across pages. A following slip goes to a new page when not even
-                        ' one more line fits.
-                        If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
+                        ' split across pages. A following slip goes to a new page when a slip of
+                        ' the same height no longer fits, and only if a ticked employee remains.
+                        If YCo_ordinate + SlipHeight > e.MarginBounds.Bottom AndAlso HasTickedEmpAfter(iRow) Then
                             IsPageHeader = True 'when we have to print header on next page
 
                             'we don not print footer becoz, we are hoping that we will print footer in the next page, when another footer will get print
