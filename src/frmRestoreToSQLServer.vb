@@ -49,10 +49,10 @@ Public Class frmRestoreToSQLServer
     End Sub
 
     Private Sub CmbOpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbOpenFile.Click
-        ' The dialog result is not checked; after Cancel, FileName keeps its last value, at first
-        ' "OpenFileDialog1", so this handler never leaves the label blank.
-        FileDialog.ShowDialog()
-        lblBackupFile.Text = FileDialog.FileName
+        ' Only an OK result updates the label; after Cancel the label keeps its previous text.
+        If FileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            lblBackupFile.Text = FileDialog.FileName
+        End If
     End Sub
 
 

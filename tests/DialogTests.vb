@@ -77,6 +77,8 @@ Public Class DialogTests
         Scalar("Update P_User Set U_Name='Changed' Where U_ID='ADMIN'")
         Dim r As New frmRestoreToSQLServer
         r.Show()
+        AnswerDialogs(Sub() Click(r.CmbOpenFile), "Cancel")
+        Assert.Equal({"Must Select Backup From File Option"}, AnswerDialogs(Sub() Click(r.CmdRestore)))
         r.lblBackupFile.Text = strFile
         Assert.Equal({"Database Restored Successfully."}, AnswerDialogs(Sub() Click(r.CmdRestore)))
         Assert.NotEqual("Changed", Scalar("Select U_Name From P_User Where U_ID='ADMIN'"))
