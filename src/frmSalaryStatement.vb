@@ -274,7 +274,9 @@ Public Class frmSalaryStatement
             ' and is drawn in bold by the loop below.
             While iRR < Grid.Rows - 1
 
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing
+                If MyFont IsNot Nothing Then MyFont.Dispose()
                 If Trim(Grid.get_TextMatrix(iRR, Grid.FixedCols - 2)) = "TotType" Then
                     MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
                 Else
@@ -385,7 +387,7 @@ Public Class frmSalaryStatement
                 VLine_Y1 = VLine_Y2
 
                 YCo_ordinate = prnObj.CurLine
-                If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
+                If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom And iRR < Grid.Rows - 1 Then
                     IsPageHeader = True
                     e.HasMorePages = True
                     YCo_ordinate = e.MarginBounds.Top
@@ -464,6 +466,7 @@ Public Class frmSalaryStatement
 
         Dim cmd1 As New OleDb.OleDbCommand("Select Emp_Name,Designation From PS_Employee Where Emp_ID=" & EmployeeID & " ", Cn)
         Dim dtRd1 As OleDb.OleDbDataReader
+        Try
         dtRd1 = cmd1.ExecuteReader
         If dtRd1.Read Then
             ' The print buttons treat a blank name as a wrong employee ID, so filling txtName is
@@ -481,6 +484,10 @@ Public Class frmSalaryStatement
         cmd1 = Nothing
         dtRd1 = Nothing
         Cn.Close()
+        Finally
+            If dtRd1 IsNot Nothing Then dtRd1.Close()
+            Cn.Close()
+        End Try
 
     End Sub
     ''' <summary>
@@ -758,6 +765,7 @@ Public Class frmSalaryStatement
         ' The grid is rebuilt and refilled on every print, so the latest ticked heads and year are
         ' used.
         SetGrid()
+        If Grid.Rows <= Grid.FixedRows Then Exit Sub
         If Grid.Cols > 6 Then FillGridByOldData()
 
         PrintReport()
@@ -780,6 +788,7 @@ Public Class frmSalaryStatement
             Exit Sub
         End If
         SetGrid()
+        If Grid.Rows <= Grid.FixedRows Then Exit Sub
         If Grid.Cols > 6 Then FillGridByOldData()
 
         PrintReport()
