@@ -177,6 +177,7 @@ Public Class frmServiceAuthentication
         ' A blank selection disables editing and saving, so nothing can be saved without a user
         ' ID.
         If Not Trim(cmbUser.Text) = "" Then
+            Call FillGrid()
             Call MarkAuthentication()
             Grid.Enabled = True
             cmbSet.Enabled = True

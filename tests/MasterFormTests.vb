@@ -175,6 +175,21 @@ Public Class MasterFormTests
         AddFormulaHeadAfterBuiltInHead(Opened(Of frmArrearBillSetting)(), 15)
     End Sub
 
+    ' A user without stored rights is given the services' defaults, not the rights of the user
+    ' shown before.
+    <Fact>
+    Public Sub RightsSetForAUserWithoutStoredRightsAreTheDefaults()
+        FreshDatabase() : LoginAsAdmin()
+        Scalar("Insert Into P_User (U_ID,U_Name,U_Type,Password,Active) Values ('CLERK','Clerk','U','','Y'),('CLERK2','Clerk Two','U','','Y')")
+        Scalar("Insert Into P_ServiceAuthentication (ServiceNo,U_ID,Allowed,AddNew,Mod,Del,Disp,Prn,PrnDupt) Values (1100,'CLERK','0','X','X','X','N','N','N')")
+        Dim f As New frmServiceAuthentication
+        f.Show()
+        f.cmbUser.SelectedItem = "CLERK" : f.cmbUser.SelectedItem = "CLERK2"
+        AnswerDialogs(Sub() Raise(f.cmbSet, "OnClick"))
+        Assert.Equal("Y", Scalar("Select Prn From P_ServiceAuthentication Where U_ID='CLERK2' And ServiceNo=1100"))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub BuiltInGPFFooterHeadIsAddedAndIsInTheRegistersFooter()
         FreshDatabase() : LoginAsAdmin()
