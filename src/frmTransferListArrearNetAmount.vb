@@ -55,6 +55,7 @@ Public Class frmTransferListArrearNetAmount
         Dim con As Object = New OleDbConnection()
         con.ConnectionString = ConString
         con.Open()
+        Try
         ' SelectedValueChanged ignores events until this flag is True. Setting cmbReferenceID.Text
         ' below can raise that event before frmObjEmpList exists, and RefreshEmpList uses that
         ' form.
@@ -69,6 +70,7 @@ Public Class frmTransferListArrearNetAmount
             GridC.Item(0, GridC.RowCount - 1).Value = True
             GridC.Item(1, GridC.RowCount - 1).Value = rs.GetString(0)
         Loop
+        rs.Close()
         cmd = Nothing
         rs = Nothing
 
@@ -87,7 +89,9 @@ Public Class frmTransferListArrearNetAmount
         cmd = Nothing
         rs = Nothing
 
+        Finally
         con.Close()
+        End Try
         With Grid
             .Visible = False
             ' The list form is created before RefreshEmpList, which loads it. The hidden Grid is
@@ -208,7 +212,7 @@ Public Class frmTransferListArrearNetAmount
             'Exit sub if the user is not authorised to take print out report
             'This part of the Procedure is printing the Report Header
             If IsReportHeader = True Then
-                MyFont = Nothing
+                If MyFont IsNot Nothing Then MyFont.Dispose()
                 ' Font sizes are in pixels, not points, because GraphicsUnit.Pixel is used.
                 ' HeightOfNextLine comes from this font and drives the page-break test.
                 MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Regular, GraphicsUnit.Pixel)
@@ -238,7 +242,7 @@ Public Class frmTransferListArrearNetAmount
                 Loop
                 VLine_XL = VLine_XL + 3
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' The title is right-aligned across the margin width and followed by one blank
                 ' line, which is why the position advances by two line heights.
@@ -248,7 +252,7 @@ Public Class frmTransferListArrearNetAmount
 
                 tmpStr = GetPrintSetupEnvironment("HLine1", Trim(strSource))
                 If Trim(tmpStr) <> "" Then
-                    MyTempFont = Nothing
+                    If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                     MyTempFont = New Font(NormalFontFace, NormalFontSize + 4, FontStyle.Bold, GraphicsUnit.Pixel)
                     tmpStr = FindAndReplace(tmpStr)
                     ' Each line is measured against the margin width so that wrapped text moves
@@ -258,7 +262,7 @@ Public Class frmTransferListArrearNetAmount
                     YCo_ordinate = YCo_ordinate + actual.Height
                 End If
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 tmpStr = GetPrintSetupEnvironment("HLine2", Trim(strSource))
                 If Trim(tmpStr) <> "" Then
@@ -310,7 +314,7 @@ Public Class frmTransferListArrearNetAmount
             End If
 
             If IsPageHeader = True Then
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' The first page gets its title line from the report header, so this block adds it
                 ' only from page 2 onward.
@@ -319,7 +323,7 @@ Public Class frmTransferListArrearNetAmount
                     YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
                     YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
                 End If
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
                 'Drawing outer Horizontal Line
@@ -409,7 +413,7 @@ Public Class frmTransferListArrearNetAmount
                     ' holds only the page header, a zero page total and the grand total.
                     If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
 
-                        MyTempFont = Nothing
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
                         iCC = Grid.FixedCols - 1
@@ -450,7 +454,7 @@ Public Class frmTransferListArrearNetAmount
                 iRR = iRR + 1
             Loop
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
             iCC = Grid.FixedCols - 1
             Do While iCC < Grid.Cols
@@ -474,7 +478,7 @@ Public Class frmTransferListArrearNetAmount
             'Drawing outer Horizontal Line
             e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
             iCC = Grid.FixedCols - 1
             Do While iCC < Grid.Cols
@@ -504,7 +508,7 @@ Public Class frmTransferListArrearNetAmount
             prnObj.NewLine(GapFooter)
             YCo_ordinate = prnObj.CurLine
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
 
             tmpStr = GetPrintSetupEnvironment("FLine1", Trim(strSource))
@@ -708,6 +712,14 @@ Public Class frmTransferListArrearNetAmount
     End Function
 
     Private Sub cmdSedExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSedExcel.Click
+        If Perm.Display <> "Y" Then
+            MsgBox("You are not authorised to show this report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If Perm.Print <> "Y" Then
+            MsgBox("You are not authorised to print this report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
         Call SetGrid()
         ' The export does not test for an empty selection. With no selected rows it writes the
         ' headers, a zero total and the footer lines.
@@ -721,6 +733,7 @@ Public Class frmTransferListArrearNetAmount
         Dim con As Object = New OleDbConnection()
         con.ConnectionString = ConString
         con.Open()
+        Try
 
         Dim Sr As Integer
         strSource = "TransferArrear:NetAmt"
@@ -898,6 +911,7 @@ Public Class frmTransferListArrearNetAmount
                 End If
             End If
 
+            rs.Close()
             cmd = Nothing
             rs = Nothing
         Next
@@ -978,7 +992,10 @@ Public Class frmTransferListArrearNetAmount
         ' Excel is shown only once the sheet is complete. The workbook stays open and unsaved for
         ' the user.
         excelApp.Visible = True
+        Finally
         con.Close()
+        If Not excelApp.Visible Then excelApp.DisplayAlerts = False : excelApp.Quit()
+        End Try
 
     End Sub
 
