@@ -50,6 +50,7 @@ Public Class frmTransferListBonusNetAmount
         cn.ConnectionString = DatabaseLibrary.ConString
         cn.Open()
         isFormLoaded = False
+        Try
 
         Dim cmd As OleDb.OleDbCommand
         Dim rec As OleDb.OleDbDataReader
@@ -62,6 +63,7 @@ Public Class frmTransferListBonusNetAmount
             GridC.Item(0, GridC.RowCount - 1).Value = True
             GridC.Item(1, GridC.RowCount - 1).Value = rec.GetString(0)
         Loop
+        rec.Close()
         cmd = Nothing
         rec = Nothing
 
@@ -79,9 +81,12 @@ Public Class frmTransferListBonusNetAmount
             ' changes when the bill changes.
             dtMonYear.Value = BonusLib.GetBonusBillPostingDate(cmbReferenceID.Text)
         End If
+        rec.Close()
         cmd = Nothing
         rec = Nothing
+        Finally
         cn.Close()
+        End Try
         Grid.Visible = False
 
         frmObjEmpList = New frmEmployeeList
@@ -213,7 +218,7 @@ Public Class frmTransferListBonusNetAmount
             End If
             If IsReportHeader Then
                 'Report Setup 
-                MyFont = Nothing
+                If MyFont IsNot Nothing Then MyFont.Dispose()
                 MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Regular, GraphicsUnit.Pixel)
                 HeightOfNextLine = MyFont.GetHeight(e.Graphics())
                 YCo_ordinate = e.MarginBounds.Top
@@ -239,7 +244,7 @@ Public Class frmTransferListBonusNetAmount
                 Next iCC
                 VLine_XL += 3
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
 
                 ' The layout rectangle is one line high, so any wrapped part of the title is
@@ -254,7 +259,7 @@ Public Class frmTransferListBonusNetAmount
                 'Print Header Extenstion
                 tmpStr = DatabaseLibrary.GetPrintSetupEnvironment("HLine1", Trim(strSource))
                 If Trim(tmpStr) <> "" Then
-                    MyTempFont = Nothing
+                    If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                     MyTempFont = New Font(NormalFontFace, NormalFontSize + 4, FontStyle.Bold, GraphicsUnit.Pixel)
                     tmpStr = FindAndReplace(tmpStr)
                     ' Measuring with a 500-pixel height allows a header line to wrap. The Y
@@ -264,7 +269,7 @@ Public Class frmTransferListBonusNetAmount
                     YCo_ordinate += actual.Height
                 End If
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 tmpStr = DatabaseLibrary.GetPrintSetupEnvironment("HLine2", Trim(strSource))
                 If Trim(tmpStr) <> "" Then
@@ -325,7 +330,7 @@ Public Class frmTransferListBonusNetAmount
 
             If IsPageHeader Then
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' On page 1 this title line was already drawn by the report header, so it is only
                 ' repeated on later pages.
@@ -338,7 +343,7 @@ Public Class frmTransferListBonusNetAmount
                     YCo_ordinate += MyTempFont.GetHeight(e.Graphics)
                 End If
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
                 VLine_Y1 = YCo_ordinate
                 e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
@@ -432,7 +437,7 @@ Public Class frmTransferListBonusNetAmount
                     If (YCo_ordinate + HeightOfNextLine) > e.MarginBounds.Bottom Then
 
                         'Print Page Total
-                        MyTempFont = Nothing
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
                         iCC = Grid.FixedCols - 1
@@ -476,7 +481,7 @@ Public Class frmTransferListBonusNetAmount
             Loop
 
             'Print Page Total
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
             iCC = Grid.FixedCols - 1
@@ -506,7 +511,7 @@ Public Class frmTransferListBonusNetAmount
 
 
             'Print Grand Total
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
             iCC = Grid.FixedCols - 1
@@ -541,7 +546,7 @@ Public Class frmTransferListBonusNetAmount
 
             YCo_ordinate = prnObj.CurLine
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
             tmpStr = DatabaseLibrary.GetPrintSetupEnvironment("FLine1", Trim(strSource))
             If Trim(tmpStr) <> "" Then
