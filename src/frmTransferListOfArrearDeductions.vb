@@ -60,6 +60,7 @@ Public Class frmTransferListOfArrearDeductions
         Dim objCon As Object = New System.Data.OleDb.OleDbConnection
         objCon.ConnectionString = ConString
         objCon.Open()
+        Try
         isFormLoaded = False
         Dim objCmd As New OleDb.OleDbCommand("Select Distinct Category From PS_Employee", objCon)
         Dim objRead As OleDb.OleDbDataReader
@@ -71,6 +72,7 @@ Public Class frmTransferListOfArrearDeductions
             GridC.Item(0, GridC.RowCount - 1).Value = True
             GridC.Item(1, GridC.RowCount - 1).Value = objRead.GetString(0)
         End While
+        objRead.Close()
         objCmd = Nothing
         objRead = Nothing
         ' Bills are listed in descending ID order and the first is selected, which also sets
@@ -89,7 +91,9 @@ Public Class frmTransferListOfArrearDeductions
         End If
         objCmd = Nothing
         objRead = Nothing
+        Finally
         objCon.Close()
+        End Try
 
         ' Grid is only a work area for printing and export and is never shown.
         Grid.Visible = False
@@ -260,7 +264,7 @@ Public Class frmTransferListOfArrearDeductions
                 Exit Sub
             End If
             If IsReportHeader = True Then
-                MyFont = Nothing
+                If MyFont IsNot Nothing Then MyFont.Dispose()
                 MyFont = New System.Drawing.Font(NormalFontFace, NormalFontSize, FontStyle.Regular, GraphicsUnit.Pixel)
                 HeightOfNextLine = MyFont.GetHeight(e.Graphics)
                 YCo_ordinate = e.MarginBounds.Top
@@ -289,7 +293,7 @@ Public Class frmTransferListOfArrearDeductions
                     iCC = iCC + 1
                 End While
                 VLine_XL = VLine_XL + 3
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 e.Graphics.DrawString("Transfer List " & Trim(cmdDeductionHead.Text) & " of " & _
                         Trim(G__COMPANYNAME) & ", " & Trim(G__COMPANYADDRESSLINE1) & _
@@ -302,7 +306,7 @@ Public Class frmTransferListOfArrearDeductions
 
                 tmpStr = GetPrintSetupEnvironment("HLine1", Trim(strSource))
                 If Trim(tmpStr) <> "" Then
-                    MyTempFont = Nothing
+                    If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                     ' HLine1 is bold and 4 pixels larger; HLine2 to HLine7 share the regular font,
                     ' 2 pixels larger, set before HLine2.
                     MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize + 4, FontStyle.Bold, GraphicsUnit.Pixel)
@@ -316,7 +320,7 @@ Public Class frmTransferListOfArrearDeductions
                                             , actual.Height + 1), LeftAline)
                     YCo_ordinate = YCo_ordinate + actual.Height
                 End If
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 tmpStr = GetPrintSetupEnvironment("HLine2", Trim(strSource))
                 If Trim(tmpStr) <> "" Then
@@ -392,7 +396,7 @@ Public Class frmTransferListOfArrearDeductions
                 IsReportHeader = False
             End If
             If IsPageHeader = True Then
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' Page 1 already has the longer title from the report header, so this running
                 ' title, which leaves out the head name, is drawn only from page 2 on.
@@ -405,7 +409,7 @@ Public Class frmTransferListOfArrearDeductions
                     YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
                     YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
                 End If
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
                 VLine_Y1 = YCo_ordinate
                 e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
@@ -487,7 +491,7 @@ Public Class frmTransferListOfArrearDeductions
                     ' last printed row triggers the break, the next page carries only the column
                     ' header, a zero page total and the grand total.
                     If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
-                        MyTempFont = Nothing
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
                         iCC = Grid.FixedCols - 1
                         While iCC < Grid.Cols
@@ -528,7 +532,7 @@ Public Class frmTransferListOfArrearDeductions
                 iRR = iRR + 1
             End While
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
             iCC = Grid.FixedCols - 1
             While iCC < Grid.Cols
@@ -554,7 +558,7 @@ Public Class frmTransferListOfArrearDeductions
             YCo_ordinate = prnObj.CurLine
             e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
             iCC = Grid.FixedCols - 1
             While iCC < Grid.Cols
@@ -586,7 +590,7 @@ Public Class frmTransferListOfArrearDeductions
             prnObj.NewLine(GapFooter)
             YCo_ordinate = prnObj.CurLine
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New System.Drawing.Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
             tmpStr = GetPrintSetupEnvironment("FLine1", Trim(strSource))
             If Trim(tmpStr) <> "" Then
@@ -679,6 +683,7 @@ Public Class frmTransferListOfArrearDeductions
             NormalFontFace = "Verdana"
         End If
 
+        strSource = "TransListAr:" & Trim(cmdDeductionHead.Text)
         GapHeader = Val(GetPrintSetupEnvironment("GapAftHeader", Trim(strSource)))
         GapFooter = Val(GetPrintSetupEnvironment("GapBefFooter", Trim(strSource)))
 
@@ -825,6 +830,14 @@ Public Class frmTransferListOfArrearDeductions
     End Function
 
     Private Sub cmdSedExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSedExcel.Click
+        If Perm.Display <> "Y" Then
+            MsgBox("You are not authorised to show this report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If Perm.Print <> "Y" Then
+            MsgBox("You are not authorised to print this report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
         SetGrid()
         FillGridByOldData()
         SendToExcel()
@@ -841,6 +854,7 @@ Public Class frmTransferListOfArrearDeductions
         Dim xlApp As New Excel.Application()
         Dim ObjCmd As OleDb.OleDbCommand
         Dim ObjCon As New OleDb.OleDbConnection
+        Try
         ObjCon.ConnectionString = ConString
         ObjCon.Open()
         Dim ObjRead As OleDb.OleDbDataReader
@@ -1019,6 +1033,7 @@ Public Class frmTransferListOfArrearDeductions
                     Seq = Seq + 1
                 End If
             End If
+            ObjRead.Close()
             ObjCmd = Nothing
             ObjRead = Nothing
         Next K
@@ -1104,6 +1119,9 @@ Public Class frmTransferListOfArrearDeductions
 
         xlApp.Visible = True
 
-        ObjCon.Close()
+        Finally
+            ObjCon.Close()
+            If Not xlApp.Visible Then xlApp.DisplayAlerts = False : xlApp.Quit()
+        End Try
     End Sub
 End Class
