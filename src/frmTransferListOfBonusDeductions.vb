@@ -34,6 +34,7 @@ Public Class frmTransferListOfBonusDeductions
         Dim dtr As OleDb.OleDbDataReader
         Dim cn As New OleDb.OleDbConnection
         cn.ConnectionString = ConString : cn.Open()
+        Try
 
         ' Kept False until Load ends. Setting the bill text below raises SelectedValueChanged, and
         ' its handler needs frmObjEmpList, which is only created further down.
@@ -50,7 +51,7 @@ Public Class frmTransferListOfBonusDeductions
             GridC.Item(1, GridC.RowCount - 1).Value = dtr.GetString(0)
         Loop
 
-        cmd = Nothing : dtr = Nothing
+        dtr.Close() : cmd = Nothing : dtr = Nothing
 
         ' Highest BonusBillID comes first, so the default selection below is that bill.
         cmd = New OleDb.OleDbCommand("Select BonusBillID From PS_BonusBillHead Order By BonusBillID DESC", cn)
@@ -66,7 +67,9 @@ Public Class frmTransferListOfBonusDeductions
         End If
 
         cmd = Nothing : dtr = Nothing
+        Finally
         cn.Close()
+        End Try
 
         Grid.Visible = False
 
@@ -242,6 +245,7 @@ Public Class frmTransferListOfBonusDeductions
 
 
             If IsReportHeader = True Then
+                If MyFont IsNot Nothing Then MyFont.Dispose()
                 MyFont = Nothing : MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Regular, GraphicsUnit.Pixel)
                 HeightOfNextLine = MyFont.GetHeight(e.Graphics)
                 YCo_ordinate = e.MarginBounds.Top
@@ -273,6 +277,7 @@ Public Class frmTransferListOfBonusDeductions
                 VLine_XL = VLine_XL + 3
 
                 'Print Title of Report
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing : MyTempFont = New Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 e.Graphics.DrawString("Transfer List " & Trim(cmdDeductionHead.Text) & " of " & Trim(G__COMPANYNAME) & ", " & Trim(G__COMPANYADDRESSLINE1) & ", " & Trim(G__COMPANYADDRESSLINE2) & ",  For " & Format(dtMonYear.Value, "MMM-yyyy") & ". Page : " & Page, MyTempFont, System.Drawing.Brushes.Black, New System.Drawing.RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), RightAline)
                 YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
@@ -286,12 +291,14 @@ Public Class frmTransferListOfBonusDeductions
                 If Trim(tmpStr) <> "" Then
                     ' Only the first header line is bold and 4 px larger. The remaining lines use
                     ' the +2 px font set below.
+                    If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                     MyTempFont = Nothing : MyTempFont = New Font(NormalFontFace, NormalFontSize + 4, FontStyle.Bold, GraphicsUnit.Pixel)
                     tmpStr = FindAndReplace(tmpStr)
                     actual = e.Graphics.MeasureString(tmpStr, MyTempFont, New SizeF(e.MarginBounds.Width, 500.0!), LeftAline)
                     e.Graphics.DrawString(tmpStr, MyTempFont, System.Drawing.Brushes.Black, New System.Drawing.RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, actual.Height + 1.0!), LeftAline)
                     YCo_ordinate = YCo_ordinate + actual.Height
                 End If
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing : MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 'Second Line
                 tmpStr = GetPrintSetupEnvironment("HLine2", Trim(strSource))
@@ -352,6 +359,7 @@ Public Class frmTransferListOfBonusDeductions
             End If
 
             If IsPageHeader = True Then
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing : MyTempFont = New Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
 
                 ' Page 1 already has its title, with the deduction head, from the report header.
@@ -362,6 +370,7 @@ Public Class frmTransferListOfBonusDeductions
                 End If
 
                 'Print column caption of report
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = Nothing : MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
                 'First Line of Page Heading
@@ -456,6 +465,7 @@ Public Class frmTransferListOfBonusDeductions
                     ' 1050, so the page total is printed and the page ends.
                     If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
                         'Print Page Total
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = Nothing : MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
                         iCC = Grid.FixedCols - 1
                         While iCC < Grid.Cols
@@ -505,6 +515,7 @@ Public Class frmTransferListOfBonusDeductions
             End While
 
             'Print Page Total
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = Nothing : MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
             iCC = Grid.FixedCols - 1
             While iCC < Grid.Cols
@@ -534,6 +545,7 @@ Public Class frmTransferListOfBonusDeductions
             e.Graphics.DrawLine(System.Drawing.Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
 
             'Print Grand Total
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = Nothing : MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
             iCC = Grid.FixedCols - 1
             While iCC < Grid.Cols
@@ -572,6 +584,7 @@ Public Class frmTransferListOfBonusDeductions
 
             'Code start For Print Setup
             'First Line
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = Nothing : MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
             tmpStr = GetPrintSetupEnvironment("FLine1", Trim(strSource))
             If Trim(tmpStr) <> "" Then
@@ -641,6 +654,7 @@ Public Class frmTransferListOfBonusDeductions
         NormalFontFace = GetPrintSetupEnvironment("Normal_Font_Face", strPrintSetupSource)
         ' Verdana is used when no face is configured.
         If Trim(NormalFontFace) = "" Then NormalFontFace = "Verdana"
+        strSource = "TransList:" & Trim(cmdDeductionHead.Text)
         GapHeader = Val(GetPrintSetupEnvironment("GapAftHeader", Trim(strSource)))
         GapFooter = Val(GetPrintSetupEnvironment("GapBefFooter", Trim(strSource)))
 
