@@ -40,6 +40,7 @@ Public Class frmTransferListOfDeductions
         Dim drNew As OleDbDataReader
         cnnNew.ConnectionString = ConString
         cnnNew.Open()
+        Try
         ' While this is False, cmbReferenceID_SelectedValueChanged does nothing as the combo is
         ' filled. That handler calls RefreshEmpList, which needs frmObjEmpList, and frmObjEmpList
         ' is created only further down.
@@ -54,6 +55,7 @@ Public Class frmTransferListOfDeductions
             GridC.Item(0, GridC.RowCount - 1).Value = True
             GridC.Item(1, GridC.RowCount - 1).Value = drNew.GetString(0)
         End While
+        drNew.Close()
         cmdNew = Nothing
         drNew = Nothing
 
@@ -70,7 +72,9 @@ Public Class frmTransferListOfDeductions
         End If
         cmdNew = Nothing
         drNew = Nothing
+        Finally
         cnnNew.Close()
+        End Try
 
         ' The grid serves only as a work table for printing and export.
         Grid.Visible = False
@@ -194,6 +198,7 @@ Public Class frmTransferListOfDeductions
         Dim drNew As OleDbDataReader
         Dim dblValue As Double
 
+        Try
         cnnNew.ConnectionString = ConString
         cnnNew.Open()
 
@@ -367,6 +372,7 @@ Public Class frmTransferListOfDeductions
                     I = I + 1
                 End If
             End If
+            drNew.Close()
             cmdNew = Nothing
             drNew = Nothing
         Next
@@ -448,7 +454,13 @@ Public Class frmTransferListOfDeductions
             RowNo = RowNo + 1
         End If
         ExcelApp.Visible = True
-        cnnNew.Close()
+        Catch
+            ExcelApp.DisplayAlerts = False
+            ExcelApp.Quit()
+            Throw
+        Finally
+            cnnNew.Close()
+        End Try
     End Sub
 
     Private Sub cmbExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbExit.Click
@@ -496,7 +508,7 @@ Public Class frmTransferListOfDeductions
                 Exit Sub
             ElseIf IsReportHeader = True Then
 
-                MyFont = Nothing
+                If MyFont IsNot Nothing Then MyFont.Dispose()
                 MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Regular, GraphicsUnit.Pixel)
                 HeightOfNextLine = MyFont.GetHeight(e.Graphics)
                 YCo_ordinate = e.MarginBounds.Top
@@ -523,7 +535,7 @@ Public Class frmTransferListOfDeductions
                     iCC = iCC + 1
                 Loop
                 VLine_XL = VLine_XL + 3
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' The title on page 1 names the deduction head. The running title on later pages
                 ' does not.
@@ -533,7 +545,7 @@ Public Class frmTransferListOfDeductions
 
                 tmpStr = GetPrintSetupEnvironment("HLine1", Trim(strSource))
                 If Trim(tmpStr) <> "" Then
-                    MyTempFont = Nothing
+                    If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                     MyTempFont = New Font(NormalFontFace, NormalFontSize + 4, FontStyle.Bold, GraphicsUnit.Pixel)
                     tmpStr = FindAndReplace(tmpStr)
                     ' Text is measured against the margin width with up to 500 units of height. A
@@ -543,7 +555,7 @@ Public Class frmTransferListOfDeductions
                     YCo_ordinate = YCo_ordinate + actual.Height
                 End If
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
 
                 tmpStr = GetPrintSetupEnvironment("HLine2", Trim(strSource))
@@ -602,12 +614,12 @@ Public Class frmTransferListOfDeductions
             End If
             If IsPageHeader = True Then
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' Page 1 already drew its title in the report header, so only later pages draw one
                 ' here.
                 If Page > 1 Then e.Graphics.DrawString("Transfer List of " & Trim(G__COMPANYNAME) & ", " & Trim(G__COMPANYADDRESSLINE1) & ", " & Trim(G__COMPANYADDRESSLINE2) & ",  For " & Format(dtMonYear.Value, "MMM-yyyy") & ". Page : " & Page, MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), RightAline) : YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics) : YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
                 VLine_Y1 = YCo_ordinate
                 e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
@@ -687,7 +699,7 @@ Public Class frmTransferListOfDeductions
                     ' The page breaks when one more line of the normal font would pass the bottom
                     ' margin. The page total is printed before the break.
                     If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
-                        MyTempFont = Nothing
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
                         iCC = Grid.FixedCols - 1
                         Do While iCC < Grid.Cols
@@ -731,7 +743,7 @@ Public Class frmTransferListOfDeductions
                 End If
                 iRR = iRR + 1
             Loop
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
             iCC = Grid.FixedCols - 1
             Do While iCC < Grid.Cols
@@ -754,7 +766,7 @@ Public Class frmTransferListOfDeductions
             VLine_Y1 = VLine_Y2
             YCo_ordinate = prnObj.CurLine
             e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
             iCC = Grid.FixedCols - 1
             Do While iCC < Grid.Cols
@@ -783,7 +795,7 @@ Public Class frmTransferListOfDeductions
             ' Footer lines print only on the last page, after the grand total.
             prnObj.NewLine(GapFooter)
             YCo_ordinate = prnObj.CurLine
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
 
             tmpStr = GetPrintSetupEnvironment("FLine1", Trim(strSource))
@@ -859,6 +871,7 @@ Public Class frmTransferListOfDeductions
             ' Falls back to Verdana when no font face is set.
             If Trim(NormalFontFace) = "" Then NormalFontFace = "Verdana"
             ' Val turns a blank or non-numeric setting into a gap of 0.
+            strSource = "TransList:" & Trim(cmdDeductionHead.Text)
             GapHeader = Val(GetPrintSetupEnvironment("GapAftHeader", Trim(strSource)))
             GapFooter = Val(GetPrintSetupEnvironment("GapBefFooter", Trim(strSource)))
 
@@ -1007,6 +1020,14 @@ Public Class frmTransferListOfDeductions
     ''' the headings and a zero total.
     ''' </summary>
     Private Sub cmdSedExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSedExcel.Click
+        If Perm.Display <> "Y" Then
+            MsgBox("You are not authorised to show this report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If Perm.Print <> "Y" Then
+            MsgBox("You are not authorised to print this report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
         SetGrid()
         FillGridByOldData()
         SendToExcel()
