@@ -74,6 +74,7 @@ Public Class frmTransferListOfNetAmount
 
         Cn.ConnectionString = ConString
         Cn.Open()
+        Try
         isFormLoaded = False
 
         'Load employee categories into the category grid.
@@ -88,7 +89,7 @@ Public Class frmTransferListOfNetAmount
             GridC(0, GridC.RowCount - 1).Value = True
             GridC(1, GridC.RowCount - 1).Value = Rst.GetString(0)
         End While
-
+        Rst.Close()
         Cmd = Nothing
         Rst = Nothing
 
@@ -108,7 +109,9 @@ Public Class frmTransferListOfNetAmount
         Cmd = Nothing
         Rst = Nothing
 
+        Finally
         Cn.Close()
+        End Try
 
         ' The flex grid only holds report data and is never shown.
         Grid.Visible = False
@@ -286,7 +289,7 @@ Public Class frmTransferListOfNetAmount
             End If
 
             If IsReportHeader Then
-                MyFont = Nothing
+                If MyFont IsNot Nothing Then MyFont.Dispose()
                 MyFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' HeightOfNextLine and MyFont are set only here, yet the page-break test and later
                 ' pages use them, so the report header must run before any page header.
@@ -318,7 +321,7 @@ Public Class frmTransferListOfNetAmount
                 Next
                 VLine_XL = VLine_XL + 3
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 ' The title line carries the page number. On page 1 it is drawn here, and the page
                 ' header draws it only when Page > 1, so it never appears twice.
@@ -332,7 +335,7 @@ Public Class frmTransferListOfNetAmount
                 ' height capped at 500, so a wrapped line pushes the next one down.
                 tmpStr = GetPrintSetupEnvironment("HLine1", Trim(strSource))
                 If Trim(tmpStr) <> "" Then
-                    MyTempFont = Nothing
+                    If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                     MyTempFont = New Font(NormalFontFace, NormalFontSize + 4, FontStyle.Bold, GraphicsUnit.Pixel)
                     tmpStr = FindAndReplace(tmpStr)
                     actual = e.Graphics.MeasureString(tmpStr, MyTempFont, New SizeF(e.MarginBounds.Width, 500), LeftAline)
@@ -340,7 +343,7 @@ Public Class frmTransferListOfNetAmount
                     YCo_ordinate = YCo_ordinate + actual.Height
                 End If
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 tmpStr = GetPrintSetupEnvironment("HLine2", Trim(strSource))
                 If Trim(tmpStr) <> "" Then
@@ -401,7 +404,7 @@ Public Class frmTransferListOfNetAmount
             End If
 
             If IsPageHeader Then
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize - 2, FontStyle.Regular, GraphicsUnit.Pixel)
                 If Page > 1 Then
                     e.Graphics.DrawString("Transfer List (Net Amount) of " & Trim(G__COMPANYNAME) & ", " & Trim(G__COMPANYADDRESSLINE1) & ", " & Trim(G__COMPANYADDRESSLINE2) & ",  For " & Format(dtMonYear.Value, "MMM-yyyy") & ". Page : " + CStr(Page), MyTempFont, Brushes.Black, New RectangleF(LeftMarg, YCo_ordinate, e.MarginBounds.Width, MyTempFont.GetHeight(e.Graphics)), RightAline)
@@ -409,7 +412,7 @@ Public Class frmTransferListOfNetAmount
                     YCo_ordinate = YCo_ordinate + MyTempFont.GetHeight(e.Graphics)
                 End If
 
-                MyTempFont = Nothing
+                If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                 MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
                 VLine_Y1 = YCo_ordinate
                 e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
@@ -493,7 +496,7 @@ Public Class frmTransferListOfNetAmount
                     ' Break once one more body line would pass the bottom margin. The page total
                     ' for this page is printed before leaving.
                     If YCo_ordinate + HeightOfNextLine > e.MarginBounds.Bottom Then
-                        MyTempFont = Nothing
+                        If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
                         MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
                         For iCC = Grid.FixedCols - 1 To Grid.Cols - 1
                             If iCC = 8 Then
@@ -535,7 +538,7 @@ Public Class frmTransferListOfNetAmount
 
             ' Reached only on the last page: prints that page's total, then the grand total, then
             ' the footer lines.
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
             For iCC = Grid.FixedCols - 1 To Grid.Cols - 1
@@ -560,7 +563,7 @@ Public Class frmTransferListOfNetAmount
             YCo_ordinate = prnObj.CurLine
             e.Graphics.DrawLine(Pens.Black, LeftMarg, YCo_ordinate, VLine_XL, YCo_ordinate)
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize, FontStyle.Bold, GraphicsUnit.Pixel)
 
             For iCC = Grid.FixedCols - 1 To Grid.Cols - 1
@@ -591,7 +594,7 @@ Public Class frmTransferListOfNetAmount
             prnObj.NewLine(GapFooter)
             YCo_ordinate = prnObj.CurLine
 
-            MyTempFont = Nothing
+            If MyTempFont IsNot Nothing Then MyTempFont.Dispose()
             MyTempFont = New Font(NormalFontFace, NormalFontSize + 2, FontStyle.Regular, GraphicsUnit.Pixel)
             tmpStr = GetPrintSetupEnvironment("FLine1", Trim(strSource))
             If Trim(tmpStr) <> "" Then
@@ -702,6 +705,7 @@ Public Class frmTransferListOfNetAmount
 
         Cn.ConnectionString = ConString
         Cn.Open()
+        Try
         strSource = "TransferList:NetAmt"
         objApp.Caption = "Net Amt Transfer List"
         objApp.Workbooks.Add()
@@ -893,6 +897,7 @@ Public Class frmTransferListOfNetAmount
                     J = J + 1
                 End If
             End If
+            Rst.Close()
             Cmd = Nothing
             Rst = Nothing
         Next
@@ -986,8 +991,13 @@ Public Class frmTransferListOfNetAmount
         End If
         ' Excel is shown only after every cell is filled.
         objApp.Visible = True
-        Cn.Close()
-        Exit Sub
+        Catch
+            objApp.DisplayAlerts = False
+            objApp.Quit()
+            Throw
+        Finally
+            Cn.Close()
+        End Try
     End Sub
 
     Private Sub cmdSetup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSetup.Click
@@ -1211,6 +1221,14 @@ Public Class frmTransferListOfNetAmount
     ''' 0.00 total.
     ''' </summary>
     Private Sub cmdSedExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSedExcel.Click
+        If Perm.Display <> "Y" Then
+            MsgBox("You are not authorised to show this report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        If Perm.Print <> "Y" Then
+            MsgBox("You are not authorised to print this report.", MsgBoxStyle.Information)
+            Exit Sub
+        End If
         SetGrid()
         FillGridByOldData()
         SendToExcel()
