@@ -213,6 +213,7 @@ Public Class frmUserCreation
                         SAVE.ExecuteNonQuery()
                         SAVE = Nothing
                     End While
+                    RR.Close()
                     RR = Nothing
                     ENVREADER = Nothing
 
