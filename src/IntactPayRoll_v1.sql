@@ -38,7 +38,7 @@ CREATE TABLE P_PrintSetupEnvironment (
     PRIMARY KEY (SetupFor, FieldDetail)
 );
 
--- Page setup per document (hundredths of an inch). IntactPrinting.ObdeVo, DatabaseLibrary,
+-- Page setup per document (hundredths of an inch). IntactPrinting.PrinterSetup, DatabaseLibrary,
 -- frmPayBill, frmArrearBill, frmBonusBil.
 CREATE TABLE IntactPageSetupEnvironment (
     SetupFor      varchar(100) NOT NULL PRIMARY KEY,

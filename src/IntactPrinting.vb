@@ -4,7 +4,7 @@ Module IntactPrinting
     ''' Holds the page settings for one named document. It loads any saved settings into that
     ''' document's defaults and points the setup, preview and print dialogs at the same document.
     ''' </summary>
-    Public Class ObdeVo
+    Public Class PrinterSetup
         Public SetupFor As String
         Private PageWidth As Integer
         Private PageHeight As Integer

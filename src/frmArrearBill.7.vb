@@ -356,24 +356,24 @@ Partial Public Class frmArrearBill
 
         Dim TmpSource As String
         'Printer Setup Option
-        Dim PS As IntactPrinting.ObdeVo
+        Dim PS As IntactPrinting.PrinterSetup
 
         If rbOldBill.Checked = True Then
             ' Page setup is looked up in IntactPageSetupEnvironment, a different table from the
             ' print setup used in PrintReport.
             If IsAnyRecord("IntactPageSetupEnvironment", "SetupFor='" & Replace(Trim(cmbReferenceID.Text), "'", "''") & "'") = True Then
                 TmpSource = Trim(cmbReferenceID.Text)
-                PS = New IntactPrinting.ObdeVo(TmpSource, PD)
+                PS = New IntactPrinting.PrinterSetup(TmpSource, PD)
             Else
                 TmpSource = "Arrear Bill"
-                PS = New IntactPrinting.ObdeVo(TmpSource, PD)
+                PS = New IntactPrinting.PrinterSetup(TmpSource, PD)
                 ' With no saved page setup for this bill, the defaults come from "Arrear Bill"
                 ' while SetupFor is set to the reference ID.
                 PS.SetupFor = Trim(cmbReferenceID.Text)
             End If
         Else
             TmpSource = "Arrear Bill"
-            PS = New IntactPrinting.ObdeVo(TmpSource, PD)
+            PS = New IntactPrinting.PrinterSetup(TmpSource, PD)
         End If
         PS.ShowPageSetupDialog()
     End Sub
@@ -396,7 +396,7 @@ Partial Public Class frmArrearBill
             TmpSource = "Arrear Bill"
         End If
 
-        Dim PS As New IntactPrinting.ObdeVo(TmpSource, PD)
+        Dim PS As New IntactPrinting.PrinterSetup(TmpSource, PD)
 
         PS.ShowPrintDialog()
 
@@ -420,7 +420,7 @@ Partial Public Class frmArrearBill
             TmpSource = "Arrear Bill"
         End If
 
-        Dim PS As New IntactPrinting.ObdeVo(TmpSource, PD)
+        Dim PS As New IntactPrinting.PrinterSetup(TmpSource, PD)
 
         PS.ShowPrintPreviewDialog()
 

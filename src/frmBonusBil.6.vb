@@ -104,22 +104,22 @@ Partial Public Class frmBonusBil
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim frmObjPrinter As IntactPrinting.ObdeVo
+        Dim frmObjPrinter As IntactPrinting.PrinterSetup
         Dim RefID As String
         If rbOldBill.Checked Then
             ' A page setup saved under this bill's reference ID wins. Otherwise the shared "Bonus
             ' Bill" setup is loaded, and SetupFor is pointed at the bill reference.
             If IsAnyRecord("IntactPageSetupEnvironment", "SetupFor='" & Replace(Trim(cmbReferenceID.Text), "'", "''") & "'") Then
                 RefID = Trim(cmbReferenceID.Text)
-                frmObjPrinter = New IntactPrinting.ObdeVo(RefID, PD)
+                frmObjPrinter = New IntactPrinting.PrinterSetup(RefID, PD)
             Else
                 RefID = "Bonus Bill"
-                frmObjPrinter = New IntactPrinting.ObdeVo(RefID, PD)
+                frmObjPrinter = New IntactPrinting.PrinterSetup(RefID, PD)
                 frmObjPrinter.SetupFor = Trim(cmbReferenceID.Text)
             End If
         Else
             RefID = "Bonus Bill"
-            frmObjPrinter = New IntactPrinting.ObdeVo(RefID, PD)
+            frmObjPrinter = New IntactPrinting.PrinterSetup(RefID, PD)
         End If
         frmObjPrinter.ShowPageSetupDialog()
     End Sub
@@ -140,7 +140,7 @@ Partial Public Class frmBonusBil
             RefID = "Bonus Bill"
         End If
 
-        Dim frmObjPrinter As New IntactPrinting.ObdeVo(RefID, PD)
+        Dim frmObjPrinter As New IntactPrinting.PrinterSetup(RefID, PD)
         frmObjPrinter.ShowPrintDialog()
     End Sub
 
@@ -158,7 +158,7 @@ Partial Public Class frmBonusBil
             RefID = "Bonus Bill"
         End If
 
-        Dim frmObjPrinter As New IntactPrinting.ObdeVo(RefID, PD)
+        Dim frmObjPrinter As New IntactPrinting.PrinterSetup(RefID, PD)
         frmObjPrinter.ShowPrintPreviewDialog()
     End Sub
 

@@ -386,7 +386,7 @@ Public Class frmDeductionSlip
 
     Private Sub cmdPageSetting_Click(sender As System.Object, e As System.EventArgs) Handles cmdPageSetting.Click
 
-        Dim objectPrintSetup As New ObdeVo("Deduction Slip", PD)
+        Dim objectPrintSetup As New PrinterSetup("Deduction Slip", PD)
         objectPrintSetup.ShowPageSetupDialog()
 
     End Sub
@@ -404,7 +404,7 @@ Public Class frmDeductionSlip
         Call PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
 
-        Dim objectPrintSetup As New ObdeVo("Deduction Slip", PD)
+        Dim objectPrintSetup As New PrinterSetup("Deduction Slip", PD)
         objectPrintSetup.ShowPrintDialog()
     End Sub
 
@@ -419,7 +419,7 @@ Public Class frmDeductionSlip
         Call PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
 
-        Dim objectPrintSetup As New ObdeVo("Deduction Slip", PD)
+        Dim objectPrintSetup As New PrinterSetup("Deduction Slip", PD)
         objectPrintSetup.ShowPrintPreviewDialog()
     End Sub
 

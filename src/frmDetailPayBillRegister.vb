@@ -573,7 +573,7 @@ Public Class frmDetailPayBillRegister
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim PrinterSetupObj As New IntactPrinting.ObdeVo("Detail Pay Bill Resister", PD)
+        Dim PrinterSetupObj As New IntactPrinting.PrinterSetup("Detail Pay Bill Resister", PD)
         PrinterSetupObj.ShowPageSetupDialog()
     End Sub
 
@@ -598,7 +598,7 @@ Public Class frmDetailPayBillRegister
         End If
         Call PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
-        Dim PrinterSetupObj As New IntactPrinting.ObdeVo("Detail Pay Bill Resister", PD)
+        Dim PrinterSetupObj As New IntactPrinting.PrinterSetup("Detail Pay Bill Resister", PD)
         PrinterSetupObj.ShowPrintDialog()
     End Sub
 
@@ -622,7 +622,7 @@ Public Class frmDetailPayBillRegister
         End If
         Call PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
-        Dim PrinterSetupObj As New IntactPrinting.ObdeVo("Detail Pay Bill Resister", PD)
+        Dim PrinterSetupObj As New IntactPrinting.PrinterSetup("Detail Pay Bill Resister", PD)
         PrinterSetupObj.ShowPrintPreviewDialog()
     End Sub
 

@@ -1187,7 +1187,7 @@ Public Class frmGPFRegister
 
     Private Sub cmdPageSetting_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
         ' Page settings are kept under the "G.P.F. Register" name and applied to PD.
-        Dim PS As New IntactPrinting.ObdeVo("G.P.F. Register", PD)
+        Dim PS As New IntactPrinting.PrinterSetup("G.P.F. Register", PD)
         PS.ShowPageSetupDialog()
     End Sub
 
@@ -1218,7 +1218,7 @@ Public Class frmGPFRegister
         PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
 
-        Dim PS As New IntactPrinting.ObdeVo("G.P.F. Register", PD)
+        Dim PS As New IntactPrinting.PrinterSetup("G.P.F. Register", PD)
         PS.ShowPrintDialog()
     End Sub
 
@@ -1247,7 +1247,7 @@ Public Class frmGPFRegister
         PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
 
-        Dim PS As New IntactPrinting.ObdeVo("G.P.F. Register", PD)
+        Dim PS As New IntactPrinting.PrinterSetup("G.P.F. Register", PD)
         PS.ShowPrintPreviewDialog()
     End Sub
 

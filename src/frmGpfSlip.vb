@@ -590,8 +590,8 @@ Public Class frmGpfSlip
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim temppdID As IntactPrinting.ObdeVo
-        temppdID = New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim temppdID As IntactPrinting.PrinterSetup
+        temppdID = New IntactPrinting.PrinterSetup(strPrintSetupSource, PD)
         temppdID.ShowPageSetupDialog()
     End Sub
 
@@ -606,8 +606,8 @@ Public Class frmGpfSlip
         If Me.IsDisposed OrElse Grid.Rows <= Grid.FixedRows Then Exit Sub
         PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
-        Dim temppdID As IntactPrinting.ObdeVo
-        temppdID = New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim temppdID As IntactPrinting.PrinterSetup
+        temppdID = New IntactPrinting.PrinterSetup(strPrintSetupSource, PD)
         temppdID.ShowPrintDialog()
     End Sub
 
@@ -620,8 +620,8 @@ Public Class frmGpfSlip
         If Me.IsDisposed OrElse Grid.Rows <= Grid.FixedRows Then Exit Sub
         PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
-        Dim temppdID As IntactPrinting.ObdeVo
-        temppdID = New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim temppdID As IntactPrinting.PrinterSetup
+        temppdID = New IntactPrinting.PrinterSetup(strPrintSetupSource, PD)
         temppdID.ShowPrintPreviewDialog()
     End Sub
 

@@ -146,20 +146,20 @@ Public Class frmNPSBallanceReport
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim objPrintSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim objPrintSetup As New IntactPrinting.PrinterSetup(strPrintSetupSource, PD)
         objPrintSetup.ShowPageSetupDialog()
     End Sub
 
     Private Sub cmdPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintPreview.Click
         If Not ShowReport() Then Exit Sub
-        Dim objPrintSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim objPrintSetup As New IntactPrinting.PrinterSetup(strPrintSetupSource, PD)
         objPrintSetup.ShowPrintPreviewDialog()
     End Sub
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         If Perm.Print <> "Y" Then MsgBox("You are not authorised to print N.P.S. Balance Report.", MsgBoxStyle.Information) : Exit Sub
         If Not ShowReport() Then Exit Sub
-        Dim objPrintSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim objPrintSetup As New IntactPrinting.PrinterSetup(strPrintSetupSource, PD)
         objPrintSetup.ShowPrintDialog()
     End Sub
 

@@ -1551,22 +1551,22 @@ Public Class frmPayBill
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
         Dim strSetupFor As String
 
-        Dim P_Setup As IntactPrinting.ObdeVo
+        Dim P_Setup As IntactPrinting.PrinterSetup
         'This Condition Is For Checking Printer Setup Fetch From Intact.Mdb Or Standard.Mdb
         If rbOldBill.Checked = True Then
             If IsAnyRecord("IntactPageSetupEnvironment", "SetupFor='" + Replace(Trim(cmbReferenceID.Text), "'", "''") + "'") = True Then
                 strSetupFor = Trim(cmbReferenceID.Text)
-                P_Setup = New IntactPrinting.ObdeVo(strSetupFor, PD)
+                P_Setup = New IntactPrinting.PrinterSetup(strSetupFor, PD)
             Else
                 strSetupFor = "Detail Pay Bill"
-                P_Setup = New IntactPrinting.ObdeVo(strSetupFor, PD)
+                P_Setup = New IntactPrinting.PrinterSetup(strSetupFor, PD)
                 ' Starts from the "Detail Pay Bill" page setup with SetupFor switched to the bill
                 ' ID.
                 P_Setup.SetupFor = Trim(cmbReferenceID.Text)
             End If
         Else
             strSetupFor = "Detail Pay Bill"
-            P_Setup = New IntactPrinting.ObdeVo(strSetupFor, PD)
+            P_Setup = New IntactPrinting.PrinterSetup(strSetupFor, PD)
         End If
 
         P_Setup.ShowPageSetupDialog()
@@ -1588,7 +1588,7 @@ Public Class frmPayBill
             strSetupFor = "Detail Pay Bill"
         End If
 
-        Dim P_Setup As New IntactPrinting.ObdeVo(strSetupFor, PD)
+        Dim P_Setup As New IntactPrinting.PrinterSetup(strSetupFor, PD)
         P_Setup.ShowPrintDialog()
     End Sub
 
@@ -1608,7 +1608,7 @@ Public Class frmPayBill
             strSetupFor = "Detail Pay Bill"
         End If
 
-        Dim P_Setup As New IntactPrinting.ObdeVo(strSetupFor, PD)
+        Dim P_Setup As New IntactPrinting.PrinterSetup(strSetupFor, PD)
         P_Setup.ShowPrintPreviewDialog()
     End Sub
 

@@ -620,7 +620,7 @@ Public Class frmPaySlip
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim objPrinterSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim objPrinterSetup As New IntactPrinting.PrinterSetup(strPrintSetupSource, PD)
         objPrinterSetup.ShowPageSetupDialog()
     End Sub
 
@@ -635,7 +635,7 @@ Public Class frmPaySlip
         ' Settings must be loaded before the dialog, which can start PrintPage.
         PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
-        Dim objPrinterSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim objPrinterSetup As New IntactPrinting.PrinterSetup(strPrintSetupSource, PD)
         objPrinterSetup.ShowPrintDialog()
     End Sub
 
@@ -648,7 +648,7 @@ Public Class frmPaySlip
         Me.Grid.Row = 6 : Me.Grid.Col = 5 : Me.Grid.Col = 6
         PrintReport()
         If Perm.Print <> "Y" Then Exit Sub
-        Dim objPrinterSetup As New IntactPrinting.ObdeVo(strPrintSetupSource, PD)
+        Dim objPrinterSetup As New IntactPrinting.PrinterSetup(strPrintSetupSource, PD)
         objPrinterSetup.ShowPrintPreviewDialog()
     End Sub
 

@@ -747,7 +747,7 @@ Public Class frmSalaryStatement
     End Sub
     Private Sub cmdPageSetting_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPageSetting.Click
         Dim StrSource As String = "Salaray Statement"
-        Dim objPrintSetup As New IntactPrinting.ObdeVo(StrSource, PD)
+        Dim objPrintSetup As New IntactPrinting.PrinterSetup(StrSource, PD)
         objPrintSetup.ShowPageSetupDialog()
     End Sub
 
@@ -772,7 +772,7 @@ Public Class frmSalaryStatement
         If Perm.Print <> "Y" Then Exit Sub
         'Print Report
         Dim StrSource As String = "Salaray Statement"
-        Dim objPrintSetup As New IntactPrinting.ObdeVo(StrSource, PD)
+        Dim objPrintSetup As New IntactPrinting.PrinterSetup(StrSource, PD)
         objPrintSetup.ShowPrintDialog()
     End Sub
 
@@ -796,7 +796,7 @@ Public Class frmSalaryStatement
 
         'Print Preview
         Dim StrSource As String = "Salaray Statement"
-        Dim objPrintSetup As New IntactPrinting.ObdeVo(StrSource, PD)
+        Dim objPrintSetup As New IntactPrinting.PrinterSetup(StrSource, PD)
         objPrintSetup.ShowPrintPreviewDialog()
     End Sub
 

@@ -649,7 +649,7 @@ Public Class frmTransferListArrearNetAmount
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
         Dim strSource As String = "TransferArrear:NetAmt"
-        Dim PrntSet As New IntactPrinting.ObdeVo(strSource, PD)
+        Dim PrntSet As New IntactPrinting.PrinterSetup(strSource, PD)
         PrntSet.ShowPageSetupDialog()
     End Sub
 
@@ -664,7 +664,7 @@ Public Class frmTransferListArrearNetAmount
         FillGridByOldData()
         Call PrintReport()
         Dim strSource As String = "TransferArrear:NetAmt"
-        Dim PrntSet As New IntactPrinting.ObdeVo(strSource, PD)
+        Dim PrntSet As New IntactPrinting.PrinterSetup(strSource, PD)
         PrntSet.ShowPrintDialog()
     End Sub
 
@@ -676,7 +676,7 @@ Public Class frmTransferListArrearNetAmount
         FillGridByOldData()
         Call PrintReport()
         Dim strSource As String = "TransferArrear:NetAmt"
-        Dim PrntSet As New IntactPrinting.ObdeVo(strSource, PD)
+        Dim PrntSet As New IntactPrinting.PrinterSetup(strSource, PD)
         PrntSet.ShowPrintPreviewDialog()
     End Sub
 

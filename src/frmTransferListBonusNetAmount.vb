@@ -687,7 +687,7 @@ Public Class frmTransferListBonusNetAmount
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
         Dim strConfig As String = "TransferBonus:NetAmt"
-        Dim PrintSetup As New IntactPrinting.ObdeVo(strConfig, PD)
+        Dim PrintSetup As New IntactPrinting.PrinterSetup(strConfig, PD)
         PrintSetup.ShowPageSetupDialog()
     End Sub
 
@@ -703,7 +703,7 @@ Public Class frmTransferListBonusNetAmount
         ' printing. PD_PrintPage depends on these fields.
         PrintReport()
         Dim strConfig As String = "TransferBonus:NetAmt"
-        Dim PrintSetup As New IntactPrinting.ObdeVo(strConfig, PD)
+        Dim PrintSetup As New IntactPrinting.PrinterSetup(strConfig, PD)
         PrintSetup.ShowPrintDialog()
     End Sub
 
@@ -716,7 +716,7 @@ Public Class frmTransferListBonusNetAmount
         FillGridByOldData()
         PrintReport()
         Dim strConfig As String = "TransferBonus:NetAmt"
-        Dim PrintSetup As New IntactPrinting.ObdeVo(strConfig, PD)
+        Dim PrintSetup As New IntactPrinting.PrinterSetup(strConfig, PD)
         PrintSetup.ShowPrintPreviewDialog()
     End Sub
 

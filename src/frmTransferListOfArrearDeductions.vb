@@ -750,7 +750,7 @@ Public Class frmTransferListOfArrearDeductions
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
         Dim strSource As String = "TransferListDeduction"
-        Dim objCrPrint As New IntactPrinting.ObdeVo(strSource, PD)
+        Dim objCrPrint As New IntactPrinting.PrinterSetup(strSource, PD)
         objCrPrint.ShowPageSetupDialog()
     End Sub
 
@@ -768,7 +768,7 @@ Public Class frmTransferListOfArrearDeductions
 
         PrintReport()
         Dim strSource As String = "TransferListDeduction"
-        Dim objCrPrint As New IntactPrinting.ObdeVo(strSource, PD)
+        Dim objCrPrint As New IntactPrinting.PrinterSetup(strSource, PD)
         objCrPrint.ShowPrintDialog()
     End Sub
 
@@ -783,7 +783,7 @@ Public Class frmTransferListOfArrearDeductions
 
         PrintReport()
         Dim strSource As String = "TransferListDeduction"
-        Dim objCrPrint As New IntactPrinting.ObdeVo(strSource, PD)
+        Dim objCrPrint As New IntactPrinting.PrinterSetup(strSource, PD)
         objCrPrint.ShowPrintPreviewDialog()
     End Sub
 

@@ -718,7 +718,7 @@ Public Class frmTransferListOfBonusDeductions
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim PgSettingObj As New IntactPrinting.ObdeVo("TransferListDeduction", PD)
+        Dim PgSettingObj As New IntactPrinting.PrinterSetup("TransferListDeduction", PD)
         PgSettingObj.ShowPageSetupDialog()
     End Sub
 
@@ -737,7 +737,7 @@ Public Class frmTransferListOfBonusDeductions
         PrintReport()
 
         ' This shares the "TransferListDeduction" page settings with cmdPageSetting and cmdSetup.
-        Dim PgSettingObj As New IntactPrinting.ObdeVo("TransferListDeduction", PD)
+        Dim PgSettingObj As New IntactPrinting.PrinterSetup("TransferListDeduction", PD)
         PgSettingObj.ShowPrintDialog()
     End Sub
 
@@ -753,7 +753,7 @@ Public Class frmTransferListOfBonusDeductions
 
         PrintReport()
 
-        Dim PgSettingObj As New IntactPrinting.ObdeVo("TransferListDeduction", PD)
+        Dim PgSettingObj As New IntactPrinting.PrinterSetup("TransferListDeduction", PD)
         PgSettingObj.ShowPrintPreviewDialog()
     End Sub
 

@@ -949,7 +949,7 @@ Public Class frmTransferListOfDeductions
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim IntPrnSetupObj As New IntactPrinting.ObdeVo("TransferListDeduction", PD)
+        Dim IntPrnSetupObj As New IntactPrinting.PrinterSetup("TransferListDeduction", PD)
         IntPrnSetupObj.ShowPageSetupDialog()
     End Sub
 
@@ -965,7 +965,7 @@ Public Class frmTransferListOfDeductions
         ' This must run before the dialog opens, so the flags and settings are ready when PD
         ' starts printing.
         PrintReport()
-        Dim IntPrnSetupObj As New IntactPrinting.ObdeVo("TransferListDeduction", PD)
+        Dim IntPrnSetupObj As New IntactPrinting.PrinterSetup("TransferListDeduction", PD)
         IntPrnSetupObj.ShowPrintDialog()
     End Sub
 
@@ -977,7 +977,7 @@ Public Class frmTransferListOfDeductions
         End If
         FillGridByOldData()
         PrintReport()
-        Dim IntPrnSetupObj As New IntactPrinting.ObdeVo("TransferListDeduction", PD)
+        Dim IntPrnSetupObj As New IntactPrinting.PrinterSetup("TransferListDeduction", PD)
         IntPrnSetupObj.ShowPrintPreviewDialog()
     End Sub
 

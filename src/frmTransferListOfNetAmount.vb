@@ -1077,14 +1077,14 @@ Public Class frmTransferListOfNetAmount
     End Sub
 
     Private Sub cmdPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPageSetting.Click
-        Dim I As IntactPrinting.ObdeVo
+        Dim I As IntactPrinting.PrinterSetup
         ' Page settings are saved under the same key that print and preview use.
-        I = New IntactPrinting.ObdeVo("TransferList:NetAmt", PD)
+        I = New IntactPrinting.PrinterSetup("TransferList:NetAmt", PD)
         I.ShowPageSetupDialog()
     End Sub
 
     Private Sub cmdPrintReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintReport.Click
-        Dim I As IntactPrinting.ObdeVo
+        Dim I As IntactPrinting.PrinterSetup
 
         SetGrid()
 
@@ -1100,12 +1100,12 @@ Public Class frmTransferListOfNetAmount
         FillGridByOldData()
 
         PrintReport()
-        I = New IntactPrinting.ObdeVo("TransferList:NetAmt", PD)
+        I = New IntactPrinting.PrinterSetup("TransferList:NetAmt", PD)
         I.ShowPrintDialog()
     End Sub
 
     Private Sub cmdPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintPreview.Click
-        Dim I As IntactPrinting.ObdeVo
+        Dim I As IntactPrinting.PrinterSetup
 
         SetGrid()
 
@@ -1117,7 +1117,7 @@ Public Class frmTransferListOfNetAmount
         FillGridByOldData()
 
         PrintReport()
-        I = New IntactPrinting.ObdeVo("TransferList:NetAmt", PD)
+        I = New IntactPrinting.PrinterSetup("TransferList:NetAmt", PD)
         I.ShowPrintPreviewDialog()
     End Sub
 
