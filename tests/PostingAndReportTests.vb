@@ -1,7 +1,7 @@
 Imports System.Reflection
 
-' The posting, chalan, G.P.F. interest rate and N.P.S. pre detail forms (issue 10), opened through
-' their menus' Show subs, and the reports on pay bills made here (issue 11).
+' The posting, chalan, G.P.F. interest rate and N.P.S. pre detail forms, opened through their
+' menus' Show subs, and the reports on pay bills made here.
 Public Class PostingAndReportTests
 
     Private Shared Sub AddEmployee(id As Long, name As String)
