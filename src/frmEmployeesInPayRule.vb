@@ -283,7 +283,7 @@ Line:
         Dim r As Integer = 1
         Dim m As Integer = 0
         While r < Grid.Rows
-            If Trim(Grid.TextMatrix(r, 3)) <> "" AndAlso Val(Grid.TextMatrix(r, 1)) > m Then m = CInt(Val(Grid.TextMatrix(r, 1)))
+            If Trim(Grid.TextMatrix(r, 3)) <> "" AndAlso Val(Grid.TextMatrix(r, 1)) > m Then m = Val(Grid.TextMatrix(r, 1))
             r = r + 1
         End While
         Return m + 1
