@@ -44,7 +44,7 @@ Public Class frmGPFInterestAdjustment
             ByteOperation = 3
             SaveData()
             If ByteOperation = 3 AndAlso Not Me.IsDisposed Then ByteOperation = 2 : txtOperation.Text = "MODIFY"
-        ElseIf tKeyCode = 70 And tRowCol = 2 And ByteOperation = 1 Then
+        ElseIf tKeyCode = vbKeyF And tRowCol = 2 And ByteOperation = 1 Then
             ShowFindAndSetEmpID(txtEmpID)
         End If
     End Sub

@@ -192,11 +192,11 @@ Public Class frmPayBill
         MyShift = e.KeyData \ &H10000
 
         'Key Ctrl S Save Data
-        If MyKey = 83 And MyShift = 2 And Not byteOperation = 5 And Not Me.ActiveControl.Name = txtYear.Name Then
+        If MyKey = vbKeyS And MyShift = 2 And Not byteOperation = 5 And Not Me.ActiveControl.Name = txtYear.Name Then
             e.SuppressKeyPress = True
             SaveData()
             'Key Ctrl D Delete Operation
-        ElseIf MyKey = 68 And MyShift = 2 And Not byteOperation = 5 And Not Me.ActiveControl.Name = txtYear.Name Then
+        ElseIf MyKey = vbKeyD And MyShift = 2 And Not byteOperation = 5 And Not Me.ActiveControl.Name = txtYear.Name Then
             byteOperation = 3
             e.SuppressKeyPress = True
             SaveData()
