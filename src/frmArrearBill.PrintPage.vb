@@ -443,7 +443,6 @@ Partial Public Class frmArrearBill
                     e.HasMorePages = True
                     YCo_ordinate = e.MarginBounds.Top
                     Page = Page + 1
-                    iRR = iRR + 1
                     Exit Sub
                 End If
                 iRR = iRR + 1

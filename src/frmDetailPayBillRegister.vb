@@ -320,7 +320,6 @@ Public Class frmDetailPayBillRegister
                     YCo_ordinate = e.MarginBounds.Top
 
                     Page += 1
-                    iRR = iRR + 1
                     Exit Sub
                 End If
 

@@ -1298,7 +1298,6 @@ Public Class frmPayBill
 
                     YCo_ordinate = e.MarginBounds.Top
                     Page = Page + 1
-                    iRR = iRR + 1
                     Exit Sub
                 End If
                 iRR = iRR + 1
