@@ -178,8 +178,6 @@ Public Class frmGPFInterestAdjustment
             Exit Sub
         ElseIf Not Perm.Delete = "Y" And ByteOperation = 3 Then
             MsgBox("You are not authorised to delete loan on G.P.F.", MsgBoxStyle.Information)
-            ByteOperation = 2
-            txtOperation.Text = "MODIFY"
             Exit Sub
         End If
         Dim Trans, Trans1 As OleDbTransaction
