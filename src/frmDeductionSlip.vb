@@ -82,14 +82,6 @@ Public Class frmDeductionSlip
         Call ExitPoint()
     End Sub
 
-    Private Function HasTickedEmpAfter(ByVal iFrom As Integer) As Boolean
-        Dim i As Integer
-        For i = iFrom + 1 To frmObjEmpList.Grid.RowCount - 1
-            If frmObjEmpList.Grid.Item(4, i).Value = True Then Return True
-        Next
-        Return False
-    End Function
-
     Private Sub PD_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PD.PrintPage
         If RepSection = 1 Then
             ' Leaving here keeps HasMorePages False, so the job ends on this page with nothing
@@ -247,7 +239,7 @@ Public Class frmDeductionSlip
                     YCo_ordinate = prnObj.CurLine
                     ' Page room is checked only after a whole slip is drawn, so a slip is never
                     ' split across pages, and no page is started after the last ticked employee.
-                    If YCo_ordinate + (YCo_ordinate - SlipTop) > e.MarginBounds.Bottom AndAlso HasTickedEmpAfter(iRow) Then
+                    If YCo_ordinate + (YCo_ordinate - SlipTop) > e.MarginBounds.Bottom AndAlso frmObjEmpList.HasTickedRowAfter(iRow) Then
                         IsPageHeader = True
                         e.HasMorePages = True
                         YCo_ordinate = e.MarginBounds.Top

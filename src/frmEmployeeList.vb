@@ -60,6 +60,15 @@ Public Class frmEmployeeList
         Next
     End Sub
 
+    ' True when a row after iRow is ticked.
+    Public Function HasTickedRowAfter(ByVal iRow As Integer) As Boolean
+        Dim I As Integer
+        For I = iRow + 1 To Grid.RowCount - 1
+            If Grid.Item(4, I).Value = True Then Return True
+        Next
+        Return False
+    End Function
+
     Private Sub cmdSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSelectAll.Click
         TickAll(True)
     End Sub

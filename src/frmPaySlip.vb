@@ -185,14 +185,6 @@ Public Class frmPaySlip
         End If
     End Function
 
-    Private Function HasTickedEmpAfter(ByVal iFrom As Integer) As Boolean
-        Dim i As Integer
-        For i = iFrom + 1 To Me.frmObjEmpList.Grid.RowCount - 1
-            If Me.frmObjEmpList.Grid.Item(4, i).Value = True Then Return True
-        Next
-        Return False
-    End Function
-
     Private Sub ExitPoint()
         Me.Close()
     End Sub
@@ -489,7 +481,7 @@ Public Class frmPaySlip
                         ' Fit is checked only after a whole slip is drawn, so a slip is never
                         ' split across pages. A following slip goes to a new page when a slip of
                         ' the same height no longer fits, and only if a ticked employee remains.
-                        If YCo_ordinate + SlipHeight > e.MarginBounds.Bottom AndAlso HasTickedEmpAfter(iRow) Then
+                        If YCo_ordinate + SlipHeight > e.MarginBounds.Bottom AndAlso Me.frmObjEmpList.HasTickedRowAfter(iRow) Then
                             IsPageHeader = True 'when we have to print header on next page
 
                             'we don not print footer becoz, we are hoping that we will print footer in the next page, when another footer will get print
