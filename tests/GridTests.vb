@@ -94,6 +94,15 @@ Public Class GridTests
         a = Application.OpenForms.OfType(Of frmArrearBill).Single()
         a.rbOldBill.Checked = True : a.cmdShowBill.PerformClick()
         Assert.Equal(expected, Shown(a))
+        ' Sent to Excel without month details, each group's heading stands over its first column; with 24
+        ' heads more, the sheet's columns go on past Z.
+        Dim Sheet = Function() IO.File.ReadAllLines(Microsoft.Office.Interop.Excel.Application.SavedFiles.Last()).Skip(3).Take(2)
+        a.chkMonthDetails.Checked = False : a.cmdSedExcel.PerformClick()
+        Assert.Equal({",Due,Drawn,Amount Distributed,", "Sr. No.,D.A. Due,D.A. Drawn,Difference,G.P.F."}, Sheet())
+        Scalar("Insert Into PS_ArrearBillSetting (ArrearFormatID,PayHeadID,PH_Title,PH_SeqNo,IsPrintInPayBill,IsPrintHeadTotal,IsRoundOff,IsEffectedOnAttendance,ColumnWidth,PHHeadType,Due_Drawn,Expression) " &
+               "Select 'DA-14','X'||n,'Extra '||n,4+n,'Y','Y','N','N',1000,'NI_','None','Diff' From generate_series(1,24) n")
+        a.rbNewBill.Checked = True : a.cmdShowBill.PerformClick() : a.chkMonthDetails.Checked = True : a.cmdSedExcel.PerformClick()
+        Assert.Equal("Sr. No.,Month,D.A. Due,D.A. Drawn,Difference,G.P.F.," & String.Join(",", Enumerable.Range(1, 24).Select(Function(n) "Extra " & n)), Sheet().Last())
         a.Close()
     End Sub
 
