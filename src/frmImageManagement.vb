@@ -57,6 +57,8 @@ EventExitSub:           'Event Exit Point
         PhotoCon.Open()
         Try
         If Trim(txtEmpID.Text) <> "" Then
+            ' A file picked for the employee before is not saved for this one.
+            picPhotograph.ImageLocation = vbNullString
             Dim DBCom As New OleDbCommand("Select Emp_ID From P_Photograph Where Emp_ID=? ", PhotoCon)
             DBCom.Parameters.Add(New OleDbParameter("@Emp_ID", Long.Parse(txtEmpID.Text)))
             Dim DBReader As OleDbDataReader = DBCom.ExecuteReader

@@ -78,6 +78,25 @@ Public Class MasterFormTests
         f.Close()
     End Sub
 
+    ' A photograph picked and saved for one employee is not saved again for the next one entered.
+    <Fact>
+    Public Sub PhotographIsSavedForTheEmployeeItWasPickedFor()
+        FreshDatabase() : LoginAsAdmin() : AddEmployee()
+        Scalar("Insert Into PS_Employee (Emp_ID,Emp_Name,Designation,Address) Values (2,'Amal Roy','Clerk','Town')")
+        Dim strFile As String = IO.Path.GetTempFileName()
+        Call New Bitmap(4, 4).Save(strFile, Imaging.ImageFormat.Png)
+        Dim f As New frmImageManagement
+        f.Show()
+        f.txtEmpID.Text = "1" : Raise(f.txtEmpID, "OnLostFocus")
+        f.StudentPhotoDia.FileName = strFile
+        AnswerDialogs(Sub() f.cmbSetPhotograph.PerformClick(), "Open")
+        AnswerDialogs(Sub() f.cmbSave.PerformClick())
+        f.txtEmpID.Text = "2" : Raise(f.txtEmpID, "OnLostFocus")
+        AnswerDialogs(Sub() f.cmbSave.PerformClick())
+        Assert.Equal("1", Scalar("Select string_agg(Emp_ID::text, ',') From P_Photograph"))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub DeductionSettingNeedsAnEmployeeAndGivesTheMonthsValue()
         FreshDatabase() : LoginAsAdmin() : AddEmployee()
