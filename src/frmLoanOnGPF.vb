@@ -122,6 +122,7 @@ Public Class frmLoanOnGPF
         Dim conn As Object = New OleDbConnection
         conn.ConnectionString = ConString
         conn.open()
+        Try
 
         Dim command As OleDbCommand
         ' EmpID is a Long, so only digits are concatenated into the SQL text.
@@ -154,7 +155,9 @@ Public Class frmLoanOnGPF
             Grid.Col = 0
             Grid.ColSel = Grid.Cols - 1
         End If
-        conn.close()
+        Finally
+            conn.close()
+        End Try
     End Sub
     '************************************************************************************************************************
     Private Sub SaveData()
@@ -261,6 +264,7 @@ Public Class frmLoanOnGPF
         Dim conn As Object = New OleDbConnection
         conn.ConnectionString = ConString
         conn.open()
+        Try
 
         Dim command As OleDbCommand
         command = New OleDbCommand("Select Emp_Name,Designation From PS_Employee Where Emp_ID=?", conn)
@@ -281,7 +285,11 @@ Public Class frmLoanOnGPF
             Grid.Rows = 2
             MsgBox("Employee ID does not exists.", MsgBoxStyle.Critical)
         End If
-        conn.Close()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            conn.Close()
+        End Try
     End Sub
     '*******************************************
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click

@@ -131,6 +131,7 @@ Public Class frmLoanRecoveryOfGPF
         Dim G__CONNECTIONLocal
         G__CONNECTIONLocal = New OleDb.OleDbConnection With {.ConnectionString = ConString}
         G__CONNECTIONLocal.open()
+        Try
         Dim lcmdLocal As New OleDb.OleDbCommand("Select Emp_ID,RecoveryDate,RecoveryAmount,Description From PS_LoanRecoveryOfGPF Where Emp_ID=" & EmpID & " Order by RecoveryDate", G__CONNECTIONLocal)
         Dim lDataReaderLocal As OleDb.OleDbDataReader = lcmdLocal.ExecuteReader
         Dim Row As Integer = 1
@@ -157,7 +158,9 @@ Public Class frmLoanRecoveryOfGPF
             Grid.ColSel = Grid.Cols - 1
         End If
 
-        G__CONNECTIONLocal.close()
+        Finally
+            G__CONNECTIONLocal.close()
+        End Try
 
     End Sub
 
@@ -272,6 +275,7 @@ Public Class frmLoanRecoveryOfGPF
         Dim G__CONNECTIONLocal
         G__CONNECTIONLocal = New OleDb.OleDbConnection With {.ConnectionString = ConString}
         G__CONNECTIONLocal.open()
+        Try
         Dim lcmdLocal As New OleDb.OleDbCommand("Select Emp_Name,Designation From PS_Employee Where Emp_ID=?", G__CONNECTIONLocal)
         lcmdLocal.Parameters.Add(New OleDb.OleDbParameter("@Emp_ID", EmpID))
         Dim lDataReaderLocal As OleDb.OleDbDataReader = lcmdLocal.ExecuteReader
@@ -293,7 +297,11 @@ Public Class frmLoanRecoveryOfGPF
             MsgBox("Employee ID does not exists.", MsgBoxStyle.Critical)
 
         End If
-        G__CONNECTIONLocal.Close()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            G__CONNECTIONLocal.Close()
+        End Try
     End Sub
 
     Private Sub cmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSave.Click

@@ -152,6 +152,30 @@ Public Class PostingAndReportTests
         Assert.Equal(10000.0, GetGPFOpeningBalance(5, 2025))
     End Sub
 
+    ' A G.P.F. loan saved for an employee is listed when he is entered again; a loan or a recovery that
+    ' can't be read (its description Null, as the tables allow) is reported.
+    <Fact>
+    Public Sub LoanOnGPFIsListedForItsEmployee()
+        Fresh() : AddEmployee(5, "Amal Roy")
+        ShowLoanOnGPF()
+        Dim f = Opened(Of frmLoanOnGPF)()
+        f.txtEmpID.Text = "5" : Leave(f.txtEmpID)
+        f.txtLoanAmount.Text = "5000" : f.txtDescription.Text = "House"
+        Click(f.cmdSave)
+        f = Opened(Of frmLoanOnGPF)()
+        f.txtEmpID.Text = "5" : Leave(f.txtEmpID)
+        Assert.Equal({"5000", "House"}, {f.Grid.TextMatrix(1, 6), f.Grid.TextMatrix(1, 7)})
+        Scalar("Update PS_LoanOnGPF Set Description=Null")
+        Assert.NotEmpty(AnswerDialogs(Sub() Leave(f.txtEmpID)))
+        f.Close()
+        Scalar("Insert Into PS_LoanRecoveryOfGPF (Emp_ID,RecoveryDate,RecoveryAmount) Values (5,'2025-08-05',500)")
+        ShowLoanRecoveryOfGPF()
+        Dim r = Opened(Of frmLoanRecoveryOfGPF)()
+        r.txtEmpID.Text = "5"
+        Assert.NotEmpty(AnswerDialogs(Sub() Leave(r.txtEmpID)))
+        r.Close()
+    End Sub
+
     <Fact>
     Public Sub GPFInterestRateSettingGivesTheRateFromItsDate()
         Fresh()
