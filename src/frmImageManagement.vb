@@ -250,6 +250,8 @@ Event_Exit:
         PhotoCon.ConnectionString = ConString
         PhotoCon.Open()
         If Trim(txtImageID.Text) <> "" Then
+            ' As for an employee's photograph, a file picked before is not saved under this ID.
+            picImage.ImageLocation = vbNullString
             Dim DBCom As New OleDbCommand("Select PictureID,Picture From P_UsedPicture Where PictureID=? ", PhotoCon)
             DBCom.Parameters.Add(New OleDbParameter("@PictureID", Trim(txtImageID.Text)))
             Dim DBReader As OleDbDataReader = DBCom.ExecuteReader

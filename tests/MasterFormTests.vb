@@ -78,7 +78,8 @@ Public Class MasterFormTests
         f.Close()
     End Sub
 
-    ' A photograph picked and saved for one employee is not saved again for the next one entered.
+    ' A photograph picked and saved for one employee is not saved again for the next one entered, nor
+    ' a picture for the next picture ID.
     <Fact>
     Public Sub PhotographIsSavedForTheEmployeeItWasPickedFor()
         FreshDatabase() : LoginAsAdmin() : AddEmployee()
@@ -94,6 +95,12 @@ Public Class MasterFormTests
         f.txtEmpID.Text = "2" : Raise(f.txtEmpID, "OnLostFocus")
         AnswerDialogs(Sub() f.cmbSave.PerformClick())
         Assert.Equal("1", Scalar("Select string_agg(Emp_ID::text, ',') From P_Photograph"))
+        f.TabControl1.SelectedTab = f.TabPage3 : f.txtImageID.Text = "Logo"
+        AnswerDialogs(Sub() f.SetImage.PerformClick(), "Open")
+        AnswerDialogs(Sub() f.cmdSaveImg.PerformClick())
+        f.txtImageID.Text = "Seal"
+        AnswerDialogs(Sub() f.cmdSaveImg.PerformClick())
+        Assert.Equal("Logo", Scalar("Select string_agg(PictureID, ',') From P_UsedPicture Where PictureID In ('Logo','Seal')"))
         f.Close()
     End Sub
 
