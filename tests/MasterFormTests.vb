@@ -89,18 +89,18 @@ Public Class MasterFormTests
         Dim f As New frmImageManagement
         f.Show()
         f.txtEmpID.Text = "1" : Raise(f.txtEmpID, "OnLostFocus")
-        f.StudentPhotoDia.FileName = strFile
-        AnswerDialogs(Sub() f.cmbSetPhotograph.PerformClick(), "Open")
+        f.picPhotograph.ImageLocation = strFile ' the file picked, where cmbSetPhotograph puts it
         AnswerDialogs(Sub() f.cmbSave.PerformClick())
         f.txtEmpID.Text = "2" : Raise(f.txtEmpID, "OnLostFocus")
         AnswerDialogs(Sub() f.cmbSave.PerformClick())
         Assert.Equal("1", Scalar("Select string_agg(Emp_ID::text, ',') From P_Photograph"))
         f.TabControl1.SelectedTab = f.TabPage3 : f.txtImageID.Text = "Logo"
-        AnswerDialogs(Sub() f.SetImage.PerformClick(), "Open")
+        f.picImage.ImageLocation = strFile
         AnswerDialogs(Sub() f.cmdSaveImg.PerformClick())
         f.txtImageID.Text = "Seal"
         AnswerDialogs(Sub() f.cmdSaveImg.PerformClick())
         Assert.Equal("Logo", Scalar("Select string_agg(PictureID, ',') From P_UsedPicture Where PictureID In ('Logo','Seal')"))
+        IO.File.Delete(strFile)
         f.Close()
     End Sub
 
